@@ -1,0 +1,704 @@
+Partial Public Class MainForm
+    Inherits System.Windows.Forms.Form
+
+    Private Declare Function PlaySound Lib "winmm.dll" Alias "PlaySoundA" (ByVal lpszName As String, ByVal hModule As Int32, ByVal dwFlags As Int32) As Boolean
+
+    Public WithEvents portLabel As System.Windows.Forms.Label
+    Public WithEvents CheckBox1 As System.Windows.Forms.CheckBox
+
+    Private Sub MainForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        On Error Resume Next
+
+        clearNumber1.SendToBack()
+        clearNumber.SendToBack()
+
+        CheckEchoCancel.Checked = True
+        CheckGSM610.Checked = True
+        CheckiLBC.Checked = True
+        CheckG711A.Checked = True
+        CheckG711U.Checked = True
+        CheckG729.Checked = True
+        LabelChatTyping.Text = ""
+
+        ' Settings load only when the INI file passes CheckIni, otherwise the defaults set above
+        ' stay in place.
+        If (CheckIni("c:\powerdialer\bin\zoomacc.ini")) Then
+            LoadIniData()
+        End If
+
+        Dim myDate As DateTime = DateTime.Now
+
+        Dim mm As String = "MM"
+        Dim dd As String = "dd"
+
+        ' "MM" and "dd" give two-digit values, so March 7 becomes "03" and "07". Both boxes are
+        ' set before the log load is triggered.
+        dateTxT.Text = myDate.ToString(mm)
+        dayTxT.Text = myDate.ToString(dd)
+
+        loadLogsCmd.PerformClick()
+
+        Dim myVersion As String
+
+        myVersion = "Ver.5.0.4"
+
+        websiteCmd.Visible = False
+
+
+        ' These prefix checks depend on cusNumber and macAddressTxT having just been filled from
+        ' the INI file. A "DT" customer uses the stored MAC value as the password, and a "DA"
+        ' customer uses the customer number itself.
+        If Mid(cusNumber.Text, 1, 2) = "DT" Then
+            EditAccountAuthPassword.Text = macAddressTxT.Text
+        End If
+
+
+        If Mid(cusNumber.Text, 1, 2) = "DT" Then
+            cusNumber.Enabled = True
+        End If
+
+        If Mid(cusNumber.Text, 1, 2) = "DA" Then
+
+            EditAccountAuthPassword.Text = cusNumber.Text
+
+        End If
+        If Mid(cusNumber.Text, 1, 2) = "DT" Then
+            Me.Text = "Click Dialer       " & myVersion
+        End If
+
+        If Mid(cusNumber.Text, 1, 2) = "DA" Then
+            Me.Text = "Click Dialer       " & myVersion
+        End If
+        If Mid(cusNumber.Text, 1, 2) = "DT" Then
+            websiteCmd.Visible = True
+        End If
+
+        ' The start-up timer is enabled last, after the settings and logs have been loaded.
+        StartUpTimer.Enabled = True
+
+    End Sub
+
+    Private Sub CheckStartConf_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckStartConf.CheckedChanged
+        Dim i As Integer
+        Dim nTotalBusyLine As Integer = 0
+
+        For i = 0 To m_nTotalLine - 1
+            If (VaxSIPUserAgentOCX.IsLineBusy(i) = True) Then
+                nTotalBusyLine = nTotalBusyLine + 1
+            End If
+        Next
+        ' At least two busy lines are needed to start a conference. Unchecking here fires this
+        ' handler again with Checked False, which passes the guard, so it does not loop.
+        If (nTotalBusyLine < 2 And CheckStartConf.Checked = True) Then
+            CheckStartConf.Checked = False
+            MessageBox.Show("Dial/receive more than one calls and then click start conference check box.", "VaxVoIP SDK")
+            Exit Sub
+        End If
+    End Sub
+
+    Private Sub CheckMuteLineSPK_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckMuteLineSPK.CheckedChanged
+        Dim nLineId As Integer
+        nLineId = ListLines.SelectedIndex
+        If (VaxSIPUserAgentOCX.MuteLineSPK(nLineId, CheckMuteLineSPK.Checked) = False) Then
+            ErrorMessages()
+            Exit Sub
+        End If
+        ' The cached mute state is updated only after the SDK accepts the change, so the array
+        ' mirrors the SDK state for that line.
+        m_arrayMuteLineSPK(nLineId) = CheckMuteLineSPK.Checked
+    End Sub
+
+    Private Sub CheckMuteLineMIC_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckMuteLineMIC.CheckedChanged
+        Dim nLineId As Integer
+        nLineId = ListLines.SelectedIndex
+        If (VaxSIPUserAgentOCX.MuteLineMIC(nLineId, CheckMuteLineMIC.Checked) = False) Then
+            ErrorMessages()
+            Exit Sub
+        End If
+        m_arrayMuteLineMIC(nLineId) = CheckMuteLineMIC.Checked
+    End Sub
+
+    Private Sub StartTone()
+        Dim TONEPATH As String
+
+        If multiCallChk.Checked = True Then
+
+
+        Else
+
+            If cidLine1.Text = "Line-1 : BUSY" Then
+                Exit Sub
+            End If
+            If Ring2CheckBox.Checked = True Then
+                TONEPATH = "ring2.wav"
+                ' 0x20000 plays a file name, and 0xB combines asynchronous, no default sound and
+                ' loop. The tone repeats until StopTone or the next PlaySound call replaces it.
+                PlaySound(TONEPATH, 0, &H20000 Or &HB)
+            End If
+            If Ring2CheckBox.Checked = True Then
+                Exit Sub
+            End If
+
+            TONEPATH = "ring.wav"
+            PlaySound(TONEPATH, 0, &H20000 Or &HB)
+            Exit Sub
+
+        End If
+
+        If cidLine1.Text = "Line-1 : FREE" Then
+
+            TONEPATH = "ring.wav"
+            PlaySound(TONEPATH, 0, &H20000 Or &HB)
+
+        End If
+
+        If cidLine1.Text = "Line-1 : BUSY" Then
+
+            TONEPATH = "ring2.wav"
+            PlaySound(TONEPATH, 0, &H20000 Or &HB)
+
+        End If
+
+    End Sub
+
+    Private Sub StopTone()
+        ' A null sound name stops whatever PlaySound is currently playing.
+        PlaySound(Nothing, 0, 0)
+    End Sub
+    Private Sub StartDialTone()
+        If (m_bPlayDialTone = True) Then
+            StartTone()
+        End If
+    End Sub
+
+    Private Sub StopDialTone()
+        If (m_bPlayDialTone = True) Then
+            StopTone()
+        End If
+    End Sub
+
+    Private Sub CheckPlayDialTone_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        ' The running tone must be stopped while the flag is still True, because StopDialTone does
+        ' nothing once the flag is False and a looping tone would keep playing.
+        If (m_bPlayDialTone = True) Then
+            StopTone()
+        End If
+        m_bPlayDialTone = CheckPlayDialTone.Checked
+    End Sub
+
+    Private Sub CheckForceInbandDTMF_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckForceInbandDTMF.CheckedChanged
+        Dim i As Integer
+        ' The setting is applied to every line, from 0 to m_nTotalLine minus 1.
+        For i = 0 To m_nTotalLine - 1
+            If (CheckForceInbandDTMF.Checked = True) Then
+                VaxSIPUserAgentOCX.EnableForceInbandDTMF(i)
+            Else
+                VaxSIPUserAgentOCX.DisableForceInbandDTMF(i)
+            End If
+        Next
+    End Sub
+
+    Private Sub VaxSIPUserAgentOCX_OnFailToTransfer(ByVal sender As Object, ByVal e As AxVAXSIPUSERAGENTOCXLib._DVaxSIPUserAgentOCXEvents_OnFailToTransferEvent) Handles VaxSIPUserAgentOCX.OnFailToTransfer
+        AddToStatusLog("Fail to Transfer: " + CStr(e.reasonPhrase))
+    End Sub
+
+    Private Sub CheckAllowListenConf_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckAllowListenConf.CheckedChanged
+        Dim nLineId As Integer
+        nLineId = ListLines.SelectedIndex
+        ' ConfAllowLine sets listening and speaking together, so both boxes are passed each time,
+        ' whichever one changed.
+        If (VaxSIPUserAgentOCX.ConfAllowLine(nLineId, CheckAllowListenConf.Checked, CheckAllowSpeakConf.Checked) = False) Then
+            ErrorMessages()
+            Exit Sub
+        End If
+        m_arrayAllowListenConf(nLineId) = CheckAllowListenConf.Checked
+    End Sub
+
+    Private Sub CheckAllowSpeakConf_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckAllowSpeakConf.CheckedChanged
+        Dim nLineId As Integer
+        nLineId = ListLines.SelectedIndex
+        If (VaxSIPUserAgentOCX.ConfAllowLine(nLineId, CheckAllowListenConf.Checked, CheckAllowSpeakConf.Checked) = False) Then
+            ErrorMessages()
+            Exit Sub
+        End If
+        m_arrayAllowSpeakConf(nLineId) = CheckAllowSpeakConf.Checked
+    End Sub
+
+    ''' <summary>
+    ''' Left only returns 0 and right only returns 1. Both or neither return 2.
+    ''' </summary>
+    Private Function SpkListenChannel(ByVal ListenLeft As Boolean, ByVal ListenRight As Boolean) As Short
+        If (ListenLeft = True And ListenRight = False) Then
+            Return 0
+        ElseIf (ListenLeft = False And ListenRight = True) Then
+            Return 1
+        End If
+        Return 2
+    End Function
+    Private Sub BtnSendChatMsg_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnSendChatMsg.Click
+        If (EditSendChatUserName.Text.Length = 0) Then
+            Exit Sub
+        End If
+
+        If (VaxSIPUserAgentOCX.ChatSendMessageText(EditSendChatUserName.Text, EditSendChatMsg.Text, 101, 0) = False) Then
+            ErrorMessages()
+            Exit Sub
+        End If
+        ListChatMsg.Items.Add("Me: " & EditSendChatMsg.Text)
+        EditSendChatMsg.Text = ""
+    End Sub
+
+    Private Sub BtnAddChatContact_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnAddChatContact.Click
+        If (VaxSIPUserAgentOCX.ChatAddContact(EditChatContact.Text) = False) Then
+            ErrorMessages()
+            Exit Sub
+        End If
+        ' The contact goes into the list only after the SDK accepts it. The first entry becomes
+        ' selected if nothing was selected.
+        ListChatContact.Items.Add(EditChatContact.Text)
+        If (ListChatContact.SelectedIndex = -1) Then
+            ListChatContact.SelectedIndex = 0
+        End If
+        EditChatContact.Text = ""
+    End Sub
+
+    Private Sub BtnRemoveChatContact_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnRemoveChatContact.Click
+        If (ListChatContact.SelectedIndex = -1) Then
+            Exit Sub
+        End If
+
+        If (VaxSIPUserAgentOCX.ChatRemoveContact(CStr(ListChatContact.Items(ListChatContact.SelectedIndex))) = False) Then
+            ErrorMessages()
+            Exit Sub
+        End If
+        ' The entry is removed from the list only after the SDK has dropped the contact.
+        ListChatContact.Items.RemoveAt(ListChatContact.SelectedIndex)
+    End Sub
+
+    Private Sub ComboMyChatStatus_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboMyChatStatus.SelectedIndexChanged
+        If (ComboMyChatStatus.SelectedIndex = -1) Then
+            Exit Sub
+        End If
+
+        If (VaxSIPUserAgentOCX.ChatSetMyStatus(ComboMyChatStatus.SelectedIndex) = False) Then
+            ErrorMessages()
+            Exit Sub
+        End If
+
+    End Sub
+
+    ''' <summary>
+    ''' Unknown status ids return an empty string.
+    ''' </summary>
+    Private Function GetStatusText(ByVal StatusId As Integer) As String
+        Dim ret As String = ""
+        Select Case (StatusId)
+            Case 0
+                ret = "Online"
+            Case 1
+                ret = "Offline"
+            Case 2
+                ret = "Away"
+            Case 3
+                ret = "On the phone"
+            Case 4
+                ret = "Busy"
+        End Select
+        Return ret
+    End Function
+
+    Private Sub VaxSIPUserAgentOCX_OnChatContactStatus(ByVal sender As Object, ByVal e As AxVAXSIPUSERAGENTOCXLib._DVaxSIPUserAgentOCXEvents_OnChatContactStatusEvent) Handles VaxSIPUserAgentOCX.OnChatContactStatus
+        Dim i As Integer
+        Dim strTemp As String
+        For i = 0 To ListChatContact.Items.Count - 1
+            strTemp = CStr(ListChatContact.Items(i))
+            strTemp = strTemp.ToUpper
+            ' The match is case-insensitive and on a substring, so an entry that already carries a
+            ' " [Status]" suffix is still found and rewritten with the new status.
+            If (strTemp.IndexOf(e.userName.ToUpper) <> -1) Then
+                ListChatContact.Items(i) = e.userName & " [" & GetStatusText(e.statusId) & "]"
+            End If
+        Next
+    End Sub
+
+    Private Sub VaxSIPUserAgentOCX_OnChatRecvMsgText(ByVal sender As Object, ByVal e As AxVAXSIPUSERAGENTOCXLib._DVaxSIPUserAgentOCXEvents_OnChatRecvMsgTextEvent) Handles VaxSIPUserAgentOCX.OnChatRecvMsgText
+        ' The text between the first ">" and the next "<" is shown, so "<b>hi</b>" appears as
+        ' "hi". If either bracket is missing, the whole message is shown.
+        Dim nIndex1 As Integer = e.msgText.IndexOf(">")
+        Dim nIndex2 As Integer
+        If (nIndex1 = -1) Then
+            ListChatMsg.Items.Add(e.userName & ": " & e.msgText)
+        Else
+            nIndex1 = nIndex1 + 1
+            nIndex2 = e.msgText.IndexOf("<", nIndex1)
+            If (nIndex2 = -1) Then
+                ListChatMsg.Items.Add(e.userName & ": " & e.msgText)
+            Else
+                ListChatMsg.Items.Add(e.userName & ": " & e.msgText.Substring(nIndex1, nIndex2 - nIndex1))
+            End If
+            ListChatMsg.TopIndex = ListChatMsg.Items.Count - 1
+        End If
+    End Sub
+
+    Private Sub VaxSIPUserAgentOCX_OnChatRecvMsgTypingStart(ByVal sender As Object, ByVal e As AxVAXSIPUSERAGENTOCXLib._DVaxSIPUserAgentOCXEvents_OnChatRecvMsgTypingStartEvent) Handles VaxSIPUserAgentOCX.OnChatRecvMsgTypingStart
+        LabelChatTyping.Text = e.userName & " is typing message"
+    End Sub
+
+    Private Sub VaxSIPUserAgentOCX_OnChatRecvMsgTypingStop(ByVal sender As Object, ByVal e As AxVAXSIPUSERAGENTOCXLib._DVaxSIPUserAgentOCXEvents_OnChatRecvMsgTypingStopEvent) Handles VaxSIPUserAgentOCX.OnChatRecvMsgTypingStop
+        LabelChatTyping.Text = ""
+    End Sub
+
+    Private Sub VaxSIPUserAgentOCX_OnChatSendMsgTextFail(ByVal sender As Object, ByVal e As AxVAXSIPUSERAGENTOCXLib._DVaxSIPUserAgentOCXEvents_OnChatSendMsgTextFailEvent) Handles VaxSIPUserAgentOCX.OnChatSendMsgTextFail
+        AddToStatusLog("Send Message Fail.")
+    End Sub
+
+    Private Sub VaxSIPUserAgentOCX_OnChatSendMsgTextSuccess(ByVal sender As Object, ByVal e As AxVAXSIPUSERAGENTOCXLib._DVaxSIPUserAgentOCXEvents_OnChatSendMsgTextSuccessEvent) Handles VaxSIPUserAgentOCX.OnChatSendMsgTextSuccess
+        AddToStatusLog("Send Message Success.")
+    End Sub
+
+    Private Sub CheckForwardCall_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckForwardCall.CheckedChanged
+        ' Forwarding needs a target number. The box is unchecked again before any SDK call is
+        ' made.
+        If (EditForwardCallPhoneNo.Text = "") Then
+            MsgBox("Please enter a phone number.")
+            CheckForwardCall.Checked = False
+            Exit Sub
+        End If
+
+        If (VaxSIPUserAgentOCX.ForwardCall(CheckForwardCall.Checked, EditForwardCallPhoneNo.Text) = False) Then
+            ErrorMessages()
+            Exit Sub
+        End If
+    End Sub
+
+    Private Sub RadioVCNormal_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        VaxSIPUserAgentOCX.VoiceChanger(-1)
+    End Sub
+
+    Private Sub RadioVCGrandpa_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        VaxSIPUserAgentOCX.VoiceChanger(4)
+    End Sub
+
+    Private Sub RadioVCTeen_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        VaxSIPUserAgentOCX.VoiceChanger(8)
+    End Sub
+
+    Private Sub RadioVCHouseHold_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        VaxSIPUserAgentOCX.VoiceChanger(12)
+    End Sub
+
+    Private Sub RadioVCHelium_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        VaxSIPUserAgentOCX.VoiceChanger(16)
+    End Sub
+
+    Private Sub RadioVCChipmunk_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        VaxSIPUserAgentOCX.VoiceChanger(20)
+    End Sub
+
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        SaveIniData()
+    End Sub
+
+    Public Sub LoadIniData()
+        On Error Resume Next
+
+        Dim lMode As String
+        Dim filePath As String
+        filePath = "c:\powerdialer\bin\zoomacc.ini"
+        Dim modeStart As String
+
+        cusNumber.Text = ReadINI("Data", "customernumber", filePath)
+        EditAccountDisplayName.Text = ReadINI("Data", "Displayname", filePath)
+        ' The INI keys do not line up with the control names: AuthLogin fills the user name,
+        ' SIPProxy fills the domain and OutBoundProxy fills the proxy. Keep each pair together
+        ' when renaming either side.
+        EditAccountUserName.Text = ReadINI("Data", "AuthLogin", filePath)
+        EditAccountAuthLogin.Text = ReadINI("Data", "Login", filePath)
+        EditAccountAuthPassword.Text = ReadINI("Data", "Password", filePath)
+        EditAccountDomain.Text = ReadINI("Data", "SIPProxy", filePath)
+        EditAccountSIPProxy.Text = ReadINI("Data", "OutBoundProxy", filePath)
+        macAddressTxT.Text = ReadINI("Data", "macAddress", filePath)
+
+        byteTxT.Text = ReadINI("Data", "bytesize", filePath)
+        ' An empty size limit defaults to 50 characters of clipboard text.
+        If byteTxT.Text = "" Then
+            byteTxT.Text = "50"
+        End If
+        ' ReadINI returns text, which VB converts to CheckState: "0" is unchecked and "1" is
+        ' checked. SaveIniData writes recordall as "0" or "1" to match. An empty or non-numeric
+        ' value fails the conversion, and On Error Resume Next leaves the box unchanged.
+        RecordAllCalls.CheckState = ReadINI("Data", "recordall", filePath)
+        filePathTxt.Text = ReadINI("Data", "wavpath", filePath)
+        LMUser.Text = ReadINI("Data", "LMUser", filePath)
+        LMPass.Text = ReadINI("Data", "LMPass", filePath)
+        LMWGroup.Text = ReadINI("Data", "LMWGroup", filePath)
+        ' These flags are stored by SaveIniData as CStr of a Boolean ("True" or "False"), which
+        ' converts straight back here.
+        multiCallChk.Checked = ReadINI("Data", "multiline", filePath)
+        Ring2CheckBox.Checked = ReadINI("Data", "Ring2", filePath)
+
+        progCombo.Text = ReadINI("Data", "progdelay", filePath)
+        lMode = ReadINI("Data", "adminaccess", filePath)
+
+        If lMode = "1" Then
+            cusNumber.Enabled = True
+        End If
+
+        CheckBox1.CheckState = ReadINI("Data", "randomport", filePath)
+        portLabel.Text = ReadINI("Data", "portnuumber", filePath)
+
+        If portLabel.Text = "" Then
+            portLabel.Text = "5560"
+        End If
+
+        Dim MCHGDATE As Date = DateTime.Now
+        modeStart = "ss"
+        Dim time As String = MCHGDATE.ToString(modeStart)
+
+        If CheckBox1.CheckState = CheckState.Checked Then
+
+            ' Random port mode builds the port from the current seconds, giving 5700 to 5759. At
+            ' 42 seconds past the minute the port is 5742. Unchecked forces 5560. An indeterminate
+            ' state keeps the value read from the file.
+            portLabel.Text = "57" & time
+
+        End If
+
+        If CheckBox1.CheckState = CheckState.Unchecked Then
+
+            portLabel.Text = "5560"
+
+        End If
+
+        Dim filePathCid As String
+        filePathCid = "c:\powerdialer\bin\zoomaccCID.ini"
+
+        ' The caller-ID file is used only when the main file gives no display name.
+        If EditAccountDisplayName.Text = "" Then
+            EditAccountDisplayName.Text = ReadINI("Data", "Displayname", filePathCid)
+        End If
+
+
+    End Sub
+
+    Private Sub SaveSettings2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveSettings2.Click
+        SaveIniData()
+    End Sub
+
+    Public Sub SaveIniData()
+
+
+        Dim filePaths As String
+        Dim chng As String
+        Dim sono As Integer
+        Dim pos As Integer
+        Dim limitLen As String
+
+
+        filePaths = "C:\powerdialer\bin\zoomacc.ini"
+
+        On Error Resume Next
+
+
+        Dim recAll As String = "0"
+
+        If RecordAllCalls.Checked = True Then
+            recAll = CStr(1)
+        End If
+
+        If RecordAllCalls.Checked = False Then
+            recAll = CStr(0)
+        End If
+
+        WriteINI("Data", "Displayname", EditAccountDisplayName.Text, filePaths)
+        WriteINI("Data", "byteSize", Trim(byteTxT.Text), filePaths)
+        WriteINI("Data", "recordall", recAll, filePaths)
+        WriteINI("Data", "wavpath", filePathTxt.Text, filePaths)
+        WriteINI("Data", "LMUser", LMUser.Text, filePaths)
+        WriteINI("Data", "LMPass", LMPass.Text, filePaths)
+        WriteINI("Data", "LMWGroup", LMWGroup.Text, filePaths)
+        WriteINI("Data", "multiline", CStr(multiCallChk.Checked), filePaths)
+        WriteINI("Data", "InbandDTMF", CStr(CheckForceInbandDTMF.Checked), filePaths)
+        WriteINI("Data", "Ring2", CStr(Ring2CheckBox.Checked), filePaths)
+        WriteINI("Data", "progdelay", progCombo.Text, filePaths)
+
+        WriteINI("Data", "randomport", CStr(CInt(CheckBox1.CheckState)), filePaths)
+        WriteINI("Data", "portnumber", portLabel.Text, filePaths)
+
+        Dim strTu As String
+        Dim count As Integer
+
+
+        limitLen = EditAccountDisplayName.Text
+        sono = Len(limitLen)
+        strTu = ""
+        chng = ""
+
+        For pos = 1 To sono
+            strTu = Mid(limitLen, pos, 1)
+            count = Val(Asc(strTu))
+            If count < 48 Or count > 57 Then
+                strTu = ""
+            End If
+            chng = chng + strTu
+        Next
+        EditAccountDisplayName.Text = chng
+        WriteINI("Data", "Displayname", EditAccountDisplayName.Text, filePaths)
+    End Sub
+
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        If CheckIni("c:\powerdialer\bin\zoomacc.ini") Then
+            LoadIniData()
+        End If
+    End Sub
+
+
+    Private Sub Button1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+        cusNumber.Text = UCase(cusNumber.Text)
+
+        Dim strTue As String
+        Dim countin As Integer
+        Dim accsTxT As Integer
+        Dim limitLen As String
+        Dim sono As Integer
+        Dim chng As String
+
+        limitLen = EditAccountDisplayName.Text
+        sono = Len(limitLen)
+        strTue = ""
+        chng = ""
+
+        For accsTxT = 1 To sono
+            strTue = Mid(limitLen, accsTxT, 1)
+            countin = Val(Asc(strTue))
+            If countin < 48 Or countin > 57 Then
+                strTue = ""
+            End If
+            chng = chng + strTue
+        Next
+        EditAccountDisplayName.Text = chng
+        SaveIniData()
+    End Sub
+
+    Private Sub btnClear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClear.Click
+        My.Computer.Clipboard.Clear()
+    End Sub
+
+    Private Sub btnCopy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCopy.Click
+        On Error Resume Next
+        My.Computer.Clipboard.SetText(EditPhoneNo.Text)
+
+    End Sub
+
+
+    Private Sub clipboard_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles clipboard.Tick
+        ' ClickCheck switches clipboard polling on and off. When it is clear, the clipboard is
+        ' never read.
+        If ClickCheck.Checked = False Then
+            Exit Sub
+        End If
+
+        btnRead.PerformClick()
+
+    End Sub
+
+    Private Sub btnRead_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRead.Click
+
+        If My.Computer.Clipboard.GetText = "" Then
+            Exit Sub
+        End If
+
+        On Error Resume Next
+
+        Dim Req_clipboard As String
+        Dim txtNotepad As Integer
+
+        Dim strT As String
+        Dim strTx As String
+        Dim count As Integer
+        Dim c As Integer
+        Dim chgr As String
+
+
+        Req_clipboard = My.Computer.Clipboard.GetText
+
+
+
+        If byteTxT.Text = "" Then
+            byteTxT.Text = "50"
+        End If
+
+        ' The size limit is checked against the raw clipboard text, before non-digits are
+        ' stripped. A 60-character paste is ignored under the default limit of 50. If byteTxT
+        ' holds no number, Val gives 0 and every non-empty clipboard is skipped.
+        If Len(Req_clipboard) > Val(byteTxT.Text) Then
+            Exit Sub
+        End If
+
+        strT = Req_clipboard
+        c = Len(strT)
+
+        strTx = ""
+        chgr = ""
+
+        For count = 1 To c
+
+            strTx = Mid(strT, count, 1)
+            txtNotepad = Val(Asc(strTx))
+            ' Only ASCII codes 48 to 57 (the characters 0 to 9) are kept, so spaces, dashes,
+            ' brackets and plus signs disappear.
+            If txtNotepad < 48 Or txtNotepad > 57 Then
+                strTx = ""
+
+            End If
+            chgr = chgr & strTx
+        Next
+
+        Dim newStr As String
+
+        newStr = chgr
+        ' One leading 1 is dropped and at most the next 10 digits are kept. For example "+1 (555)
+        ' 123-4567" gives digits 15551234567, which becomes 5551234567.
+        If Mid(newStr, 1, 1) = "1" Then
+            chgr = Mid(newStr, 2, 10)
+        End If
+
+        EditPhoneNo.Text = chgr
+        PhoneNumTxT.Text = chgr
+
+        ' Any result that is not exactly 10 digits clears EditPhoneNo, so nothing is dialed.
+        ' PhoneNumTxT still shows the stripped digits.
+        If Len(EditPhoneNo.Text) < 10 Then
+            EditPhoneNo.Text = ""
+        End If
+        If Len(EditPhoneNo.Text) > 10 Then
+            EditPhoneNo.Text = ""
+        End If
+        If progCheck.Checked = False Then
+            If Len(EditPhoneNo.Text) = 10 Then
+                BtnDial.PerformClick()
+            End If
+
+            If Len(EditPhoneNo.Text) = 10 Then
+                ' Clearing the clipboard after a dial stops the next timer tick from reading the
+                ' same number and dialing it again. It runs only when the number was exactly 10
+                ' digits.
+                My.Computer.Clipboard.Clear()
+            End If
+
+            Exit Sub
+
+        End If
+
+        ' In progressive mode the number is left in the box and LMtimer takes over instead of
+        ' dialing now. The clipboard is not cleared in this mode.
+        If progCheck.Checked = True Then
+            LMtimer.Enabled = True
+
+
+        End If
+
+    End Sub
+
+
+End Class

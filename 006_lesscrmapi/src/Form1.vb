@@ -1,0 +1,219 @@
+Imports System.IO
+Imports System.Net
+Imports System.Text
+
+Public Class Form1
+ ''' <summary>
+ ''' Sends POST as a form-encoded ASCII body without following redirects and returns the response
+ ''' body as text. It shows the body in a message box first.
+ ''' </summary>
+ Public Function postData(ByRef URL As String, ByRef POST As String) As Object
+        Dim Logon As HttpWebRequest = WebRequest.Create(URL)
+        Logon.ContentType = "application/x-www-form-urlencoded"
+        MsgBox(POST)
+        Logon.ContentLength = POST.Length()
+        Logon.Method = "POST"
+        Logon.AllowAutoRedirect = False
+        Dim sendStream As Stream
+        sendStream = Logon.GetRequestStream()
+        Dim byteArray As [Byte]() = Encoding.ASCII.GetBytes(POST)
+        sendStream.Write(byteArray, 0, byteArray.Length)
+        sendStream.Close()
+        Dim webresponse As HttpWebResponse = Logon.GetResponse()
+        Dim sr As StreamReader = New StreamReader(webresponse.GetResponseStream())
+        Dim CodeSource As String = sr.ReadToEnd()
+        Return CodeSource
+    End Function
+    Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        ' A missing file or key raises an error that is skipped. That box keeps its designed text
+        ' and loading goes on with the next one.
+        On Error Resume Next
+        Dim sfile As String
+        Dim nfile As String
+        ' Button2 and CheckBox1 write to this same path, so all three must match.
+        sfile = "c:\powerdialer\bin\lessapi.ini"
+        TextBox2.Text = ReadINI("System", "token", sfile)
+        TextBox3.Text = ReadINI("System", "user", sfile)
+        ' CheckBox1_Click stores this as 0 or 1. A missing or non-numeric value makes CInt fail,
+        ' and the box stays unchecked.
+        CheckBox1.CheckState = CInt(ReadINI("System", "autoclose", sfile))
+        'API Data layout
+        Me.Height = 465
+        nfile = "c:\powerdialer\bin\apilead.txt"
+        acc.Text = ReadINI("Data", "ACCOUNT", nfile)
+        com.Text = ReadINI("Data", "COMPANY", nfile)
+        fn.Text = ReadINI("Data", "FIRSTNAME", nfile)
+        ln.Text = ReadINI("Data", "LASTNAME", nfile)
+        con.Text = ReadINI("Data", "CONTACT", nfile)
+        ad1.Text = ReadINI("Data", "ADDRESS1", nfile)
+        city.Text = ReadINI("Data", "CITY", nfile)
+        st.Text = ReadINI("Data", "STATE", nfile)
+        zip.Text = ReadINI("Data", "ZIP", nfile)
+        last.Text = ReadINI("Data", "LASTRESULT", nfile)
+        p1.Text = ReadINI("Data", "PHONE1", nfile)
+        p2.Text = ReadINI("Data", "PHONE2", nfile)
+        p3.Text = ReadINI("Data", "PHONE3", nfile)
+        web.Text = ReadINI("Data", "WEBSITE", nfile)
+        email.Text = ReadINI("Data", "EMAIL", nfile)
+        title.Text = ReadINI("Data", "TITLE", nfile)
+        fax.Text = ReadINI("Data", "FAX", nfile)
+        note.Text = ReadINI("Data", "NOTE", nfile)
+        u1.Text = ReadINI("Data", "USERFIELD1", nfile)
+        u2.Text = ReadINI("Data", "USERFIELD2", nfile)
+        u3.Text = ReadINI("Data", "USERFIELD3", nfile)
+        u4.Text = ReadINI("Data", "USERFIELD4", nfile)
+        u5.Text = ReadINI("Data", "USERFIELD5", nfile)
+        u6.Text = ReadINI("Data", "USERFIELD6", nfile)
+        u7.Text = ReadINI("Data", "USERFIELD7", nfile)
+        u8.Text = ReadINI("Data", "USERFIELD8", nfile)
+        u9.Text = ReadINI("Data", "USERFIELD9", nfile)
+        u10.Text = ReadINI("Data", "USERFIELD10", nfile)
+        l1.Text = ReadINI("Data", "USER1", nfile)
+        l2.Text = ReadINI("Data", "USER2", nfile)
+        l3.Text = ReadINI("Data", "USER3", nfile)
+        l4.Text = ReadINI("Data", "USER4", nfile)
+        l5.Text = ReadINI("Data", "USER5", nfile)
+        l6.Text = ReadINI("Data", "USER6", nfile)
+        l7.Text = ReadINI("Data", "USER7", nfile)
+        l8.Text = ReadINI("Data", "USER8", nfile)
+        l9.Text = ReadINI("Data", "USER9", nfile)
+        l10.Text = ReadINI("Data", "USER10", nfile)
+    End Sub
+
+    Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click
+        Dim xnow As String
+        xnow = Format(Now, "MM-dd-yyyy")
+        Dim address As String
+        Dim vnotes As String
+        Dim bday As String
+        Dim comall As String
+        Dim custstart As String
+        Dim custend As String
+        Dim custopen As String
+        Dim allemail As String
+        Dim custclose As String
+        Dim faxlabel As String
+        Dim contactlabel As String
+        Dim fullname As String
+        Dim listopen As String
+        Dim lastlabel As String
+        Dim phones As String
+        Dim Qt As String = """"
+        custopen = """:{"""
+        Dim sep As String = ""","""
+        Dim colon As String = """:"""
+        listopen = """:[{"""
+        lastlabel = "Last Result"
+        faxlabel = "Fax"
+        contactlabel = "Contact"
+        Dim titlex As String
+        Dim web2 As String
+        Dim street As String = "0"
+        ' Field text is placed between quotes unchanged, so it must not hold double quotes or
+        ' backslashes.
+        fullname = "{" & Qt & "FullName" & colon & fn.Text & " " & ln.Text & sep
+        comall = "CompanyName" & colon & com.Text & sep
+        allemail = "Email" & listopen & "Text" & colon & email.Text & sep & "Type" & colon & "Work" & Qt & "}]," & Qt
+        ' All three phone entries are sent even when a box is empty.
+        phones = "Phone" & listopen & "Text" & colon & p1.Text & sep & "Type" & colon & "Work" & Qt & "},{" & Qt _
+        & "Text" & colon & p2.Text & sep & "Type" & colon & "Work" & Qt & "},{" & Qt _
+        & "Text" & colon & p3.Text & sep & "Type" & colon & "Work" & Qt & "}]," & Qt
+        address = "Address" & listopen & ",Street" & colon & street & sep & "Street" & colon & ad1.Text & sep _
+        & "City" & colon & city.Text & sep & "State" & colon & st.Text & sep & "Zip" & colon & zip.Text & sep _
+        & "Country" & colon & "USA" & sep & "Type" & colon & "Work" & Qt & "}]," & Qt
+        web2 = "Website" & listopen & "Text" & colon & web.Text & Qt & "}]," & Qt
+        titlex = "Title" & colon & title.Text & sep
+        ' Birthday is always today's date, written month-day-year with a four-digit year.
+        bday = "Birthday" & colon & xnow & sep
+        ' RTrim drops trailing spaces only.
+        vnotes = "BackgroundInfo" & colon & RTrim(note.Text) & sep
+        ' Labels l1 to l10 become the custom field keys and u1 to u10 their values. custstart ends
+        ' without sep because custend begins with one.
+        custstart = "CustomFields" & custopen & l1.Text & colon & u1.Text & sep & l2.Text & colon & u2.Text & sep _
+        & l3.Text & colon & u3.Text & sep & l4.Text & colon & u4.Text & sep & l5.Text & colon & u5.Text & sep _
+        & l6.Text & colon & u6.Text
+        custend = sep & l7.Text & colon & u7.Text & sep & l8.Text & colon & u8.Text & sep & l9.Text & colon & u9.Text & sep _
+        & l10.Text & colon & u10.Text & sep & lastlabel & colon & last.Text & sep & faxlabel & colon & fax.Text & sep _
+        & contactlabel & colon & con.Text
+        custclose = Qt & "}}"
+        ' Each fragment ends with an opening quote so the next fragment's key starts inside it.
+        ' With fn "Ann" and ln "Lee" the text begins {"FullName":"Ann Lee","CompanyName":"...
+        TextBox1.Text = fullname & comall & allemail & phones & address & titlex & web2 & bday & vnotes & custstart & custend & custclose
+    End Sub
+
+    Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
+        Dim sfile As String
+        sfile = "c:\powerdialer\bin\lessapi.ini"
+        WriteINI("System", "token", Trim(TextBox2.Text), sfile)
+        WriteINI("System", "user", Trim(TextBox3.Text), sfile)
+        MsgBox("Api Settings Have Been Saved.")
+        Me.Height = 465
+
+    End Sub
+
+    Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
+        Me.Dispose()
+    End Sub
+    'annoying currently only loads what is needed for my phone calls.
+    Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
+        On Error GoTo errout
+        ' Nothing enables the button again, so each run of the program posts at most once.
+        Button4.Enabled = False
+        Dim ApiDataJson As String
+        Dim URLString As String
+        ApiDataJson = TextBox1.Text
+        ' The JSON goes in the Parameters query value, percent-encoded by EscapeDataString, and is
+        ' also sent as the body.
+        URLString = "https://api.lessannoyingcrm.com?UserCode=" & TextBox3.Text & "&APIToken=" & TextBox2.Text & "&Function=CreateContact&Parameters=" & Uri.EscapeDataString(TextBox1.Text)
+        Dim Logon As HttpWebRequest = WebRequest.Create(URLString)
+        Logon.ContentType = "application/json; charset=utf-8"
+        Logon.ContentLength = ApiDataJson.Length()
+        Logon.Method = "POST"
+        Logon.AllowAutoRedirect = False
+        Dim sendStream As Stream
+        sendStream = Logon.GetRequestStream()
+        Dim byteArray As [Byte]() = Encoding.UTF8.GetBytes(ApiDataJson)
+        sendStream.Write(byteArray, 0, byteArray.Length)
+        sendStream.Close()
+        Dim webresponse As HttpWebResponse = Logon.GetResponse()
+        ' Encoding.Default is the system ANSI code page.
+        Dim sr As StreamReader = New StreamReader(webresponse.GetResponseStream(), Encoding.Default)
+        status.Text = sr.ReadToEnd()
+        TextBox1.Text = "Record added."
+        status.Text = "Post Accepted"
+        ' This is reached only after a response without error, so auto close never fires on
+        ' failure.
+        If CheckBox1.CheckState = CheckState.Checked Then Me.Dispose()
+        Exit Sub
+errout:
+        MsgBox("You have a problem posting to the server. Check password and the token.")
+    End Sub
+
+    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
+        ' 570 shows the user code and token boxes placed below y 440. Form1_Load and Button2 set
+        ' 465 to hide them again.
+        Me.Height = 570
+    End Sub
+
+    Private Sub CheckBox1_Click(sender As Object, e As EventArgs) Handles CheckBox1.Click
+        Dim sfile As String
+        sfile = "c:\powerdialer\bin\lessapi.ini"
+        WriteINI("System", "autoclose", CInt(CheckBox1.CheckState), sfile)
+    End Sub
+
+    Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
+        ' run update for phone list
+        Timer1.Enabled = False
+        ' The designer starts Timer1 at 1000 ms and the tick turns it off, so the record is built
+        ' once, about a second after load.
+        Button5.PerformClick()
+    End Sub
+
+    Private Sub note_TextChanged(sender As Object, e As EventArgs) Handles note.TextChanged
+
+    End Sub
+
+    Private Sub CheckBox1_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox1.CheckedChanged
+
+    End Sub
+End Class
