@@ -1,7 +1,6 @@
 Partial Public Class MainForm
     Inherits System.Windows.Forms.Form
 
-    Private Declare Function PlaySound Lib "winmm.dll" Alias "PlaySoundA" (ByVal lpszName As String, ByVal hModule As Int32, ByVal dwFlags As Int32) As Boolean
 
     Public WithEvents portLabel As System.Windows.Forms.Label
     Public WithEvents CheckBox1 As System.Windows.Forms.CheckBox
@@ -445,7 +444,7 @@ Partial Public Class MainForm
         End If
 
         CheckBox1.CheckState = ReadINI("Data", "randomport", filePath)
-        portLabel.Text = ReadINI("Data", "portnuumber", filePath)
+        portLabel.Text = ReadINI("Data", "portnumber", filePath)
 
         If portLabel.Text = "" Then
             portLabel.Text = "5560"
@@ -495,7 +494,7 @@ Partial Public Class MainForm
         Dim limitLen As String
 
 
-        filePaths = "C:\powerdialer\bin\zoomacc.ini"
+        filePaths = "c:\powerdialer\bin\zoomacc.ini"
 
         On Error Resume Next
 

@@ -167,6 +167,54 @@ Partial Public Class MainForm
         End If
     End Sub
 
+    ''' <summary>
+    ''' Starts the SIP agent on this machine's address and the port in portLabel, with the account
+    ''' fields as LoadIniData fills them. A refusal is shown and gives False.
+    ''' </summary>
+    Private Function InitVaxVoIPObject(ByVal strMyIP As String) As Boolean
+        InitVaxVoIPObject = VaxSIPUserAgentOCX.Initialize(strMyIP, Val(portLabel.Text), EditAccountDisplayName.Text, EditAccountUserName.Text, EditAccountAuthLogin.Text, EditAccountAuthPassword.Text, EditAccountDomain.Text, EditAccountSIPProxy.Text)
+        If Not InitVaxVoIPObject Then
+            ErrorMessages()
+        End If
+    End Function
+
+    ''' <summary>
+    ''' Opens lines 0 to nTotalLine - 1. If one is refused, the agent is shut down again so that the
+    ''' next Online click starts afresh.
+    ''' </summary>
+    Private Function OpenLines(ByVal strMyIP As String, ByVal nTotalLine As Integer) As Boolean
+        Dim nLineNo As Integer
+        For nLineNo = 0 To nTotalLine - 1
+            If Not VaxSIPUserAgentOCX.OpenLine(nLineNo, strMyIP) Then
+                ErrorMessages()
+                VaxSIPUserAgentOCX.UnInitialize()
+                Return False
+            End If
+        Next
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' Puts the agent's reason for the last refusal in the status log. No message box, because a
+    ''' refusal can come while the form goes online or during a call.
+    ''' </summary>
+    Private Sub ErrorMessages()
+        AddToStatusLog("Error: " + VaxSIPUserAgentOCX.GetLastErrorText())
+    End Sub
+
+    ''' <summary>
+    ''' OnIncomingCall fills ListIncomingCallIds and ListIncomingCall side by side, so the call is
+    ''' removed from both at the index of its id. An id that is not listed changes nothing.
+    ''' </summary>
+    Private Sub RemoveCallIdFromList(ByVal strCallId As String)
+        Dim nIndex As Integer = ListIncomingCallIds.Items.IndexOf(strCallId)
+        If nIndex = -1 Then
+            Exit Sub
+        End If
+        ListIncomingCallIds.Items.RemoveAt(nIndex)
+        ListIncomingCall.Items.RemoveAt(nIndex)
+    End Sub
+
     Private Sub Button2_Click_1(ByVal sender As Object, ByVal e As EventArgs) Handles Button2.Click
         LoadIniData()
     End Sub
@@ -557,7 +605,7 @@ Partial Public Class MainForm
 
         ' The caller ID file is written before the call selection is checked, so it is updated
         ' even when no call gets accepted.
-        Dim ini As String = "C:\powerdialer\bin\callerId.ini"
+        Dim ini As String = "c:\powerdialer\bin\callerid.ini"
         WriteINI("System", "CallerId", EditPhoneNo.Text, ini)
         WriteINI("System", "callername", CIDNameLab.Text, ini)
 
@@ -752,7 +800,7 @@ Partial Public Class MainForm
 
         On Error Resume Next
 
-        Dim ini As String = "C:\powerdialer\bin\callerId.ini"
+        Dim ini As String = "c:\powerdialer\bin\callerid.ini"
         WriteINI("System", "CallerId", EditPhoneNo.Text, ini)
         WriteINI("System", "callername", CIDNameLab.Text, ini)
 
@@ -868,7 +916,7 @@ Partial Public Class MainForm
 
         TransferPanel.Left = 10
         Dim sPath As String
-        sPath = "C:\powerdialer\bin\transfernum.ini"
+        sPath = "c:\powerdialer\bin\transfernum.ini"
 
         EditTransferPhoneNo.Text = ReadINI("System", "Transfernum", sPath)
 

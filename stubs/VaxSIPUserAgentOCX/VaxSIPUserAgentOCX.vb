@@ -1,0 +1,558 @@
+' Stand-in for the ActiveX SIP user-agent control (AxVAXSIPUSERAGENTOCXLib.AxVaxSIPUserAgentOCX)
+' that 001's MainForm places: a whole telephony engine with sound devices behind it, which this
+' host (no COM, no sound) lacks. It is a plain hidden control with the members that MainForm
+' calls and the events that MainForm handles, nothing more. It keeps each line's state (open,
+' busy, on hold, recording, playing) from what was done, and raises the events that each step
+' leads to after the calling handler has returned, as the control raises them from its own
+' thread. Nothing goes on the network and nothing rings from outside: the far end (an incoming
+' call, a failure response, a chat message) is played by raising its event through the event's
+' backing field (OnIncomingCallEvent and the like). No licence key is accepted.
+Imports System.ComponentModel
+Imports System.Net.NetworkInformation
+Imports System.Net.Sockets
+
+Namespace AxVAXSIPUSERAGENTOCXLib
+
+    Public Class AxVaxSIPUserAgentOCX
+        Inherits Control
+        Implements ISupportInitialize
+
+        Private Class LineState
+            Public Busy, Hold, Recording, Playing As Boolean
+        End Class
+
+        Private initialized, registered As Boolean
+        Private lines As New Dictionary(Of Integer, LineState)
+        Private lastError As String = ""
+        Private spkVolume As Integer = 125
+        Private micVolume As Integer = 125
+
+        Public Event OnConnecting(ByVal sender As Object, ByVal e As _DVaxSIPUserAgentOCXEvents_OnConnectingEvent)
+        Public Event OnSuccessToConnect(ByVal sender As Object, ByVal e As _DVaxSIPUserAgentOCXEvents_OnSuccessToConnectEvent)
+        Public Event OnFailToConnect(ByVal sender As Object, ByVal e As _DVaxSIPUserAgentOCXEvents_OnFailToConnectEvent)
+        Public Event OnDisconnectCall(ByVal sender As Object, ByVal e As _DVaxSIPUserAgentOCXEvents_OnDisconnectCallEvent)
+        Public Event OnCallTransferAccepted(ByVal sender As Object, ByVal e As _DVaxSIPUserAgentOCXEvents_OnCallTransferAcceptedEvent)
+        Public Event OnFailToTransfer(ByVal sender As Object, ByVal e As _DVaxSIPUserAgentOCXEvents_OnFailToTransferEvent)
+        Public Event OnIncomingCall(ByVal sender As Object, ByVal e As _DVaxSIPUserAgentOCXEvents_OnIncomingCallEvent)
+        Public Event OnIncomingCallRingingStart(ByVal sender As Object, ByVal e As _DVaxSIPUserAgentOCXEvents_OnIncomingCallRingingStartEvent)
+        Public Event OnIncomingCallRingingStop(ByVal sender As Object, ByVal e As _DVaxSIPUserAgentOCXEvents_OnIncomingCallRingingStopEvent)
+        Public Event OnPlayWaveDone(ByVal sender As Object, ByVal e As _DVaxSIPUserAgentOCXEvents_OnPlayWaveDoneEvent)
+        Public Event OnProvisionalResponse(ByVal sender As Object, ByVal e As _DVaxSIPUserAgentOCXEvents_OnProvisionalResponseEvent)
+        Public Event OnRedirectionResponse(ByVal sender As Object, ByVal e As _DVaxSIPUserAgentOCXEvents_OnRedirectionResponseEvent)
+        Public Event OnRequestFailureResponse(ByVal sender As Object, ByVal e As _DVaxSIPUserAgentOCXEvents_OnRequestFailureResponseEvent)
+        Public Event OnServerFailureResponse(ByVal sender As Object, ByVal e As _DVaxSIPUserAgentOCXEvents_OnServerFailureResponseEvent)
+        Public Event OnGeneralFailureResponse(ByVal sender As Object, ByVal e As _DVaxSIPUserAgentOCXEvents_OnGeneralFailureResponseEvent)
+        Public Event OnTryingToRegister As EventHandler
+        Public Event OnSuccessToRegister As EventHandler
+        Public Event OnFailToRegisterEx(ByVal sender As Object, ByVal e As _DVaxSIPUserAgentOCXEvents_OnFailToRegisterExEvent)
+        Public Event OnTryingToReRegister As EventHandler
+        Public Event OnSuccessToReRegister As EventHandler
+        Public Event OnFailToReRegisterEx(ByVal sender As Object, ByVal e As _DVaxSIPUserAgentOCXEvents_OnFailToReRegisterExEvent)
+        Public Event OnSuccessToUnRegister As EventHandler
+        Public Event OnDTMFDigit(ByVal sender As Object, ByVal e As _DVaxSIPUserAgentOCXEvents_OnDTMFDigitEvent)
+        Public Event OnChatContactStatus(ByVal sender As Object, ByVal e As _DVaxSIPUserAgentOCXEvents_OnChatContactStatusEvent)
+        Public Event OnChatRecvMsgText(ByVal sender As Object, ByVal e As _DVaxSIPUserAgentOCXEvents_OnChatRecvMsgTextEvent)
+        Public Event OnChatRecvMsgTypingStart(ByVal sender As Object, ByVal e As _DVaxSIPUserAgentOCXEvents_OnChatRecvMsgTypingStartEvent)
+        Public Event OnChatRecvMsgTypingStop(ByVal sender As Object, ByVal e As _DVaxSIPUserAgentOCXEvents_OnChatRecvMsgTypingStopEvent)
+        Public Event OnChatSendMsgTextFail(ByVal sender As Object, ByVal e As _DVaxSIPUserAgentOCXEvents_OnChatSendMsgTextFailEvent)
+        Public Event OnChatSendMsgTextSuccess(ByVal sender As Object, ByVal e As _DVaxSIPUserAgentOCXEvents_OnChatSendMsgTextSuccessEvent)
+
+        ''' <summary>The designer's saved ActiveX state; kept and not read.</summary>
+        Public Property OcxState As AxHost.State
+
+        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
+        End Sub
+
+        Public Sub EndInit() Implements ISupportInitialize.EndInit
+        End Sub
+
+        ''' <summary>Runs the step once the calling handler has returned.</summary>
+        Private Sub Later(ByVal rise As MethodInvoker)
+            If Not IsHandleCreated Then CreateHandle()
+            BeginInvoke(rise)
+        End Sub
+
+        Private Function Fail(ByVal text As String) As Boolean
+            lastError = text
+            Return False
+        End Function
+
+        Private Function Line(ByVal lineNo As Integer) As LineState
+            Dim state As LineState = Nothing
+            If Not lines.TryGetValue(lineNo, state) Then lastError = "Line " & lineNo & " is not open."
+            Return state
+        End Function
+
+        ''' <summary>The text of the last failure, for the form's error message.</summary>
+        Public Function GetLastErrorText() As String
+            Return lastError
+        End Function
+
+        ''' <summary>Accepts no key: nothing is unlocked.</summary>
+        Public Function SetLicenceKey(ByVal key As String) As Boolean
+            Return Fail("Licence key not accepted.")
+        End Function
+
+        ''' <summary>This machine's own IPv4 address (the first one that is up and not loopback).</summary>
+        Public Function GetMyIP() As String
+            For Each nic As NetworkInterface In NetworkInterface.GetAllNetworkInterfaces()
+                If nic.OperationalStatus <> OperationalStatus.Up OrElse nic.NetworkInterfaceType = NetworkInterfaceType.Loopback Then Continue For
+                For Each address As UnicastIPAddressInformation In nic.GetIPProperties().UnicastAddresses
+                    If address.Address.AddressFamily = AddressFamily.InterNetwork Then Return address.Address.ToString()
+                Next
+            Next
+            Return "127.0.0.1"
+        End Function
+
+        Public Function Initialize(ByVal myIP As String, ByVal listenPort As Integer, ByVal displayName As String, ByVal userName As String, ByVal authLogin As String, ByVal authPassword As String, ByVal domain As String, ByVal proxy As String) As Boolean
+            If initialized Then Return Fail("Already initialized.")
+            If myIP = "" Then Return Fail("No IP address to listen on.")
+            If listenPort <= 0 Or listenPort > 65535 Then Return Fail("Port " & listenPort & " is out of range.")
+            If userName = "" Or domain = "" Then Return Fail("User name and domain are needed.")
+            initialized = True
+            Return True
+        End Function
+
+        Public Sub UnInitialize()
+            For Each lineNo As Integer In lines.Keys
+                If lines(lineNo).Busy Then
+                    Dim ended As Integer = lineNo
+                    Later(Sub() RaiseEvent OnDisconnectCall(Me, New _DVaxSIPUserAgentOCXEvents_OnDisconnectCallEvent(ended)))
+                End If
+            Next
+            If registered Then Later(Sub() RaiseEvent OnSuccessToUnRegister(Me, EventArgs.Empty))
+            lines.Clear()
+            initialized = False
+            registered = False
+        End Sub
+
+        Public Function OpenLine(ByVal lineNo As Integer, ByVal myIP As String) As Boolean
+            If Not initialized Then Return Fail("Not initialized.")
+            If lineNo < 0 Then Return Fail("Line " & lineNo & " does not exist.")
+            If lines.ContainsKey(lineNo) Then Return Fail("Line " & lineNo & " is already open.")
+            lines(lineNo) = New LineState()
+            Return True
+        End Function
+
+        Public Function RegisterToProxy(ByVal expire As Integer) As Boolean
+            If Not initialized Then Return Fail("Not initialized.")
+            registered = True
+            Later(Sub() RaiseEvent OnTryingToRegister(Me, EventArgs.Empty))
+            Later(Sub() RaiseEvent OnSuccessToRegister(Me, EventArgs.Empty))
+            Return True
+        End Function
+
+        Public Function IsLineOpen(ByVal lineNo As Integer) As Boolean
+            Return lines.ContainsKey(lineNo)
+        End Function
+
+        Public Function IsLineBusy(ByVal lineNo As Integer) As Boolean
+            Return lines.ContainsKey(lineNo) AndAlso lines(lineNo).Busy
+        End Function
+
+        Public Function IsLineHold(ByVal lineNo As Integer) As Boolean
+            Return IsLineBusy(lineNo) AndAlso lines(lineNo).Hold
+        End Function
+
+        Public Function IsRecording(ByVal lineNo As Integer) As Boolean
+            Return IsLineBusy(lineNo) AndAlso lines(lineNo).Recording
+        End Function
+
+        Public Function IsWaveFilePlaying(ByVal lineNo As Integer) As Boolean
+            Return IsLineBusy(lineNo) AndAlso lines(lineNo).Playing
+        End Function
+
+        ''' <summary>A free line starts a call; the far end answers at once.</summary>
+        Public Function DialCall(ByVal lineNo As Integer, ByVal number As String, ByVal inDevice As Integer, ByVal outDevice As Integer) As Boolean
+            Dim state As LineState = Line(lineNo)
+            If state Is Nothing Then Return False
+            If state.Busy Then Return Fail("Line " & lineNo & " is busy.")
+            If number = "" Then Return Fail("No number to dial.")
+            state.Busy = True
+            Later(Sub() RaiseEvent OnConnecting(Me, New _DVaxSIPUserAgentOCXEvents_OnConnectingEvent(lineNo)))
+            Later(Sub() If state.Busy AndAlso IsLineOpen(lineNo) Then RaiseEvent OnSuccessToConnect(Me, New _DVaxSIPUserAgentOCXEvents_OnSuccessToConnectEvent(lineNo)))
+            Return True
+        End Function
+
+        Public Function AcceptCall(ByVal lineNo As Integer, ByVal callId As String, ByVal inDevice As Integer, ByVal outDevice As Integer) As Boolean
+            Dim state As LineState = Line(lineNo)
+            If state Is Nothing Then Return False
+            If state.Busy Then Return Fail("Line " & lineNo & " is busy.")
+            If callId = "" Then Return Fail("No call to accept.")
+            state.Busy = True
+            Later(Sub() If state.Busy AndAlso IsLineOpen(lineNo) Then RaiseEvent OnSuccessToConnect(Me, New _DVaxSIPUserAgentOCXEvents_OnSuccessToConnectEvent(lineNo)))
+            Return True
+        End Function
+
+        Public Function RejectCall(ByVal callId As String) As Boolean
+            If Not initialized Then Return Fail("Not initialized.")
+            If callId = "" Then Return Fail("No call to reject.")
+            Return True
+        End Function
+
+        ''' <summary>Ends the call on the line: the line is free again, and OnDisconnectCall follows.</summary>
+        Private Function EndCall(ByVal lineNo As Integer) As Boolean
+            Dim state As LineState = Line(lineNo)
+            If state Is Nothing Then Return False
+            If Not state.Busy Then Return Fail("No call on line " & lineNo & ".")
+            state.Busy = False : state.Hold = False : state.Recording = False : state.Playing = False
+            Later(Sub() RaiseEvent OnDisconnectCall(Me, New _DVaxSIPUserAgentOCXEvents_OnDisconnectCallEvent(lineNo)))
+            Return True
+        End Function
+
+        Public Function Disconnect(ByVal lineNo As Integer) As Boolean
+            Return EndCall(lineNo)
+        End Function
+
+        ''' <summary>The far end takes the transfer, then leaves this line.</summary>
+        Public Function TransferCallEx(ByVal lineNo As Integer, ByVal number As String) As Boolean
+            If number = "" Then Return Fail("No number to transfer to.")
+            If Not IsLineBusy(lineNo) Then Return Fail("No call on line " & lineNo & ".")
+            Later(Sub() RaiseEvent OnCallTransferAccepted(Me, New _DVaxSIPUserAgentOCXEvents_OnCallTransferAcceptedEvent(lineNo)))
+            Return EndCall(lineNo)
+        End Function
+
+        ''' <summary>Joins the two calls to each other; both leave this phone.</summary>
+        Public Function JoinTwoLine(ByVal lineA As Integer, ByVal lineB As Integer) As Boolean
+            If lineA = lineB Or Not IsLineBusy(lineA) Or Not IsLineBusy(lineB) Then Return Fail("Two busy lines are needed.")
+            Return EndCall(lineA) And EndCall(lineB)
+        End Function
+
+        Public Function HoldLine(ByVal lineNo As Integer) As Boolean
+            If Not IsLineBusy(lineNo) Then Return Fail("No call on line " & lineNo & ".")
+            If lines(lineNo).Hold Then Return Fail("Line " & lineNo & " is already on hold.")
+            lines(lineNo).Hold = True
+            Return True
+        End Function
+
+        Public Function UnHoldLine(ByVal lineNo As Integer) As Boolean
+            If Not IsLineHold(lineNo) Then Return Fail("Line " & lineNo & " is not on hold.")
+            lines(lineNo).Hold = False
+            Return True
+        End Function
+
+        Public Function StartRecording(ByVal lineNo As Integer, ByVal mode As Integer, ByVal toBuffer As Boolean) As Boolean
+            If Not IsLineBusy(lineNo) Then Return Fail("No call on line " & lineNo & " to record.")
+            lines(lineNo).Recording = True
+            Return True
+        End Function
+
+        Public Function StopRecording(ByVal lineNo As Integer) As Boolean
+            If Not IsRecording(lineNo) Then Return Fail("Line " & lineNo & " is not recording.")
+            lines(lineNo).Recording = False
+            Return True
+        End Function
+
+        ''' <summary>Position of the wave file playing on the line; 0 when none plays.</summary>
+        Public Function PlayWavePosition(ByVal lineNo As Integer) As Integer
+            Return 0
+        End Function
+
+        Public Function MuteLineSPK(ByVal lineNo As Integer, ByVal mute As Boolean) As Boolean
+            Return Line(lineNo) IsNot Nothing
+        End Function
+
+        Public Function MuteLineMIC(ByVal lineNo As Integer, ByVal mute As Boolean) As Boolean
+            Return Line(lineNo) IsNot Nothing
+        End Function
+
+        Public Function ConfAllowLine(ByVal lineNo As Integer, ByVal listen As Boolean, ByVal speak As Boolean) As Boolean
+            Return Line(lineNo) IsNot Nothing
+        End Function
+
+        Public Function EnableForceInbandDTMF(ByVal lineNo As Integer) As Boolean
+            Return Line(lineNo) IsNot Nothing
+        End Function
+
+        Public Function DisableForceInbandDTMF(ByVal lineNo As Integer) As Boolean
+            Return Line(lineNo) IsNot Nothing
+        End Function
+
+        Public Function ForwardCall(ByVal enable As Boolean, ByVal number As String) As Boolean
+            If Not initialized Then Return Fail("Not initialized.")
+            Return True
+        End Function
+
+        Public Function EnableKeepAlive(ByVal seconds As Integer) As Boolean
+            Return initialized
+        End Function
+
+        Public Function SetUserAgentSIP(ByVal name As String) As Boolean
+            Return initialized
+        End Function
+
+        Public Function EnableEchoNoiseCancellation() As Boolean
+            Return True
+        End Function
+
+        Public Function DisableEchoNoiseCancellation() As Boolean
+            Return True
+        End Function
+
+        Public Function DeselectAllVoiceCodec() As Boolean
+            Return True
+        End Function
+
+        Public Function SelectVoiceCodec(ByVal codec As Integer) As Boolean
+            Return True
+        End Function
+
+        Public Function VoiceChanger(ByVal pitch As Integer) As Boolean
+            Return True
+        End Function
+
+        ''' <summary>No sound devices here: only the default device, which the form lists itself.</summary>
+        Public Function GetAudioInDevTotal() As Integer
+            Return 0
+        End Function
+
+        Public Function GetAudioOutDevTotal() As Integer
+            Return 0
+        End Function
+
+        Public Function GetAudioInDevName(ByVal index As Integer) As String
+            Return ""
+        End Function
+
+        Public Function GetAudioOutDevName(ByVal index As Integer) As String
+            Return ""
+        End Function
+
+        Public Function GetSpkVolume() As Integer
+            Return spkVolume
+        End Function
+
+        Public Function GetMicVolume() As Integer
+            Return micVolume
+        End Function
+
+        Public Function SetSpkVolume(ByVal volume As Integer) As Boolean
+            spkVolume = volume
+            Return True
+        End Function
+
+        Public Function SetMicVolume(ByVal volume As Integer) As Boolean
+            micVolume = volume
+            Return True
+        End Function
+
+        Public Function IsMicBoostEnable() As Boolean
+            Return False
+        End Function
+
+        ''' <summary>Sound levels for the meters: silence, as nothing is heard here.</summary>
+        Public Function GetSpkSoundLevel() As Integer
+            Return 0
+        End Function
+
+        Public Function GetMicSoundLevel() As Integer
+            Return 0
+        End Function
+
+        Public Function ChatAddContact(ByVal userName As String) As Boolean
+            If Not registered Then Return Fail("Not registered.")
+            Return userName <> "" OrElse Fail("No contact name.")
+        End Function
+
+        Public Function ChatRemoveContact(ByVal userName As String) As Boolean
+            Return registered OrElse Fail("Not registered.")
+        End Function
+
+        Public Function ChatSetMyStatus(ByVal statusId As Integer) As Boolean
+            Return registered OrElse Fail("Not registered.")
+        End Function
+
+        Public Function ChatSendMessageText(ByVal userName As String, ByVal msgText As String, ByVal msgType As Integer, ByVal userValue As Integer) As Boolean
+            If Not registered Then Return Fail("Not registered.")
+            Later(Sub() RaiseEvent OnChatSendMsgTextSuccess(Me, New _DVaxSIPUserAgentOCXEvents_OnChatSendMsgTextSuccessEvent()))
+            Return True
+        End Function
+    End Class
+
+    ' The events' arguments: the fields that MainForm's handlers read.
+
+    Public Class _DVaxSIPUserAgentOCXEvents_LineEvent
+        Public lineNo As Integer
+        Public Sub New(ByVal lineNo As Integer)
+            Me.lineNo = lineNo
+        End Sub
+    End Class
+
+    Public Class _DVaxSIPUserAgentOCXEvents_ResponseEvent
+        Inherits _DVaxSIPUserAgentOCXEvents_LineEvent
+        Public reasonPhrase As String
+        Public Sub New(ByVal lineNo As Integer, ByVal reasonPhrase As String)
+            MyBase.New(lineNo)
+            Me.reasonPhrase = reasonPhrase
+        End Sub
+    End Class
+
+    Public Class _DVaxSIPUserAgentOCXEvents_OnConnectingEvent
+        Inherits _DVaxSIPUserAgentOCXEvents_LineEvent
+        Public Sub New(ByVal lineNo As Integer)
+            MyBase.New(lineNo)
+        End Sub
+    End Class
+
+    Public Class _DVaxSIPUserAgentOCXEvents_OnSuccessToConnectEvent
+        Inherits _DVaxSIPUserAgentOCXEvents_LineEvent
+        Public Sub New(ByVal lineNo As Integer)
+            MyBase.New(lineNo)
+        End Sub
+    End Class
+
+    Public Class _DVaxSIPUserAgentOCXEvents_OnFailToConnectEvent
+        Inherits _DVaxSIPUserAgentOCXEvents_LineEvent
+        Public Sub New(ByVal lineNo As Integer)
+            MyBase.New(lineNo)
+        End Sub
+    End Class
+
+    Public Class _DVaxSIPUserAgentOCXEvents_OnDisconnectCallEvent
+        Inherits _DVaxSIPUserAgentOCXEvents_LineEvent
+        Public Sub New(ByVal lineNo As Integer)
+            MyBase.New(lineNo)
+        End Sub
+    End Class
+
+    Public Class _DVaxSIPUserAgentOCXEvents_OnCallTransferAcceptedEvent
+        Inherits _DVaxSIPUserAgentOCXEvents_LineEvent
+        Public Sub New(ByVal lineNo As Integer)
+            MyBase.New(lineNo)
+        End Sub
+    End Class
+
+    Public Class _DVaxSIPUserAgentOCXEvents_OnPlayWaveDoneEvent
+        Inherits _DVaxSIPUserAgentOCXEvents_LineEvent
+        Public Sub New(ByVal lineNo As Integer)
+            MyBase.New(lineNo)
+        End Sub
+    End Class
+
+    Public Class _DVaxSIPUserAgentOCXEvents_OnDTMFDigitEvent
+        Inherits _DVaxSIPUserAgentOCXEvents_LineEvent
+        Public digit As String
+        Public Sub New(ByVal lineNo As Integer, ByVal digit As String)
+            MyBase.New(lineNo)
+            Me.digit = digit
+        End Sub
+    End Class
+
+    Public Class _DVaxSIPUserAgentOCXEvents_OnProvisionalResponseEvent
+        Inherits _DVaxSIPUserAgentOCXEvents_ResponseEvent
+        Public statusCode As Integer
+        Public Sub New(ByVal lineNo As Integer, ByVal statusCode As Integer, ByVal reasonPhrase As String)
+            MyBase.New(lineNo, reasonPhrase)
+            Me.statusCode = statusCode
+        End Sub
+    End Class
+
+    Public Class _DVaxSIPUserAgentOCXEvents_OnRedirectionResponseEvent
+        Inherits _DVaxSIPUserAgentOCXEvents_ResponseEvent
+        Public Sub New(ByVal lineNo As Integer, ByVal reasonPhrase As String)
+            MyBase.New(lineNo, reasonPhrase)
+        End Sub
+    End Class
+
+    Public Class _DVaxSIPUserAgentOCXEvents_OnRequestFailureResponseEvent
+        Inherits _DVaxSIPUserAgentOCXEvents_ResponseEvent
+        Public Sub New(ByVal lineNo As Integer, ByVal reasonPhrase As String)
+            MyBase.New(lineNo, reasonPhrase)
+        End Sub
+    End Class
+
+    Public Class _DVaxSIPUserAgentOCXEvents_OnServerFailureResponseEvent
+        Inherits _DVaxSIPUserAgentOCXEvents_ResponseEvent
+        Public Sub New(ByVal lineNo As Integer, ByVal reasonPhrase As String)
+            MyBase.New(lineNo, reasonPhrase)
+        End Sub
+    End Class
+
+    Public Class _DVaxSIPUserAgentOCXEvents_OnGeneralFailureResponseEvent
+        Inherits _DVaxSIPUserAgentOCXEvents_ResponseEvent
+        Public Sub New(ByVal lineNo As Integer, ByVal reasonPhrase As String)
+            MyBase.New(lineNo, reasonPhrase)
+        End Sub
+    End Class
+
+    Public Class _DVaxSIPUserAgentOCXEvents_ReasonEvent
+        Public reasonPhrase As String
+        Public Sub New(ByVal reasonPhrase As String)
+            Me.reasonPhrase = reasonPhrase
+        End Sub
+    End Class
+
+    Public Class _DVaxSIPUserAgentOCXEvents_OnFailToRegisterExEvent
+        Inherits _DVaxSIPUserAgentOCXEvents_ReasonEvent
+        Public Sub New(ByVal reasonPhrase As String)
+            MyBase.New(reasonPhrase)
+        End Sub
+    End Class
+
+    Public Class _DVaxSIPUserAgentOCXEvents_OnFailToReRegisterExEvent
+        Inherits _DVaxSIPUserAgentOCXEvents_ReasonEvent
+        Public Sub New(ByVal reasonPhrase As String)
+            MyBase.New(reasonPhrase)
+        End Sub
+    End Class
+
+    Public Class _DVaxSIPUserAgentOCXEvents_OnFailToTransferEvent
+        Inherits _DVaxSIPUserAgentOCXEvents_ReasonEvent
+        Public Sub New(ByVal reasonPhrase As String)
+            MyBase.New(reasonPhrase)
+        End Sub
+    End Class
+
+    Public Class _DVaxSIPUserAgentOCXEvents_OnIncomingCallEvent
+        Public callId, displayName, userName As String
+        Public Sub New(ByVal callId As String, ByVal displayName As String, ByVal userName As String)
+            Me.callId = callId
+            Me.displayName = displayName
+            Me.userName = userName
+        End Sub
+    End Class
+
+    Public Class _DVaxSIPUserAgentOCXEvents_OnIncomingCallRingingStartEvent
+    End Class
+
+    Public Class _DVaxSIPUserAgentOCXEvents_OnIncomingCallRingingStopEvent
+        Public callId As String
+        Public Sub New(ByVal callId As String)
+            Me.callId = callId
+        End Sub
+    End Class
+
+    Public Class _DVaxSIPUserAgentOCXEvents_OnChatContactStatusEvent
+        Public userName As String
+        Public statusId As Integer
+        Public Sub New(ByVal userName As String, ByVal statusId As Integer)
+            Me.userName = userName
+            Me.statusId = statusId
+        End Sub
+    End Class
+
+    Public Class _DVaxSIPUserAgentOCXEvents_OnChatRecvMsgTextEvent
+        Public userName, msgText As String
+        Public Sub New(ByVal userName As String, ByVal msgText As String)
+            Me.userName = userName
+            Me.msgText = msgText
+        End Sub
+    End Class
+
+    Public Class _DVaxSIPUserAgentOCXEvents_OnChatRecvMsgTypingStartEvent
+        Public userName As String
+        Public Sub New(ByVal userName As String)
+            Me.userName = userName
+        End Sub
+    End Class
+
+    Public Class _DVaxSIPUserAgentOCXEvents_OnChatRecvMsgTypingStopEvent
+    End Class
+
+    Public Class _DVaxSIPUserAgentOCXEvents_OnChatSendMsgTextFailEvent
+    End Class
+
+    Public Class _DVaxSIPUserAgentOCXEvents_OnChatSendMsgTextSuccessEvent
+    End Class
+
+End Namespace
