@@ -1,0 +1,77 @@
+Imports System.IO
+Imports System.Reflection
+Imports Microsoft.VisualBasic.ApplicationServices
+
+' The parts read and write files in the process's working folder and share their forms'
+' default instances, so the tests run one at a time.
+<Assembly: Xunit.CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>A temporary working folder for one test; the c:\powerdialer\... names land in it.</summary>
+Public Class WorkFolder
+    Implements IDisposable
+
+    Public ReadOnly Path As String = IO.Path.Combine(IO.Path.GetTempPath(), "suite-" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly previous As String = Environment.CurrentDirectory
+
+    Public Sub New()
+        Directory.CreateDirectory(Path)
+        Environment.CurrentDirectory = Path
+    End Sub
+
+    Public Sub Write(name As String, ParamArray lines() As String)
+        File.WriteAllText(IO.Path.Combine(Path, name), String.Join(vbCrLf, lines) & vbCrLf)
+    End Sub
+
+    Public Function Read(name As String) As String
+        Dim full = IO.Path.Combine(Path, name)
+        Return If(File.Exists(full), File.ReadAllText(full), Nothing)
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            f.Dispose()
+        Next
+        Environment.CurrentDirectory = previous
+        Directory.Delete(Path, True)
+    End Sub
+End Class
+
+Public Module Ui
+    ''' <summary>Starts a part as its start class does: the form that OnCreateMainForm names, shown.</summary>
+    Public Function StartPart(app As WindowsFormsApplicationBase) As Form
+        Const Hidden = BindingFlags.Instance Or BindingFlags.NonPublic
+        app.GetType().GetMethod("OnCreateMainForm", Hidden).Invoke(app, Nothing)
+        Dim form As Form = GetType(WindowsFormsApplicationBase).GetProperty("MainForm", Hidden).GetValue(app)
+        form.Show()
+        Application.DoEvents()
+        Return form
+    End Function
+
+    ''' <summary>Runs the action, answering each message box that it shows; returns their texts.</summary>
+    Public Function AnswerDialogs(action As Action) As List(Of String)
+        Dim texts As New List(Of String)
+        Using timer As New Timer With {.Interval = 50}
+            AddHandler timer.Tick,
+                Sub()
+                    For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                        If f.GetType().Name = "MessageBoxForm" Then
+                            texts.Add(f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f))
+                            f.Close()
+                        End If
+                    Next
+                End Sub
+            timer.Start()
+            action()
+        End Using
+        Return texts
+    End Function
+
+    ''' <summary>Lets the form's timers and queued work run for the given time.</summary>
+    Public Sub Pump(milliseconds As Integer)
+        Dim until = Date.Now.AddMilliseconds(milliseconds)
+        While Date.Now < until
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        End While
+    End Sub
+End Module
