@@ -75,9 +75,9 @@ Partial Public Class MainForm
 
         ' Rows are written only when cidLogNum1 holds a number. The same row goes to the daily
         ' file and to the file whose name also includes dayTxT. Columns are id, number, duration,
-        ' date, 12-hour time and call type.
+        ' date, 12-hour time and call type, which is callt for line 1 and callt1 for line 2.
         If cidLogNum1.Text <> "" Then
-            times = milTxT.Text + "," + numbS + "," + callduration + "," + strDate + "," + strTime + "," + callt1.Text
+            times = milTxT.Text + "," + numbS + "," + callduration + "," + strDate + "," + strTime + "," + IIf(diallinet = 0, callt.Text, callt1.Text)
             FILE_NAME = "C:\powerdialer\logs\" + dateTxT.Text + "calllog.csv"
             objWriter = New StreamWriter(FILE_NAME, True)
             objWriter.WriteLine(times)
@@ -477,14 +477,14 @@ Partial Public Class MainForm
     End Sub
 
     Private Sub VaxSIPUserAgentOCX_OnTryingToUnRegister(ByVal sender As Object, _
-             ByVal e As System.EventArgs)
+             ByVal e As System.EventArgs) Handles VaxSIPUserAgentOCX.OnTryingToUnRegister
         AddToStatusLog("Trying to Unregister.")
 
 
     End Sub
 
     Private Sub VaxSIPUserAgentOCX_OnFailToUnRegister(ByVal sender As Object, _
-             ByVal e As System.EventArgs)
+             ByVal e As System.EventArgs) Handles VaxSIPUserAgentOCX.OnFailToUnRegister
         AddToStatusLog("Fail to unregister.")
 
 
@@ -670,6 +670,10 @@ Partial Public Class MainForm
         ListStatusLog.Items.Add(StatusLog)
         ' Keeps the newest entry in view.
         ListStatusLog.TopIndex = ListStatusLog.Items.Count - 1
+    End Sub
+
+    Private Sub BtnClearLog_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnClearLog.Click
+        ListStatusLog.Items.Clear()
     End Sub
 
     Private Sub CheckStartRecording_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckStartRecording.CheckedChanged

@@ -176,7 +176,7 @@ Partial Public Class MainForm
         End If
     End Sub
 
-    Private Sub CheckPlayDialTone_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckPlayDialTone_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckPlayDialTone.CheckedChanged
         ' The running tone must be stopped while the flag is still True, because StopDialTone does
         ' nothing once the flag is False and a looping tone would keep playing.
         If (m_bPlayDialTone = True) Then
@@ -367,6 +367,14 @@ Partial Public Class MainForm
         If (VaxSIPUserAgentOCX.ForwardCall(CheckForwardCall.Checked, EditForwardCallPhoneNo.Text) = False) Then
             ErrorMessages()
             Exit Sub
+        End If
+    End Sub
+
+    Private Sub CheckDisturb_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckDisturb.CheckedChanged
+        If (CheckDisturb.Checked = True) Then
+            VaxSIPUserAgentOCX.EnableDonotDisturb()
+        Else
+            VaxSIPUserAgentOCX.DisableDonotDisturb()
         End If
     End Sub
 

@@ -369,6 +369,61 @@ Partial Public Class MainForm
         BtnHangUp.Visible = True
     End Sub
 
+    ''' <summary>
+    ''' Dials EditPhoneNo on a free line and notes the call: the number for RedialClick, and the
+    ''' number and type "O" of that line for the call-log row that OnDisconnectCall writes.
+    ''' </summary>
+    Private Sub BtnDial_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnDial.Click
+        Dim nLineIndex As Integer
+        Dim bResult As Boolean
+
+        nLineIndex = Me.FindLine()
+
+        If nLineIndex = -1 Then
+            Exit Sub
+        End If
+
+        bResult = VaxSIPUserAgentOCX.DialCall(nLineIndex, EditPhoneNo.Text, ComboAudioIn.SelectedIndex - 1, ComboAudioOut.SelectedIndex - 1)
+        If Not bResult Then
+            ErrorMessages()
+            Exit Sub
+        End If
+
+        AddToStatusLog("Line-" & Str(nLineIndex + 1) & ": Dialing.")
+        Me.ListLines.Items.Item(nLineIndex) = "Line-" & Trim(Str(nLineIndex + 1)) & " : CONNECTING"
+        If nLineIndex = 0 Then cidLogNum1.Text = EditPhoneNo.Text : callt.Text = "O"
+        If nLineIndex = 1 Then cidLogNum2.Text = EditPhoneNo.Text : callt1.Text = "O"
+        Answer2.Visible = False
+        AnswerTimer.Enabled = False
+        BtnHangUp.Visible = True
+
+        On Error Resume Next
+        System.IO.File.WriteAllText("C:\powerdialer\bin\lastnumbercalled.txt", EditPhoneNo.Text)
+    End Sub
+
+    ''' <summary>
+    ''' Hangs up the selected line; OnDisconnectCall then logs the call.
+    ''' </summary>
+    Private Sub BtnHangUp_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnHangUp.Click
+        If Not VaxSIPUserAgentOCX.Disconnect(Me.ListLines.SelectedIndex) Then
+            ErrorMessages()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' A keypad key adds its digit (named after "BtnDialPad": 0-9, Star, No for #) to EditPhoneNo
+    ''' and sends it to the far end when the selected line is in a call.
+    ''' </summary>
+    Private Sub BtnDialPad_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnDialPad0.Click, BtnDialPad1.Click, BtnDialPad2.Click, BtnDialPad3.Click, BtnDialPad4.Click, BtnDialPad5.Click, BtnDialPad6.Click, BtnDialPad7.Click, BtnDialPad8.Click, BtnDialPad9.Click, BtnDialPadStar.Click, BtnDialPadNo.Click
+        Dim strDigit As String = Replace(Replace(Mid(sender.Name, 11), "Star", "*"), "No", "#")
+        EditPhoneNo.Text = EditPhoneNo.Text & strDigit
+        If VaxSIPUserAgentOCX.IsLineBusy(Me.ListLines.SelectedIndex) Then
+            If Not VaxSIPUserAgentOCX.DigitDTMF(Me.ListLines.SelectedIndex, strDigit) Then
+                ErrorMessages()
+            End If
+        End If
+    End Sub
+
 
     Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs)
         EditTransferPhoneNo.Text = ComboBox1.Text
@@ -598,7 +653,7 @@ Partial Public Class MainForm
 
     End Sub
 
-    Private Sub Button5_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button5.Click
+    Private Sub Button5_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button5.Click, BtnAccept.Click
         'Accept selected call
 
         On Error Resume Next
@@ -661,7 +716,7 @@ Partial Public Class MainForm
 
     End Sub
 
-    Private Sub RejectClick_Click(ByVal sender As Object, ByVal e As EventArgs) Handles RejectClick.Click
+    Private Sub RejectClick_Click(ByVal sender As Object, ByVal e As EventArgs) Handles RejectClick.Click, BtnReject.Click
         Dim nIndexCall As Integer
         Dim strCallId As String
         Dim bResult As Boolean

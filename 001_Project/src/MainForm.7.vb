@@ -323,13 +323,13 @@ booknone:
     Private Sub editBookCmd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         phonebook.Show()
     End Sub
-    Private Sub workPhoneL_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub workPhoneL_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles workPhoneL.Click
         My.Computer.Clipboard.SetText(TextBox3.Text)
     End Sub
-    Private Sub mobileL_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mobileL_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mobileL.Click
         My.Computer.Clipboard.SetText(TextBox4.Text)
     End Sub
-    Private Sub HomeL_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HomeL_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HomeL.Click
         My.Computer.Clipboard.SetText(TextBox5.Text)
     End Sub
     Private Sub workCallCmd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles workCallCmd.Click

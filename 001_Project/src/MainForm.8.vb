@@ -818,13 +818,13 @@ Err_Handler:
 
     End Sub
 
-    Private Sub cidMulti_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cidMulti_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cidMulti.Click
 
         cidForm.Show()
 
     End Sub
 
-    Private Sub CheckBox1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckBox1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox1.Click
 
         Dim CurrDate1 As Date = Date.Now
         Dim TimeFormat As String = "ss"

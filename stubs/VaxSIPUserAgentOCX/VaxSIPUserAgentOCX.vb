@@ -19,6 +19,8 @@ Namespace AxVAXSIPUSERAGENTOCXLib
 
         Private Class LineState
             Public Busy, Hold, Recording, Playing As Boolean
+            ''' <summary>The number that the line last dialed or passed its call on to.</summary>
+            Public Number As String
         End Class
 
         Private initialized, registered As Boolean
@@ -48,7 +50,9 @@ Namespace AxVAXSIPUSERAGENTOCXLib
         Public Event OnTryingToReRegister As EventHandler
         Public Event OnSuccessToReRegister As EventHandler
         Public Event OnFailToReRegisterEx(ByVal sender As Object, ByVal e As _DVaxSIPUserAgentOCXEvents_OnFailToReRegisterExEvent)
+        Public Event OnTryingToUnRegister As EventHandler
         Public Event OnSuccessToUnRegister As EventHandler
+        Public Event OnFailToUnRegister As EventHandler
         Public Event OnDTMFDigit(ByVal sender As Object, ByVal e As _DVaxSIPUserAgentOCXEvents_OnDTMFDigitEvent)
         Public Event OnChatContactStatus(ByVal sender As Object, ByVal e As _DVaxSIPUserAgentOCXEvents_OnChatContactStatusEvent)
         Public Event OnChatRecvMsgText(ByVal sender As Object, ByVal e As _DVaxSIPUserAgentOCXEvents_OnChatRecvMsgTextEvent)
@@ -120,6 +124,7 @@ Namespace AxVAXSIPUSERAGENTOCXLib
                     Later(Sub() RaiseEvent OnDisconnectCall(Me, New _DVaxSIPUserAgentOCXEvents_OnDisconnectCallEvent(ended)))
                 End If
             Next
+            If registered Then Later(Sub() RaiseEvent OnTryingToUnRegister(Me, EventArgs.Empty))
             If registered Then Later(Sub() RaiseEvent OnSuccessToUnRegister(Me, EventArgs.Empty))
             lines.Clear()
             initialized = False
@@ -169,6 +174,7 @@ Namespace AxVAXSIPUSERAGENTOCXLib
             If state.Busy Then Return Fail("Line " & lineNo & " is busy.")
             If number = "" Then Return Fail("No number to dial.")
             state.Busy = True
+            state.Number = number
             Later(Sub() RaiseEvent OnConnecting(Me, New _DVaxSIPUserAgentOCXEvents_OnConnectingEvent(lineNo)))
             Later(Sub() If state.Busy AndAlso IsLineOpen(lineNo) Then RaiseEvent OnSuccessToConnect(Me, New _DVaxSIPUserAgentOCXEvents_OnSuccessToConnectEvent(lineNo)))
             Return True
@@ -208,6 +214,7 @@ Namespace AxVAXSIPUSERAGENTOCXLib
         Public Function TransferCallEx(ByVal lineNo As Integer, ByVal number As String) As Boolean
             If number = "" Then Return Fail("No number to transfer to.")
             If Not IsLineBusy(lineNo) Then Return Fail("No call on line " & lineNo & ".")
+            lines(lineNo).Number = number
             Later(Sub() RaiseEvent OnCallTransferAccepted(Me, New _DVaxSIPUserAgentOCXEvents_OnCallTransferAcceptedEvent(lineNo)))
             Return EndCall(lineNo)
         End Function
@@ -216,6 +223,12 @@ Namespace AxVAXSIPUSERAGENTOCXLib
         Public Function JoinTwoLine(ByVal lineA As Integer, ByVal lineB As Integer) As Boolean
             If lineA = lineB Or Not IsLineBusy(lineA) Or Not IsLineBusy(lineB) Then Return Fail("Two busy lines are needed.")
             Return EndCall(lineA) And EndCall(lineB)
+        End Function
+
+        ''' <summary>Sends a keypad digit to the far end of the call on the line.</summary>
+        Public Function DigitDTMF(ByVal lineNo As Integer, ByVal digit As String) As Boolean
+            If Not IsLineBusy(lineNo) Then Return Fail("No call on line " & lineNo & ".")
+            Return digit <> "" OrElse Fail("No digit to send.")
         End Function
 
         Public Function HoldLine(ByVal lineNo As Integer) As Boolean
@@ -271,6 +284,15 @@ Namespace AxVAXSIPUSERAGENTOCXLib
         Public Function ForwardCall(ByVal enable As Boolean, ByVal number As String) As Boolean
             If Not initialized Then Return Fail("Not initialized.")
             Return True
+        End Function
+
+        ''' <summary>Do not disturb: the engine would turn incoming calls away; none come in here.</summary>
+        Public Function EnableDonotDisturb() As Boolean
+            Return initialized OrElse Fail("Not initialized.")
+        End Function
+
+        Public Function DisableDonotDisturb() As Boolean
+            Return initialized OrElse Fail("Not initialized.")
         End Function
 
         Public Function EnableKeepAlive(ByVal seconds As Integer) As Boolean

@@ -1,0 +1,204 @@
+Imports System.Reflection
+Imports AxVAXSIPUSERAGENTOCXLib
+Imports Xunit
+
+''' <summary>
+''' 001's calls through MainForm as its start class creates it, on the SIP stand-in; the far end
+''' is played by raising the stand-in's events (S4, S5, S6, S7, S13, cidForm of S12).
+''' </summary>
+Public Class SoftphoneCallTests
+
+    Private Const Hidden = BindingFlags.Instance Or BindingFlags.NonPublic
+    Private Const Bin = "c:\powerdialer\bin\"
+    Private ReadOnly logFiles As String() = {Date.Now.ToString("MM"), Date.Now.ToString("MMdd")}
+
+    ''' <summary>Starts with an account and waits until StartUpTimer has gone online and the lines are listed.</summary>
+    Private Shared Function Online(work As WorkFolder, Optional customer As String = "CT1234ABCDEFGH") As Project.MainForm
+        work.Write(Bin & "zoomacc.ini", "[Data]", "customernumber=" & customer, "AuthLogin=ABCDEFGH", "Password=pw", "SIPProxy=1234.voiphost.example", "OutBoundProxy=proxy.example")
+        Dim form As Project.MainForm = StartPart(New Project.My.MyApplication())
+        WaitFor(Function() form.ListLines.SelectedIndex = 0)
+        Return form
+    End Function
+
+    Private Shared Sub WaitFor(done As Func(Of Boolean))
+        Dim until = Date.Now.AddSeconds(10)
+        While Not done() AndAlso Date.Now < until
+            Pump(50)
+        End While
+    End Sub
+
+    ''' <summary>The number that the stand-in's line was last given (dialed or transferred to).</summary>
+    Private Shared Function Dialed(form As Project.MainForm, line As Integer) As String
+        Dim lines As IDictionary = GetType(AxVaxSIPUserAgentOCX).GetField("lines", Hidden).GetValue(form.VaxSIPUserAgentOCX)
+        Return lines(line).GetType().GetField("Number").GetValue(lines(line))
+    End Function
+
+    ''' <summary>The far end: raises the stand-in's event through its backing field.</summary>
+    Private Shared Sub Raise(form As Project.MainForm, name As String, args As Object)
+        Dim handler As [Delegate] = GetType(AxVaxSIPUserAgentOCX).GetField(name & "Event", Hidden).GetValue(form.VaxSIPUserAgentOCX)
+        handler.DynamicInvoke(form.VaxSIPUserAgentOCX, args)
+        Pump(100)
+    End Sub
+
+    Private Shared Function Incoming(callId As String, name As String, number As String) As Object
+        Return New _DVaxSIPUserAgentOCXEvents_OnIncomingCallEvent(callId, name, number)
+    End Function
+
+    Private Shared Sub DialAndConnect(form As Project.MainForm, number As String)
+        form.EditPhoneNo.Text = number
+        form.BtnDial.PerformClick()
+        Pump(200)
+    End Sub
+
+    ''' <summary>The numbers that a call-log filter shows.</summary>
+    Private Shared Function Shown(form As Project.MainForm, filter As RadioButton) As String()
+        form.RadioAll.PerformClick()
+        filter.PerformClick()
+        Return form.ListView1.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text).ToArray()
+    End Function
+
+    Private Sub AssertLogged(work As WorkFolder, row As String)
+        For Each day In logFiles
+            Assert.Matches("^\d+," & row & "\r?\n$", work.Read("C:\powerdialer\logs\" & day & "calllog.csv"))
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub Keypad_Dial_HangUp_LogsOutgoingCall()
+        Using work As New WorkFolder()
+            Dim form = Online(work)
+            form.BtnClearLog.PerformClick()
+            Assert.Empty(form.ListStatusLog.Items)
+            For Each key In {form.BtnDialPad5, form.BtnDialPad5, form.BtnDialPad5, form.BtnDialPad0, form.BtnDialPad1, form.BtnDialPad2, form.BtnDialPad3, form.BtnDialPad4, form.BtnDialPad8, form.BtnDialPad9}
+                key.PerformClick()
+            Next
+            form.BtnDial.PerformClick()
+            Pump(200)
+            Assert.Equal("5550123489", Dialed(form, 0))
+            Assert.Equal("Line-1 : BUSY", form.ListLines.Items(0))
+            Assert.Equal("5550123489", work.Read("C:\powerdialer\bin\lastnumbercalled.txt"))
+            form.BtnDialPadStar.PerformClick()
+            Assert.Equal("5550123489*", form.EditPhoneNo.Text)
+            form.BtnHangUp.PerformClick()
+            Pump(200)
+            Assert.False(form.VaxSIPUserAgentOCX.IsLineBusy(0))
+            Assert.DoesNotContain(form.ListStatusLog.Items.Cast(Of String), Function(s) s.StartsWith("Error"))
+            AssertLogged(work, "5550123489,\d+,[^,]+,[^,]+,O")
+            Assert.Equal({"5550123489"}, Shown(form, form.RadioOut))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Redial_DialsSavedNumberWithoutDashes()
+        Using work As New WorkFolder()
+            work.Write("C:\powerdialer\bin\lastnumbercalled.txt", "555-123-4567")
+            Dim form = Online(work)
+            form.RedialClick.PerformClick()
+            Assert.Equal("5551234567", Dialed(form, 0))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ClickToCall_DialsTenDigitsFromClipboard_IgnoresLongerText()
+        Using work As New WorkFolder()
+            Dim form = Online(work)
+            form.ClickCheck.Checked = True
+            Clipboard.SetText("Please call Ann back on 555 123 4567 before Friday noon.")
+            Pump(700)
+            Assert.False(form.VaxSIPUserAgentOCX.IsLineBusy(0))
+            Clipboard.SetText("+1 (555) 765-4321")
+            Pump(700)
+            Assert.Equal("5557654321", Dialed(form, 0))
+            Assert.True(form.VaxSIPUserAgentOCX.IsLineBusy(0))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub IncomingCall_ShowsCaller_AcceptWritesCallerId_LoggedAsIn()
+        Using work As New WorkFolder()
+            Dim form = Online(work)
+            Raise(form, "OnIncomingCall", Incoming("c1", "+1Ann Lee", "+15551234567"))
+            Assert.Equal("Ann Lee", form.CIDNameLab.Text)
+            Assert.Equal("5551234567", form.EditPhoneNo.Text)
+            Assert.True(form.RejectClick.Visible)
+            form.BtnAccept.PerformClick()
+            Pump(200)
+            Assert.Contains("CallerId=5551234567", work.Read(Bin & "callerid.ini"))
+            Assert.Equal("Line-1 : BUSY", form.ListLines.Items(0))
+            form.BtnHangUp.PerformClick()
+            Pump(200)
+            AssertLogged(work, "5551234567,\d+,[^,]+,[^,]+,I")
+            Assert.Equal({"5551234567"}, Shown(form, form.RadioIn))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub IncomingCall_Reject_LogsMissed()
+        Using work As New WorkFolder()
+            Dim form = Online(work)
+            Raise(form, "OnIncomingCall", Incoming("c1", "Ann", "5551234567"))
+            form.BtnReject.PerformClick()
+            Assert.Empty(form.ListIncomingCall.Items)
+            Assert.False(form.RejectClick.Visible)
+            AssertLogged(work, "5551234567,\d+,[^,]+,[^,]+,M")
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SecondCallWhileBusy_LoggedAsMissed()
+        Using work As New WorkFolder()
+            Dim form = Online(work)
+            DialAndConnect(form, "5550000001")
+            WaitFor(Function() form.cidLine1.Text = "Line-1 : BUSY")
+            Raise(form, "OnIncomingCall", Incoming("c2", "Bob", "5550000002"))
+            AssertLogged(work, "5550000002,0,[^,]+,[^,]+,M")
+            Assert.True(form.missedCallLabel.Visible)
+            Assert.True(form.VaxSIPUserAgentOCX.IsLineBusy(0))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Transfer_SendsDigitsOnly()
+        Using work As New WorkFolder()
+            Dim form = Online(work)
+            DialAndConnect(form, "5550000001")
+            form.EditTransferPhoneNo.Text = "(555) 987-6543"
+            form.BtnTransferCall.PerformClick()
+            Pump(200)
+            Assert.Equal("5559876543", Dialed(form, 0))
+            Assert.False(form.VaxSIPUserAgentOCX.IsLineBusy(0))
+            Assert.Contains("Line- 1: Transfer accepted.", form.ListStatusLog.Items.Cast(Of String))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Trial_DACustomer_HungUpAt202ndConnect_OtherPrefixClearsCounter()
+        Using work As New WorkFolder()
+            work.Write("C:\powerdialer\bin\counter.dat", "[System]", "number=201")
+            Dim form = Online(work, "DA1234ABCDEFGH")
+            Dim texts = AnswerDialogs(Sub() DialAndConnect(form, "5550000001"))
+            Assert.Equal({"Your Trial Has ended"}, texts)
+            Assert.False(form.VaxSIPUserAgentOCX.IsLineBusy(0))
+            Assert.Contains("number=201", work.Read("C:\powerdialer\bin\counter.dat"))
+            form.cusNumber.Text = "CT1234ABCDEFGH"
+            DialAndConnect(form, "5550000001")
+            Assert.Null(work.Read("C:\powerdialer\bin\counter.dat"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CallerIdForm_ShowsAndSavesCallerId()
+        Using work As New WorkFolder()
+            work.Write(Bin & "zoomaccCID.ini", "[Data]", "Displayname=5551112222")
+            Dim form = Online(work)
+            form.SettingsClick.PerformClick()
+            form.cidMulti.PerformClick()
+            Dim cid = Application.OpenForms.OfType(Of Project.cidForm)().Single()
+            Assert.Equal("5551112222", cid.cidTxT.Text)
+            cid.cidTxT.Text = "5553334444"
+            cid.saveCmd.PerformClick()
+            Assert.Contains("Displayname=5553334444", work.Read(Bin & "zoomaccCID.ini"))
+            Assert.Equal("5553334444", form.EditAccountDisplayName.Text)
+        End Using
+    End Sub
+End Class
