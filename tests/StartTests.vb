@@ -92,4 +92,24 @@ Public Class StartTests
             Assert.True(form.CheckBox1.Checked)
         End Using
     End Sub
+
+    ' Opening a page: Mono's shell-execute can't start a handler (NOTES.md), so reaching
+    ' Process.Start with the built address shows as its Win32Exception.
+    <Fact>
+    Public Sub DalneNia_PopRecord_OpensTheRecordAddress()
+        Using work As New WorkFolder()
+            work.Write("c:\powerdialer\bin\apilead.txt", "[Data]", "phone1=555-123-4567")
+            Dim form As DalneNia.Form1 = StartPart(New DalneNia.My.MyApplication())
+            Assert.Throws(Of ComponentModel.Win32Exception)(Sub() form.Button1.PerformClick())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Poprecord_TimerOpensTheSearchAddress()
+        Using work As New WorkFolder()
+            work.Write("c:\powerdialer\bin\callerid.ini", "[System]", "CallerId=5551234567")
+            StartPart(New Pop_record.My.MyApplication())
+            Assert.Throws(Of ComponentModel.Win32Exception)(Sub() Pump(1500))
+        End Using
+    End Sub
 End Class
