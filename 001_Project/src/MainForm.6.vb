@@ -169,9 +169,13 @@ Partial Public Class MainForm
 
     ''' <summary>
     ''' Starts the SIP agent on this machine's address and the port in portLabel, with the account
-    ''' fields as LoadIniData fills them. A refusal is shown and gives False.
+    ''' fields as LoadIniData fills them; without a zoomacc.ini the port is LoadIniData's default.
+    ''' A refusal is shown and gives False.
     ''' </summary>
     Private Function InitVaxVoIPObject(ByVal strMyIP As String) As Boolean
+        If portLabel.Text = "" Then
+            portLabel.Text = "5560"
+        End If
         InitVaxVoIPObject = VaxSIPUserAgentOCX.Initialize(strMyIP, Val(portLabel.Text), EditAccountDisplayName.Text, EditAccountUserName.Text, EditAccountAuthLogin.Text, EditAccountAuthPassword.Text, EditAccountDomain.Text, EditAccountSIPProxy.Text)
         If Not InitVaxVoIPObject Then
             ErrorMessages()

@@ -1,0 +1,121 @@
+Imports Xunit
+
+''' <summary>001's softphone through MainForm as its start class creates it, on the SIP stand-in (S1, S2, S3, S10, S11, help of S12).</summary>
+Public Class SoftphoneStartTests
+
+    Private Const Ini = "c:\powerdialer\bin\zoomacc.ini"
+
+    Private Shared Function Start() As Project.MainForm
+        Return StartPart(New Project.My.MyApplication())
+    End Function
+
+    Private Shared Function Texts(items As IEnumerable) As String()
+        Return items.Cast(Of Object).Select(Function(i) If(TypeOf i Is ListViewItem, CType(i, ListViewItem).SubItems(1).Text, i.ToString())).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub Start_LoadsAccountAndGoesOnlineWithItsLines()
+        Using work As New WorkFolder()
+            work.Write(Ini, "[Data]", "customernumber=CT1234ABCDEFGH", "AuthLogin=ABCDEFGH", "Password=pw", "SIPProxy=1234.voiphost.example", "OutBoundProxy=proxy.example", "randomport=2", "portnumber=5612")
+            Dim form = Start()
+            Assert.Equal("ABCDEFGH", form.EditAccountUserName.Text)
+            Assert.Equal("proxy.example", form.EditAccountSIPProxy.Text)
+            Assert.Equal("5612", form.portLabel.Text)
+            Pump(3500)
+            Assert.Equal("Offline", form.BtnOnline.Text)
+            Assert.Equal({"Line-1 : FREE", "Line-2 : FREE"}, Texts(form.ListLines.Items))
+            Assert.Contains("Success to register.", Texts(form.ListStatusLog.Items))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Settings_CustomerNumberFillsAccount_SaveKeepsDigitsAndLoadsBack()
+        Using work As New WorkFolder()
+            Dim form = Start()
+            form.cusNumber.Text = "KS5678WXYZ1234"
+            Assert.Equal("WXYZ1234", form.EditAccountAuthLogin.Text)
+            Assert.Equal("5678.voiphost.example", form.EditAccountDomain.Text)
+            Assert.StartsWith("Talkbird", form.Text)
+            form.SettingsClick.PerformClick()
+            form.EditAccountDisplayName.Text = "(555) 123-4567 ext"
+            form.LMWGroup.Text = "east"
+            form.SaveSettings2.PerformClick()
+            form.EditAccountDisplayName.Text = ""
+            form.LMWGroup.Text = ""
+            form.Button2.PerformClick()
+            Assert.Equal("5551234567", form.EditAccountDisplayName.Text)
+            Assert.Equal("east", form.LMWGroup.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub OnlineThenOffline_OpensAndClosesTheLines()
+        Using work As New WorkFolder()
+            Dim form = Start()
+            form.cusNumber.Text = "CT1234ABCDEFGH"
+            form.BtnOnline.PerformClick()
+            Assert.True(form.VaxSIPUserAgentOCX.IsLineOpen(1))
+            Pump(200)
+            form.BtnOnline.PerformClick()
+            Pump(200)
+            Assert.False(form.VaxSIPUserAgentOCX.IsLineOpen(0))
+            Assert.Equal("Off Line...", form.Statustxt.Text)
+            Assert.Equal("Online", form.BtnOnline.Text)
+            Assert.Contains("Unregistered successfully.", Texts(form.ListStatusLog.Items))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CallLogs_ShowAllAndFilterInOutMissed()
+        Using work As New WorkFolder()
+            Dim month = Date.Now.ToString("MM"), logs = "C:\powerdialer\logs\"
+            work.Write(logs & month & "calllog.csv", "1,5550000001,30,01/02/25,09:00 AM,O", "2,5550000002,45,01/02/25,10:00 AM,I", "3,5550000003", "4,5550000004,0,01/02/25,11:00 AM,M")
+            work.Write(logs & month & Date.Now.ToString("dd") & "calllog.csv", "5,5550000005,0,01/02/25,12:00 PM,M", "6,5550000006,9,01/02/25,12:05 PM,O")
+            Dim form = Start()
+            form.RadioAll.PerformClick()
+            Assert.Equal({"5550000004", "5550000003", "5550000002", "5550000001"}, Texts(form.ListView1.Items))
+            form.RadioIn.PerformClick()
+            Assert.Equal({"5550000002"}, Texts(form.ListView1.Items))
+            form.RadioOut.PerformClick()
+            Assert.Equal({"5550000001"}, Texts(form.ListView1.Items))
+            form.RadioMiss.PerformClick()
+            Assert.Equal({"5550000004"}, Texts(form.ListView1.Items))
+            form.GetType().GetMethod("missedCallLabel_Click", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(form, {form.missedCallLabel, EventArgs.Empty})
+            Assert.Equal({"5550000005"}, Texts(form.ListView1.Items))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Phonebook_AddEditRemoveSaveToCsv()
+        Using work As New WorkFolder()
+            Const Book = "C:\powerdialer\phonebooks\phonebook1.csv"
+            work.Write(Book, "Adams,Ann,5550000001,,,,ann@x.example,1")
+            Dim form = Start()
+            form.editBookCmd.PerformClick()
+            Dim pb = Application.OpenForms.OfType(Of Project.phonebook)().Single()
+            pb.Button2.PerformClick()
+            pb.TextBox1.Text = "Baker"
+            pb.TextBox3.Text = "5550000002"
+            pb.Button1.PerformClick()
+            Assert.Contains("Baker,,5550000002,,,,", work.Read(Book))
+            pb.lsv.Items.Cast(Of ListViewItem).First(Function(i) i.Text = "Adams").Selected = True
+            pb.editRecCmd.PerformClick()
+            pb.TextBox3.Text = "5550000009"
+            pb.Button1.PerformClick()
+            pb.lsv.Items.Cast(Of ListViewItem).First(Function(i) i.Text = "Baker").Selected = True
+            pb.removeItem.PerformClick()
+            Assert.Equal("Adams,Ann,5550000009,,,,ann@x.example", work.Read(Book).Trim())
+            pb.CloseForm.PerformClick()
+            Assert.Equal({"Ann"}, Texts(form.lsv.Items))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Help_OpensHelpForm()
+        Using work As New WorkFolder()
+            Dim form = Start()
+            form.helpCmd.PerformClick()
+            Assert.True(Application.OpenForms.OfType(Of Project.helpfrm)().Single().Visible)
+        End Using
+    End Sub
+End Class
