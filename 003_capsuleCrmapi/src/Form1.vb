@@ -169,6 +169,10 @@ Public Class Form1
         ' 5xx reply, so every failure shows the same token message, not just a bad token.
         On Error GoTo badtoken
         Dim URL As String = "https://api.capsulecrm.com/api/v2/parties"
+        ' apiurl in [System] of the INI, when set, takes the place of the CRM's scheme and host
+        ' (for example http://127.0.0.1:8080 for the stubs/crmapi stand-in).
+        Dim apiurl As String = ReadINI("System", "apiurl", "c:\powerdialer\bin\capsuleapi.ini")
+        If apiurl <> "" Then URL = apiurl & "/api/v2/parties"
 
         ' The body is whatever TextBox1 holds now, so edits made by hand after the timer built it
         ' are posted.

@@ -107,6 +107,10 @@ Public Class Form1
         On Error Resume Next
 
         Dim url = "https://crm.zoho.com/crm/private/xml/Leads/insertRecords?newFormat=1&authtoken=" & TextBox2.Text
+        ' apiurl in [System] of the INI, when set, takes the place of the CRM's scheme and host
+        ' (for example http://127.0.0.1:8080 for the stubs/crmapi stand-in).
+        Dim apiurl As String = ReadINI("System", "apiurl", "c:\powerdialer\bin\zohoapi.ini")
+        If apiurl <> "" Then url = Replace(url, "https://crm.zoho.com", apiurl, 1, 1)
         Dim post = "&scope=" & "&crmapi" & "&xmlData=" & TextBox1.Text
 
 

@@ -165,6 +165,10 @@ Public Class Form1
         ' The JSON goes in the Parameters query value, percent-encoded by EscapeDataString, and is
         ' also sent as the body.
         URLString = "https://api.lessannoyingcrm.com?UserCode=" & TextBox3.Text & "&APIToken=" & TextBox2.Text & "&Function=CreateContact&Parameters=" & Uri.EscapeDataString(TextBox1.Text)
+        ' apiurl in [System] of the INI, when set, takes the place of the CRM's scheme and host
+        ' (for example http://127.0.0.1:8080 for the stubs/crmapi stand-in).
+        Dim apiurl As String = ReadINI("System", "apiurl", "c:\powerdialer\bin\lessapi.ini")
+        If apiurl <> "" Then URLString = Replace(URLString, "https://api.lessannoyingcrm.com", apiurl, 1, 1)
         Dim Logon As HttpWebRequest = WebRequest.Create(URLString)
         Logon.ContentType = "application/json; charset=utf-8"
         Logon.ContentLength = ApiDataJson.Length()

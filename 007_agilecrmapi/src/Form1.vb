@@ -138,7 +138,7 @@ Public Class Form1
         Xphone = "{" + QN + "name" + CHcomp + "phone" + CO2 + "value" + CHcomp + p1.Text + CO2 + "subtype" + CHcomp + "work" + QN + Xcomp
         ' The address is sent as one JSON string holding an escaped object. For example, ad1 "1
         ' Main" and city "Troy" become "{\"address\":\"1 Main\",\"city\":\"Troy\",...".
-        Xaddress = "{" + QN + "name" + CHcomp + "address" + CO2 + "value" + CHcomp + "{\" + QN + "address\" + QN + ":\" + QN + ad1.Text + addr + "city\" + QN + ":\" + QN + city.Text + addr + "state\" + QN + ":\" + QN + st.Text + addr + "zip\" + QN + ":\" + QN + zip.Text + "\" + QN + Xcomp
+        Xaddress = "{" + QN + "name" + CHcomp + "address" + CO2 + "value" + CHcomp + "{\" + QN + "address\" + QN + ":\" + QN + ad1.Text + addr + "city\" + QN + ":\" + QN + city.Text + addr + "state\" + QN + ":\" + QN + st.Text + addr + "zip\" + QN + ":\" + QN + zip.Text + "\" + QN + "}"
         Xlast = "{" + QN + "name" + CHcomp + "last result" + CO2 + "type" + CHcomp + "CUSTOM" + CO2 + "value" + CHcomp + last.Text + QN + Xcomp
 
         ' Custom field names come from l1..l10 (USER1..USER10) and values from u1..u10. A pair is
@@ -183,6 +183,11 @@ Public Class Form1
         On Error GoTo xm
         Dim q As String
         Dim Xapicon = "https://" + TextBox5.Text + ".agilecrm.com/dev/api/contacts"
+        ' apiurl in [System] of the INI, when set, takes the place of the CRM's scheme and host
+        ' (for example http://127.0.0.1:8080 for the stubs/crmapi stand-in); the web name then
+        ' leads the path.
+        Dim apiurl As String = ReadINI("System", "apiurl", "c:\powerdialer\bin\agileapi.ini")
+        If apiurl <> "" Then Xapicon = apiurl + "/" + TextBox5.Text + "/dev/api/contacts"
 
 
         ' On success the button stays disabled, so the same lead cannot be posted twice from this
