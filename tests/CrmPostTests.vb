@@ -314,6 +314,16 @@ Public Class CrmPostTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub Zoho_GetToken_OpensTheTokenAddress()
+        Using work As New WorkFolder()
+            Dim form As WindowsApplication1.Form1 = StartPart(New WindowsApplication1.My.MyApplication())
+            form.TabControl1.SelectedTab = form.TabPage2
+            ' Mono's shell-execute can't open a page here (NOTES.md): reaching it shows as Win32Exception.
+            Assert.Throws(Of ComponentModel.Win32Exception)(Sub() form.Button5.PerformClick())
+        End Using
+    End Sub
+
     ' C6: Exit Program closes each form.
 
     <Fact>
