@@ -721,6 +721,52 @@ Partial Public Class MainForm
     End Sub
 
     ''' <summary>
+    ''' Saves the selected line's recording to the file that CheckStartRecording_CheckedChanged
+    ''' named. OnDisconnectCall presses it after every call; a call that was not recorded leaves
+    ''' nothing to save, and the refusal goes to the status log.
+    ''' </summary>
+    Private Sub BtnSaveToWaveFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnSaveToWaveFile.Click
+        If Not VaxSIPUserAgentOCX.SaveRecordingToWaveFile(ListLines.SelectedIndex, EditSaveFileName.Text) Then ErrorMessages()
+    End Sub
+
+    Private Sub BtnResetRecordingBuffer_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnResetRecordingBuffer.Click
+        If Not VaxSIPUserAgentOCX.ResetRecording(ListLines.SelectedIndex) Then ErrorMessages()
+    End Sub
+
+    Private Sub BtnSetPlayFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnSetPlayFile.Click
+        GetFilePath(EditPlayFileName)
+    End Sub
+
+    ''' <summary>
+    ''' Plays the file in EditPlayFileName into the call on the selected line from its start; the
+    ''' agent hears it too when CheckPlayListen is set. OnPlayWaveDone tells when it has ended.
+    ''' </summary>
+    Private Sub BtnStartPlay_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnStartPlay.Click
+        Dim nLineNo As Integer = ListLines.SelectedIndex
+        If Not VaxSIPUserAgentOCX.PlayWaveOpen(nLineNo, EditPlayFileName.Text) OrElse Not VaxSIPUserAgentOCX.PlayWaveStart(nLineNo, CheckPlayListen.Checked) Then ErrorMessages()
+    End Sub
+
+    ''' <summary>Pauses the file playing on the selected line; pressed again, it plays on from there.</summary>
+    Private Sub BtnPlayPause_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnPlayPause.Click
+        Dim nLineNo As Integer = ListLines.SelectedIndex
+        If VaxSIPUserAgentOCX.IsWaveFilePlaying(nLineNo) Then
+            VaxSIPUserAgentOCX.PlayWavePause(nLineNo)
+        ElseIf Not VaxSIPUserAgentOCX.PlayWaveStart(nLineNo, CheckPlayListen.Checked) Then
+            ErrorMessages()
+        End If
+    End Sub
+
+    Private Sub BtnPlayStop_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnPlayStop.Click
+        VaxSIPUserAgentOCX.PlayWaveStop(ListLines.SelectedIndex)
+    End Sub
+
+    ''' <summary>Forward (>>) and rewind (<<) move the position by 5 seconds.</summary>
+    Private Sub BtnPlayForward_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnPlayForward.Click, BtnPlayRewind.Click
+        Dim nLineNo As Integer = ListLines.SelectedIndex
+        If Not VaxSIPUserAgentOCX.PlayWaveSkipTo(nLineNo, VaxSIPUserAgentOCX.PlayWavePosition(nLineNo) + If(sender Is BtnPlayForward, 5, -5)) Then ErrorMessages()
+    End Sub
+
+    ''' <summary>
     ''' Replaces each character not allowed in a file name with "_", so "12/34" becomes "12_34" and
     ''' the phone text cannot add folders to the path. Empty input gives an empty part, so the file
     ''' name starts with "_".

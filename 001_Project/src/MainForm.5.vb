@@ -117,6 +117,52 @@ Partial Public Class MainForm
         m_arrayMuteLineMIC(nLineId) = CheckMuteLineMIC.Checked
     End Sub
 
+    Private Sub CheckSpkMute_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckSpkMute.CheckedChanged
+        VaxSIPUserAgentOCX.MuteSpk(CheckSpkMute.Checked)
+    End Sub
+
+    Private Sub CheckMuteMic_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckMuteMic.CheckedChanged
+        VaxSIPUserAgentOCX.MuteMic(CheckMuteMic.Checked)
+    End Sub
+
+    Private Sub CheckMicBoost_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckMicBoost.CheckedChanged
+        If CheckMicBoost.Checked Then
+            VaxSIPUserAgentOCX.EnableMicBoost()
+        Else
+            VaxSIPUserAgentOCX.DisableMicBoost()
+        End If
+    End Sub
+
+    Private Sub CheckAGC_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckAGC.CheckedChanged
+        If CheckAGC.Checked Then
+            VaxSIPUserAgentOCX.EnableAGC()
+        Else
+            VaxSIPUserAgentOCX.DisableAGC()
+        End If
+    End Sub
+
+    Private Sub CheckEchoCancel_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckEchoCancel.CheckedChanged
+        If CheckEchoCancel.Checked Then
+            VaxSIPUserAgentOCX.EnableEchoNoiseCancellation()
+        Else
+            VaxSIPUserAgentOCX.DisableEchoNoiseCancellation()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' While online, a codec box that changes makes the codec choice again as BtnOnline_Click_1
+    ''' makes it on going online.
+    ''' </summary>
+    Private Sub CheckCodec_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckG711U.CheckedChanged, CheckG729.CheckedChanged, CheckG711A.CheckedChanged, CheckGSM610.CheckedChanged, CheckiLBC.CheckedChanged
+        If BtnOnline.Text <> "Offline" Then Exit Sub
+        VaxSIPUserAgentOCX.DeselectAllVoiceCodec()
+        If CheckG711U.Checked Then VaxSIPUserAgentOCX.SelectVoiceCodec(3)
+        If CheckG729.Checked Then VaxSIPUserAgentOCX.SelectVoiceCodec(4)
+        If CheckG711A.Checked Then VaxSIPUserAgentOCX.SelectVoiceCodec(2)
+        If CheckGSM610.Checked Then VaxSIPUserAgentOCX.SelectVoiceCodec(0)
+        If CheckiLBC.Checked Then VaxSIPUserAgentOCX.SelectVoiceCodec(1)
+    End Sub
+
     Private Sub StartTone()
         Dim TONEPATH As String
 
@@ -176,7 +222,7 @@ Partial Public Class MainForm
         End If
     End Sub
 
-    Private Sub CheckPlayDialTone_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckPlayDialTone_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckPlayDialTone.CheckedChanged
         ' The running tone must be stopped while the flag is still True, because StopDialTone does
         ' nothing once the flag is False and a looping tone would keep playing.
         If (m_bPlayDialTone = True) Then

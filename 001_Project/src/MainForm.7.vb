@@ -211,7 +211,7 @@ Partial Public Class MainForm
         Dim myFiles As System.IO.FileInfo() = myDir.GetFiles()
         Dim singleFile As System.IO.FileInfo
         For Each singleFile In myFiles
-            ListBox1.Items.Add(singleFile)
+            ListBox1.Items.Add(singleFile.Name)
         Next
     End Sub
     Private Sub ListBox1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -466,9 +466,8 @@ booknone:
         phonebook.Show()
     End Sub
     Private Sub ListBox1_Click1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListBox1.Click
-        ' ListBox1.Text is joined directly after the folder path, so it must be a bare file name
-        ' for the path to resolve.
-        EditPlayFileName.Text = "c:\powerdialer\pammessages\" & ListBox1.Text
+        ' ListBox1 holds bare file names (messagePush_Click); the path names the listed file.
+        EditPlayFileName.Text = System.IO.Path.Combine("c:\powerdialer\pammessages", ListBox1.Text)
     End Sub
     Private Sub RecordAllCalls_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RecordAllCalls.Click
         SaveIniData()

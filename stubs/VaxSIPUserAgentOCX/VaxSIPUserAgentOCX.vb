@@ -6,7 +6,8 @@
 ' leads to after the calling handler has returned, as the control raises them from its own
 ' thread. Nothing goes on the network and nothing rings from outside: the far end (an incoming
 ' call, a failure response, a chat message) is played by raising its event through the event's
-' backing field (OnIncomingCallEvent and the like). No licence key is accepted.
+' backing field (OnIncomingCallEvent and the like). A saved recording is a silent wave file as
+' long as the recording, and an open wave file plays for its length. No licence key is accepted.
 Imports System.ComponentModel
 Imports System.Net.NetworkInformation
 Imports System.Net.Sockets
@@ -19,6 +20,11 @@ Namespace AxVAXSIPUSERAGENTOCXLib
 
         Private Class LineState
             Public Busy, Hold, Recording, Playing As Boolean
+            ' The recording buffer's length (runs while recording) and the open wave file:
+            ' its length and the position where play last started, in seconds.
+            Public Recorded As New Stopwatch, Played As New Stopwatch
+            Public PlayFile As String
+            Public PlayLength, PlayAt As Double
         End Class
 
         Private initialized, registered As Boolean
@@ -26,6 +32,9 @@ Namespace AxVAXSIPUSERAGENTOCXLib
         Private lastError As String = ""
         Private spkVolume As Integer = 125
         Private micVolume As Integer = 125
+        Private micMuted, spkMuted, micBoost As Boolean
+        Private codecs As New List(Of Integer)
+        Private WithEvents playClock As New System.Windows.Forms.Timer With {.Interval = 100}
 
         Public Event OnConnecting(ByVal sender As Object, ByVal e As _DVaxSIPUserAgentOCXEvents_OnConnectingEvent)
         Public Event OnSuccessToConnect(ByVal sender As Object, ByVal e As _DVaxSIPUserAgentOCXEvents_OnSuccessToConnectEvent)
@@ -196,6 +205,7 @@ Namespace AxVAXSIPUSERAGENTOCXLib
             If state Is Nothing Then Return False
             If Not state.Busy Then Return Fail("No call on line " & lineNo & ".")
             state.Busy = False : state.Hold = False : state.Recording = False : state.Playing = False
+            state.Recorded.Stop() : state.Played.Stop()
             Later(Sub() RaiseEvent OnDisconnectCall(Me, New _DVaxSIPUserAgentOCXEvents_OnDisconnectCallEvent(lineNo)))
             Return True
         End Function
@@ -234,19 +244,127 @@ Namespace AxVAXSIPUSERAGENTOCXLib
         Public Function StartRecording(ByVal lineNo As Integer, ByVal mode As Integer, ByVal toBuffer As Boolean) As Boolean
             If Not IsLineBusy(lineNo) Then Return Fail("No call on line " & lineNo & " to record.")
             lines(lineNo).Recording = True
+            lines(lineNo).Recorded.Start()
             Return True
         End Function
 
         Public Function StopRecording(ByVal lineNo As Integer) As Boolean
             If Not IsRecording(lineNo) Then Return Fail("Line " & lineNo & " is not recording.")
             lines(lineNo).Recording = False
+            lines(lineNo).Recorded.Stop()
             Return True
         End Function
 
-        ''' <summary>Position of the wave file playing on the line; 0 when none plays.</summary>
-        Public Function PlayWavePosition(ByVal lineNo As Integer) As Integer
-            Return 0
+        ''' <summary>Empties the line's recording buffer; a recording in progress goes on into it.</summary>
+        Public Function ResetRecording(ByVal lineNo As Integer) As Boolean
+            Dim state As LineState = Line(lineNo)
+            If state Is Nothing Then Return False
+            state.Recorded.Reset()
+            If state.Recording Then state.Recorded.Start()
+            Return True
         End Function
+
+        ''' <summary>Writes the buffer as a silent wave file (8 kHz, 16-bit mono, as long as was
+        ''' recorded) and empties it.</summary>
+        Public Function SaveRecordingToWaveFile(ByVal lineNo As Integer, ByVal fileName As String) As Boolean
+            Dim state As LineState = Line(lineNo)
+            If state Is Nothing Then Return False
+            If state.Recorded.ElapsedTicks = 0 Then Return Fail("Nothing recorded on line " & lineNo & ".")
+            Dim dataBytes As Integer = CInt(state.Recorded.Elapsed.TotalSeconds * 8000) * 2
+            Try
+                Using w As New IO.BinaryWriter(IO.File.Create(fileName))
+                    w.Write("RIFF".ToCharArray()) : w.Write(36 + dataBytes) : w.Write("WAVEfmt ".ToCharArray()) : w.Write(16)
+                    w.Write(CShort(1)) : w.Write(CShort(1)) : w.Write(8000) : w.Write(16000) : w.Write(CShort(2)) : w.Write(CShort(16))
+                    w.Write("data".ToCharArray()) : w.Write(dataBytes) : w.Write(New Byte(dataBytes - 1) {})
+                End Using
+            Catch ex As Exception
+                Return Fail(ex.Message)
+            End Try
+            ResetRecording(lineNo)
+            Return True
+        End Function
+
+        ''' <summary>Opens a wave file to play into the call on the line, from its start.</summary>
+        Public Function PlayWaveOpen(ByVal lineNo As Integer, ByVal fileName As String) As Boolean
+            If Not IsLineBusy(lineNo) Then Return Fail("No call on line " & lineNo & " to play into.")
+            Dim head(43) As Byte
+            Try
+                Using f As IO.FileStream = IO.File.OpenRead(fileName)
+                    If f.Read(head, 0, 44) < 44 OrElse System.Text.Encoding.ASCII.GetString(head, 8, 4) <> "WAVE" Then Return Fail(fileName & " is not a wave file.")
+                    lines(lineNo).PlayLength = (f.Length - 44) / Math.Max(1, BitConverter.ToInt32(head, 28))
+                End Using
+            Catch ex As Exception
+                Return Fail(ex.Message)
+            End Try
+            PlayWaveStop(lineNo)
+            lines(lineNo).PlayFile = fileName
+            Return True
+        End Function
+
+        ''' <summary>Plays the open file on from its position; OnPlayWaveDone follows at its end.
+        ''' Nothing is heard here, whether or not the agent listens.</summary>
+        Public Function PlayWaveStart(ByVal lineNo As Integer, ByVal listen As Boolean) As Boolean
+            If Not IsLineBusy(lineNo) OrElse lines(lineNo).PlayFile Is Nothing Then Return Fail("No wave file open on line " & lineNo & ".")
+            lines(lineNo).Playing = True
+            lines(lineNo).Played.Start()
+            playClock.Start()
+            Return True
+        End Function
+
+        Public Function PlayWavePause(ByVal lineNo As Integer) As Boolean
+            If Not IsWaveFilePlaying(lineNo) Then Return Fail("No wave file playing on line " & lineNo & ".")
+            Dim state As LineState = lines(lineNo)
+            state.PlayAt = Position(state)
+            state.Played.Reset()
+            state.Playing = False
+            Return True
+        End Function
+
+        Public Function PlayWaveStop(ByVal lineNo As Integer) As Boolean
+            Dim state As LineState = Line(lineNo)
+            If state Is Nothing Then Return False
+            state.Playing = False
+            state.PlayAt = 0
+            state.Played.Reset()
+            Return True
+        End Function
+
+        ''' <summary>Moves the open file's position to the given second (kept within the file).</summary>
+        Public Function PlayWaveSkipTo(ByVal lineNo As Integer, ByVal seconds As Integer) As Boolean
+            Dim state As LineState = Line(lineNo)
+            If state Is Nothing OrElse state.PlayFile Is Nothing Then Return Fail("No wave file open on line " & lineNo & ".")
+            state.PlayAt = Math.Max(0, Math.Min(state.PlayLength, seconds))
+            state.Played.Reset()
+            If state.Playing Then state.Played.Start()
+            Return True
+        End Function
+
+        Private Function Position(ByVal state As LineState) As Double
+            Return Math.Min(state.PlayLength, state.PlayAt + state.Played.Elapsed.TotalSeconds)
+        End Function
+
+        ''' <summary>Position in whole seconds of the wave file open on the line; 0 when none is.</summary>
+        Public Function PlayWavePosition(ByVal lineNo As Integer) As Integer
+            If Not lines.ContainsKey(lineNo) Then Return 0
+            Return Math.Floor(Position(lines(lineNo)))
+        End Function
+
+        ''' <summary>A file that has played to its end stops, and OnPlayWaveDone tells of it.</summary>
+        Private Sub playClock_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles playClock.Tick
+            For Each lineNo As Integer In lines.Keys.ToList()
+                Dim state As LineState = lines(lineNo)
+                If state.Playing AndAlso Position(state) >= state.PlayLength Then
+                    PlayWaveStop(lineNo)
+                    RaiseEvent OnPlayWaveDone(Me, New _DVaxSIPUserAgentOCXEvents_OnPlayWaveDoneEvent(lineNo))
+                End If
+            Next
+            playClock.Enabled = lines.Values.Any(Function(s) s.Playing)
+        End Sub
+
+        Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+            If disposing Then playClock.Dispose()
+            MyBase.Dispose(disposing)
+        End Sub
 
         Public Function MuteLineSPK(ByVal lineNo As Integer, ByVal mute As Boolean) As Boolean
             Return Line(lineNo) IsNot Nothing
@@ -254,6 +372,17 @@ Namespace AxVAXSIPUSERAGENTOCXLib
 
         Public Function MuteLineMIC(ByVal lineNo As Integer, ByVal mute As Boolean) As Boolean
             Return Line(lineNo) IsNot Nothing
+        End Function
+
+        ''' <summary>Mutes or unmutes the microphone / the speaker for every line.</summary>
+        Public Function MuteMic(ByVal mute As Boolean) As Boolean
+            micMuted = mute
+            Return True
+        End Function
+
+        Public Function MuteSpk(ByVal mute As Boolean) As Boolean
+            spkMuted = mute
+            Return True
         End Function
 
         Public Function ConfAllowLine(ByVal lineNo As Integer, ByVal listen As Boolean, ByVal speak As Boolean) As Boolean
@@ -289,11 +418,22 @@ Namespace AxVAXSIPUSERAGENTOCXLib
             Return True
         End Function
 
+        Public Function EnableAGC() As Boolean
+            Return True
+        End Function
+
+        Public Function DisableAGC() As Boolean
+            Return True
+        End Function
+
+        ''' <summary>The codecs offered on calls, in the order chosen.</summary>
         Public Function DeselectAllVoiceCodec() As Boolean
+            codecs.Clear()
             Return True
         End Function
 
         Public Function SelectVoiceCodec(ByVal codec As Integer) As Boolean
+            If Not codecs.Contains(codec) Then codecs.Add(codec)
             Return True
         End Function
 
@@ -337,7 +477,17 @@ Namespace AxVAXSIPUSERAGENTOCXLib
         End Function
 
         Public Function IsMicBoostEnable() As Boolean
-            Return False
+            Return micBoost
+        End Function
+
+        Public Function EnableMicBoost() As Boolean
+            micBoost = True
+            Return True
+        End Function
+
+        Public Function DisableMicBoost() As Boolean
+            micBoost = False
+            Return True
         End Function
 
         ''' <summary>Sound levels for the meters: silence, as nothing is heard here.</summary>
