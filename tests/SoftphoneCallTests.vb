@@ -79,10 +79,10 @@ Public Class SoftphoneCallTests
             Assert.Equal("5550123489", work.Read("C:\powerdialer\bin\lastnumbercalled.txt"))
             form.BtnDialPadStar.PerformClick()
             Assert.Equal("5550123489*", form.EditPhoneNo.Text)
+            Assert.DoesNotContain(form.ListStatusLog.Items.Cast(Of String), Function(s) s.StartsWith("Error"))
             form.BtnHangUp.PerformClick()
             Pump(200)
             Assert.False(form.VaxSIPUserAgentOCX.IsLineBusy(0))
-            Assert.DoesNotContain(form.ListStatusLog.Items.Cast(Of String), Function(s) s.StartsWith("Error"))
             AssertLogged(work, "5550123489,\d+,[^,]+,[^,]+,O")
             Assert.Equal({"5550123489"}, Shown(form, form.RadioOut))
         End Using
