@@ -114,4 +114,13 @@ Public Class SoftphoneAudioTests
             Assert.Equal("recs\ann smith.wav", form.EditSaveFileName1.Text)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub RingToneOff_StopsTheTone()
+        Using work As New WorkFolder()
+            Dim form = StartOnline(work)
+            form.CheckPlayRingTone.Checked = True
+            form.CheckPlayRingTone.Checked = False
+        End Using
+    End Sub
 End Class

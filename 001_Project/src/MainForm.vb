@@ -60,7 +60,7 @@ Partial Public Class MainForm
     ''' process, and each new call stops the one already playing. A call with Nothing as the name
     ''' and 0 as the flags stops a looping sound. It returns False when the sound cannot be played.
     ''' </summary>
-    Private Declare Function PlaySound Lib "winmm.dll" Alias "PlaySoundA" (ByVal lpszName As String, ByVal hModule As Integer, ByVal dwFlags As Integer) As Boolean
+    Private Declare Function PlaySound Lib "winmm.dll" Alias "PlaySoundA" (<Runtime.InteropServices.MarshalAs(Runtime.InteropServices.UnmanagedType.LPStr)> ByVal lpszName As String, ByVal hModule As Integer, ByVal dwFlags As Integer) As Boolean
     ' ====== Members ======
     ' Total line opened
     Private m_nTotalLine As Integer
