@@ -53,6 +53,12 @@ Public Class CrmPostTests
         work.Write("c:\powerdialer\bin\apilead.txt", {"[Data]"}.Concat(LeadKeys.Select(Function(k) k & "=" & If(k = empty, "", k.ToLower()))).ToArray())
     End Sub
 
+    ''' <summary>The README's example lead, without custom field names, its first name outside ASCII.</summary>
+    Private Shared Sub ExampleLead(work As WorkFolder)
+        work.Write("c:\powerdialer\bin\apilead.txt", "[Data]", "FIRSTNAME=José", "LASTNAME=Lee", "COMPANY=Acme", "ADDRESS1=1 Main St", "CITY=Dover",
+            "STATE=DE", "ZIP=19901", "PHONE1=5551234567", "EMAIL=ann@acme.example")
+    End Sub
+
     Private Shared Sub Ini(work As WorkFolder, name As String, ParamArray lines() As String)
         work.Write("c:\powerdialer\bin\" & name, {"[System]"}.Concat(lines).ToArray())
     End Sub
@@ -203,12 +209,13 @@ Public Class CrmPostTests
     End Sub
 
     ' C4: Post Now with Auto Close set. A good token lands the record, shows success and closes;
-    ' a wrong one shows the part's failure, lands nothing and leaves the form open.
+    ' a wrong one shows the part's failure, lands nothing and leaves the form open. 003, 006 and 007
+    ' post the example lead, whose name is longer in UTF-8 bytes than in characters.
 
     <Theory, InlineData(True), InlineData(False)>
     Public Sub Capsule_PostNow(goodToken As Boolean)
         Using work As New WorkFolder(), api As New CrmApi(work)
-            Lead(work)
+            ExampleLead(work)
             Ini(work, "capsuleapi.ini", "token=" & If(goodToken, Capsule, "wrong"), "autoclose=1", "apiurl=" & api.Url)
             Dim form As capsuleCrmapi.Form1 = StartPart(New capsuleCrmapi.My.MyApplication())
             Dim record = Built(form.TextBox1)
@@ -216,7 +223,7 @@ Public Class CrmPostTests
             If goodToken Then
                 Assert.Empty(dialogs)
                 Assert.Equal("capsule " & record & Environment.NewLine, api.Landed())
-                Assert.Contains("""firstName"":""firstname""", record)
+                Assert.Contains("""firstName"":""José""", record)
                 Assert.Equal("Post Sucessful", form.status.Text)
             Else
                 Assert.Equal({"You had a problem posting to the server. Check your Token."}, dialogs)
@@ -249,7 +256,7 @@ Public Class CrmPostTests
     <Theory, InlineData(True), InlineData(False)>
     Public Sub Less_PostNow(goodToken As Boolean)
         Using work As New WorkFolder(), api As New CrmApi(work)
-            Lead(work)
+            ExampleLead(work)
             Ini(work, "lessapi.ini", "token=" & If(goodToken, LessToken, "wrong"), "user=" & LessUser, "autoclose=1", "apiurl=" & api.Url)
             Dim form As lesscrmapi.Form1 = StartPart(New lesscrmapi.My.MyApplication())
             Dim record = Built(form.TextBox1)
@@ -257,7 +264,7 @@ Public Class CrmPostTests
             If goodToken Then
                 Assert.Empty(dialogs)
                 Assert.Equal("less " & record & Environment.NewLine, api.Landed())
-                Assert.Contains("""FullName"":""firstname lastname""", record)
+                Assert.Contains("""FullName"":""José Lee""", record)
                 Assert.Equal({"Post Accepted", "Record added."}, {form.status.Text, form.TextBox1.Text})
             Else
                 Assert.Equal({"You have a problem posting to the server. Check password and the token."}, dialogs)
@@ -270,7 +277,7 @@ Public Class CrmPostTests
     <Theory, InlineData(True), InlineData(False)>
     Public Sub Agile_PostNow(goodToken As Boolean)
         Using work As New WorkFolder(), api As New CrmApi(work)
-            Lead(work)
+            ExampleLead(work)
             Ini(work, "agileapi.ini", "token=" & If(goodToken, AgileToken, "wrong"), "web=" & AgileWeb, "autoclose=1", "apiurl=" & api.Url)
             Dim form As agilecrmapi.Form1 = StartPart(New agilecrmapi.My.MyApplication())
             Dim record = Built(form.TextBox1)
@@ -278,7 +285,7 @@ Public Class CrmPostTests
             If goodToken Then
                 Assert.Empty(dialogs)
                 Assert.Equal("agile " & record & Environment.NewLine, api.Landed())
-                Assert.Contains("""name"":""first_name"",""value"":""firstname""", record)
+                Assert.Contains("""name"":""first_name"",""value"":""José""", record)
                 Assert.Equal("Record added.", form.TextBox1.Text)
             Else
                 Assert.Equal({"You had a problem posting to the server. Check your Token or Email Address."}, dialogs)
@@ -319,8 +326,10 @@ Public Class CrmPostTests
         Using work As New WorkFolder()
             Dim form As WindowsApplication1.Form1 = StartPart(New WindowsApplication1.My.MyApplication())
             form.TabControl1.SelectedTab = form.TabPage2
-            ' Mono's shell-execute can't open a page here (NOTES.md): reaching it shows as Win32Exception.
-            Assert.Throws(Of ComponentModel.Win32Exception)(Sub() form.Button5.PerformClick())
+            form.TextBox3.Text = "ann@zoho.test"
+            form.TextBox4.Text = "pw"
+            Assert.True(Opens(work, "https://accounts.zoho.com/apiauthtoken/nb/create?SCOPE=ZohoCRM/crmapi&EMAIL_ID=ann@zoho.test&PASSWORD=pw&DISPLAY_NAME=dolphin",
+                AddressOf form.Button5.PerformClick))
         End Using
     End Sub
 

@@ -111,11 +111,14 @@ Public Class SoftphoneStartTests
     End Sub
 
     <Fact>
-    Public Sub Help_OpensHelpForm()
+    Public Sub Help_TutorialsOpenTheBrandsPage()
         Using work As New WorkFolder()
             Dim form = Start()
+            form.cusNumber.Text = "LT1234ABCDEFGH"
             form.helpCmd.PerformClick()
-            Assert.True(Application.OpenForms.OfType(Of Project.helpfrm)().Single().Visible)
+            Dim help = Application.OpenForms.OfType(Of Project.helpfrm)().Single()
+            Assert.True(Opens(work, "http://www.ralnefen.com/ralvonex-voice-tutorials", AddressOf help.TutorialsCmd.PerformClick))
+            Assert.True(help.IsDisposed)
         End Using
     End Sub
 End Class

@@ -93,14 +93,15 @@ Public Class StartTests
         End Using
     End Sub
 
-    ' Opening a page: Mono's shell-execute can't start a handler (NOTES.md), so reaching
-    ' Process.Start with the built address shows as its Win32Exception.
+    ' D2, P2: the page opened from the built address, then the form closes.
     <Fact>
     Public Sub DalneNia_PopRecord_OpensTheRecordAddress()
         Using work As New WorkFolder()
-            work.Write("c:\powerdialer\bin\apilead.txt", "[Data]", "phone1=555-123-4567")
+            work.Write("c:\powerdialer\bin\apilead.txt", "[Data]", "phone1=(555) 123-4567")
+            work.Write("c:\powerdialer\bin\zoomacc.ini", "[Data]", "LMWGroup=grp7")
             Dim form As DalneNia.Form1 = StartPart(New DalneNia.My.MyApplication())
-            Assert.Throws(Of ComponentModel.Win32Exception)(Sub() form.Button1.PerformClick())
+            Assert.True(Opens(work, "https://app3.records.example/lm_sp.asp?&w=grp7&phone=5551234567", AddressOf form.Button1.PerformClick))
+            Assert.True(form.IsDisposed)
         End Using
     End Sub
 
@@ -108,8 +109,9 @@ Public Class StartTests
     Public Sub Poprecord_TimerOpensTheSearchAddress()
         Using work As New WorkFolder()
             work.Write("c:\powerdialer\bin\callerid.ini", "[System]", "CallerId=5551234567")
-            StartPart(New Pop_record.My.MyApplication())
-            Assert.Throws(Of ComponentModel.Win32Exception)(Sub() Pump(1500))
+            Dim form = StartPart(New Pop_record.My.MyApplication())
+            Assert.True(Opens(work, "https://www.lessannoyingcrm.com/app/Browse?Search=555-123-4567", Sub() Pump(1500)))
+            Assert.True(form.IsDisposed)
         End Using
     End Sub
 End Class

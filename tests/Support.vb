@@ -66,6 +66,23 @@ Public Module Ui
         Return texts
     End Function
 
+    ''' <summary>
+    ''' Whether the action opens this address. Mono here runs, for Process.Start(address), the executable file
+    ''' whose path relative to the working folder is the address; a script placed there writes a mark.
+    ''' </summary>
+    Public Function Opens(work As WorkFolder, address As String, action As Action) As Boolean
+        Dim opener = IO.Path.Combine(work.Path, address)
+        Directory.CreateDirectory(IO.Path.GetDirectoryName(opener))
+        File.WriteAllText(opener, "#!/bin/sh" & vbLf & "echo opened > """ & IO.Path.Combine(work.Path, "mark") & """" & vbLf)
+        Process.Start("chmod", "+x """ & opener & """").WaitForExit()
+        action()
+        Dim until = Date.Now.AddSeconds(5)
+        While work.Read("mark") Is Nothing And Date.Now < until
+            Pump(50)
+        End While
+        Return work.Read("mark") IsNot Nothing
+    End Function
+
     ''' <summary>Lets the form's timers and queued work run for the given time.</summary>
     Public Sub Pump(milliseconds As Integer)
         Dim until = Date.Now.AddMilliseconds(milliseconds)

@@ -187,7 +187,7 @@ Public Class Form1
         req.ContentType = "application/json"
         req.Headers.Add("Authorization", "Bearer " & Token)
 
-        req.ContentLength = data.Length
+        req.ContentLength = System.Text.Encoding.UTF8.GetByteCount(data)
 
         req.Method = "POST"
         req.AllowAutoRedirect = False 'only set this to false, if you do NOT want to follow url redirection, usefull sometimes

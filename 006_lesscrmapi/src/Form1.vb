@@ -171,7 +171,7 @@ Public Class Form1
         If apiurl <> "" Then URLString = Replace(URLString, "https://api.lessannoyingcrm.com", apiurl, 1, 1)
         Dim Logon As HttpWebRequest = WebRequest.Create(URLString)
         Logon.ContentType = "application/json; charset=utf-8"
-        Logon.ContentLength = ApiDataJson.Length()
+        Logon.ContentLength = Encoding.UTF8.GetByteCount(ApiDataJson)
         Logon.Method = "POST"
         Logon.AllowAutoRedirect = False
         Dim sendStream As Stream

@@ -202,7 +202,7 @@ Public Class Form1
         request.ContentType = "application/json"
         ' The token is the Base64 text made by Button5, not the raw key.
         request.Headers.Add("Authorization", "Basic " & token)
-        request.ContentLength = q.Length
+        request.ContentLength = Encoding.UTF8.GetByteCount(q)
 
         request.Method = "POST"
         request.AllowAutoRedirect = False

@@ -85,9 +85,12 @@ Module CrmApi
         End If
     End Sub
 
+    ' A JSON object; its names may repeat, as 006 writes "" for each custom field without a name.
     Function IsJson(text As String) As Boolean
         Try
-            Return TypeOf New JavaScriptSerializer().DeserializeObject(text) Is Dictionary(Of String, Object)
+            Using reader = JsonReaderWriterFactory.CreateJsonReader(Encoding.UTF8.GetBytes(text), XmlDictionaryReaderQuotas.Max)
+                Return XElement.Load(reader).Attribute("type").Value = "object"
+            End Using
         Catch
             Return False
         End Try
