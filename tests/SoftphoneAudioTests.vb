@@ -57,6 +57,21 @@ Public Class SoftphoneAudioTests
     End Sub
 
     <Fact>
+    Public Sub KeypadDialedRecordedCall_HungUp_WaveFileNamedFromTheDialedNumber()
+        Using work As New WorkFolder()
+            Dim form = StartOnline(work)
+            For Each digit In "5550123489"
+                CType(form.Controls.Find("BtnDialPad" & digit, True).Single(), Button).PerformClick()
+            Next
+            form.BtnDial.PerformClick()
+            Pump(300)
+            Assert.True(form.VaxSIPUserAgentOCX.IsRecording(0))
+            form.BtnHangUp.PerformClick()
+            Assert.Matches("^recs\\5550123489_\d{4} \d{4} \d{2}\.wav$", Assert.Single(Saved(work)))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Messages_ListFolder_PlayChosenFileKeepsLinePlayingUntilDone()
         Using work As New WorkFolder()
             Dim folder = Path.Combine(work.Path, "c:\powerdialer\pammessages")
@@ -112,15 +127,6 @@ Public Class SoftphoneAudioTests
             FarEndHangsUp(form)
             Assert.Equal({"recs\ann smith.wav"}, Saved(work))
             Assert.Equal("recs\ann smith.wav", form.EditSaveFileName1.Text)
-        End Using
-    End Sub
-
-    <Fact>
-    Public Sub RingToneOff_StopsTheTone()
-        Using work As New WorkFolder()
-            Dim form = StartOnline(work)
-            form.CheckPlayRingTone.Checked = True
-            form.CheckPlayRingTone.Checked = False
         End Using
     End Sub
 End Class

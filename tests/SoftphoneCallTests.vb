@@ -4,7 +4,7 @@ Imports Xunit
 
 ''' <summary>
 ''' 001's calls through MainForm as its start class creates it, on the SIP stand-in; the far end
-''' is played by raising the stand-in's events (S4, S5, S6, S7, S13, cidForm of S12).
+''' is played by raising the stand-in's events (S3, S4, S5, S6, S7, S13, cidForm of S12).
 ''' </summary>
 Public Class SoftphoneCallTests
 
@@ -57,9 +57,10 @@ Public Class SoftphoneCallTests
         Return form.ListView1.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text).ToArray()
     End Function
 
-    Private Sub AssertLogged(work As WorkFolder, row As String)
+    ''' <summary>Each of the two call-log files holds these rows, in this order, and no other.</summary>
+    Private Sub AssertLogged(work As WorkFolder, ParamArray rows() As String)
         For Each day In logFiles
-            Assert.Matches("^\d+," & row & "\r?\n$", work.Read("C:\powerdialer\logs\" & day & "calllog.csv"))
+            Assert.Matches("^" & String.Concat(rows.Select(Function(row) "\d+," & row & "\r?\n")) & "$", work.Read("C:\powerdialer\logs\" & day & "calllog.csv"))
         Next
     End Sub
 
@@ -110,6 +111,56 @@ Public Class SoftphoneCallTests
             Pump(700)
             Assert.Equal("5557654321", Dialed(form, 0))
             Assert.True(form.VaxSIPUserAgentOCX.IsLineBusy(0))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ProgressiveMode_DialsCopiedNumbersInTurn_EachCallLoggedOnceUnderItsNumber()
+        Using work As New WorkFolder()
+            Dim form = Online(work)
+            form.progCheck.Checked = True
+            Clipboard.SetText("5554440011")
+            WaitFor(Function() form.VaxSIPUserAgentOCX.IsLineBusy(0))
+            Assert.Equal("5554440011", Dialed(form, 0))
+            Clipboard.SetText("5554440012")
+            WaitFor(Function() Dialed(form, 0) = "5554440012")
+            Pump(300)
+            AssertLogged(work, "5554440011,\d+,[^,]+,[^,]+,O")
+            Assert.True(form.VaxSIPUserAgentOCX.IsLineBusy(0))
+            form.BtnHangUp.PerformClick()
+            Assert.False(form.VaxSIPUserAgentOCX.IsLineBusy(0))
+            AssertLogged(work, "5554440011,\d+,[^,]+,[^,]+,O", "5554440012,\d+,[^,]+,[^,]+,O")
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub HangupLine2_EndsTheSecondCall_LogsItOnce()
+        Using work As New WorkFolder()
+            Dim form = Online(work)
+            form.CheckPlayDialTone.Checked = True ' hanging up stops the tone
+            DialAndConnect(form, "5554440003")
+            WaitFor(Function() form.cidLine1.Text = "Line-1 : BUSY")
+            form.EditTransferPhoneNo.Text = "5554440004"
+            form.CallTranClick.PerformClick()
+            Pump(200)
+            Assert.Equal("5554440004", Dialed(form, 1))
+            form.HangupLine2.PerformClick()
+            Pump(300)
+            Assert.False(form.VaxSIPUserAgentOCX.IsLineBusy(1))
+            Assert.True(form.VaxSIPUserAgentOCX.IsLineBusy(0))
+            AssertLogged(work, "5554440004,\d+,[^,]+,[^,]+,O")
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RegistrationFailure_ShowsBadRegLabelWithItsText_DoubleClickHidesIt()
+        Using work As New WorkFolder()
+            Dim form = Online(work)
+            Raise(form, "OnFailToRegisterEx", New _DVaxSIPUserAgentOCXEvents_OnFailToRegisterExEvent("403 Forbidden"))
+            Assert.True(form.BadRegLabel.Visible)
+            Assert.StartsWith("Registering failed.", form.BadRegLabel.Text)
+            GetType(Control).GetMethod("OnDoubleClick", Hidden).Invoke(form.BadRegLabel, {EventArgs.Empty})
+            Assert.False(form.BadRegLabel.Visible)
         End Using
     End Sub
 

@@ -29,6 +29,9 @@ Public Class WorkFolder
 
     Public Sub Dispose() Implements IDisposable.Dispose
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            ' 001's MainForm has no Dispose override that disposes its components, as the other forms'
+            ' designers do, so its timers would go on running into the next test: they are disposed here.
+            CType(f.GetType().GetField("components", BindingFlags.Instance Or BindingFlags.NonPublic)?.GetValue(f), IDisposable)?.Dispose()
             f.Dispose()
         Next
         Environment.CurrentDirectory = previous

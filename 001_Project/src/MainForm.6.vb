@@ -374,8 +374,9 @@ Partial Public Class MainForm
     End Sub
 
     ''' <summary>
-    ''' Dials EditPhoneNo on a free line and notes the call: the number for RedialClick, and the
-    ''' number and type "O" of that line for the call-log row that OnDisconnectCall writes.
+    ''' Dials EditPhoneNo on a free line and notes the call: the number for RedialClick and for the
+    ''' recording's name, and the number and type "O" of that line for the call-log row that
+    ''' OnDisconnectCall writes.
     ''' </summary>
     Private Sub BtnDial_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnDial.Click
         Dim nLineIndex As Integer
@@ -395,6 +396,7 @@ Partial Public Class MainForm
 
         AddToStatusLog("Line-" & Str(nLineIndex + 1) & ": Dialing.")
         Me.ListLines.Items.Item(nLineIndex) = "Line-" & Trim(Str(nLineIndex + 1)) & " : CONNECTING"
+        PhoneNumTxT.Text = EditPhoneNo.Text
         If nLineIndex = 0 Then cidLogNum1.Text = EditPhoneNo.Text : callt.Text = "O"
         If nLineIndex = 1 Then cidLogNum2.Text = EditPhoneNo.Text : callt1.Text = "O"
         Answer2.Visible = False
@@ -406,10 +408,14 @@ Partial Public Class MainForm
     End Sub
 
     ''' <summary>
-    ''' Hangs up the selected line; OnDisconnectCall then logs the call.
+    ''' Hangs up the selected line and at once logs the call and resets the form, as
+    ''' OnDisconnectCall does when the far end hangs up.
     ''' </summary>
     Private Sub BtnHangUp_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtnHangUp.Click
-        If Not VaxSIPUserAgentOCX.Disconnect(Me.ListLines.SelectedIndex) Then
+        Dim nLineIndex As Integer = Me.ListLines.SelectedIndex
+        If VaxSIPUserAgentOCX.Disconnect(nLineIndex) Then
+            VaxSIPUserAgentOCX_OnDisconnectCall(VaxSIPUserAgentOCX, New AxVAXSIPUSERAGENTOCXLib._DVaxSIPUserAgentOCXEvents_OnDisconnectCallEvent(nLineIndex))
+        Else
             ErrorMessages()
         End If
     End Sub

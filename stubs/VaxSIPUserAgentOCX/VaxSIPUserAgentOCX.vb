@@ -205,19 +205,19 @@ Namespace AxVAXSIPUSERAGENTOCXLib
             Return True
         End Function
 
-        ''' <summary>Ends the call on the line: the line is free again, and OnDisconnectCall follows.</summary>
-        Private Function EndCall(ByVal lineNo As Integer) As Boolean
+        ''' <summary>Ends the call on the line: the line is free again, and OnDisconnectCall follows unless this phone hung up.</summary>
+        Private Function EndCall(ByVal lineNo As Integer, Optional ByVal raise As Boolean = True) As Boolean
             Dim state As LineState = Line(lineNo)
             If state Is Nothing Then Return False
             If Not state.Busy Then Return Fail("No call on line " & lineNo & ".")
             state.Busy = False : state.Hold = False : state.Recording = False : state.Playing = False
             state.Recorded.Stop() : state.Played.Stop()
-            Later(Sub() RaiseEvent OnDisconnectCall(Me, New _DVaxSIPUserAgentOCXEvents_OnDisconnectCallEvent(lineNo)))
+            If raise Then Later(Sub() RaiseEvent OnDisconnectCall(Me, New _DVaxSIPUserAgentOCXEvents_OnDisconnectCallEvent(lineNo)))
             Return True
         End Function
 
         Public Function Disconnect(ByVal lineNo As Integer) As Boolean
-            Return EndCall(lineNo)
+            Return EndCall(lineNo, False)
         End Function
 
         ''' <summary>The far end takes the transfer, then leaves this line.</summary>
