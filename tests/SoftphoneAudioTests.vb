@@ -16,22 +16,15 @@ Public Class SoftphoneAudioTests
         Return form
     End Function
 
-    ''' <summary>The far end's step: its event raised through the event's backing field.</summary>
-    Private Shared Sub FarEnd(form As Project.MainForm, name As String, args As Object)
-        Dim ocx = form.VaxSIPUserAgentOCX
-        CType(ocx.GetType().GetField(name & "Event", Hidden).GetValue(ocx), [Delegate]).DynamicInvoke(ocx, args)
-        Pump(300)
-    End Sub
-
     ''' <summary>555-123-4567 calls; the agent answers.</summary>
     Private Shared Sub AnswerCall(form As Project.MainForm)
-        FarEnd(form, "OnIncomingCall", New AxVAXSIPUSERAGENTOCXLib._DVaxSIPUserAgentOCXEvents_OnIncomingCallEvent("c1", "Ann", "+15551234567"))
+        FarEnd(form, "OnIncomingCall", New AxVAXSIPUSERAGENTOCXLib._DVaxSIPUserAgentOCXEvents_OnIncomingCallEvent("c1", "Ann", "+15551234567"), 300)
         form.Button5.PerformClick()
         Pump(300)
     End Sub
 
     Private Shared Sub FarEndHangsUp(form As Project.MainForm)
-        FarEnd(form, "OnDisconnectCall", New AxVAXSIPUSERAGENTOCXLib._DVaxSIPUserAgentOCXEvents_OnDisconnectCallEvent(0))
+        FarEnd(form, "OnDisconnectCall", New AxVAXSIPUSERAGENTOCXLib._DVaxSIPUserAgentOCXEvents_OnDisconnectCallEvent(0), 300)
     End Sub
 
     Private Shared Function Saved(work As WorkFolder) As String()

@@ -20,25 +20,11 @@ Public Class SoftphoneCallTests
         Return form
     End Function
 
-    Private Shared Sub WaitFor(done As Func(Of Boolean))
-        Dim until = Date.Now.AddSeconds(10)
-        While Not done() AndAlso Date.Now < until
-            Pump(50)
-        End While
-    End Sub
-
     ''' <summary>The number that the stand-in's line was last given (dialed or transferred to).</summary>
     Private Shared Function Dialed(form As Project.MainForm, line As Integer) As String
         Dim lines As IDictionary = GetType(AxVaxSIPUserAgentOCX).GetField("lines", Hidden).GetValue(form.VaxSIPUserAgentOCX)
         Return lines(line).GetType().GetField("Number").GetValue(lines(line))
     End Function
-
-    ''' <summary>The far end: raises the stand-in's event through its backing field.</summary>
-    Private Shared Sub Raise(form As Project.MainForm, name As String, args As Object)
-        Dim handler As [Delegate] = GetType(AxVaxSIPUserAgentOCX).GetField(name & "Event", Hidden).GetValue(form.VaxSIPUserAgentOCX)
-        handler.DynamicInvoke(form.VaxSIPUserAgentOCX, args)
-        Pump(100)
-    End Sub
 
     Private Shared Function Incoming(callId As String, name As String, number As String) As Object
         Return New _DVaxSIPUserAgentOCXEvents_OnIncomingCallEvent(callId, name, number)
@@ -156,7 +142,7 @@ Public Class SoftphoneCallTests
     Public Sub RegistrationFailure_ShowsBadRegLabelWithItsText_DoubleClickHidesIt()
         Using work As New WorkFolder()
             Dim form = Online(work)
-            Raise(form, "OnFailToRegisterEx", New _DVaxSIPUserAgentOCXEvents_OnFailToRegisterExEvent("403 Forbidden"))
+            FarEnd(form, "OnFailToRegisterEx", New _DVaxSIPUserAgentOCXEvents_OnFailToRegisterExEvent("403 Forbidden"))
             Assert.True(form.BadRegLabel.Visible)
             Assert.StartsWith("Registering failed.", form.BadRegLabel.Text)
             GetType(Control).GetMethod("OnDoubleClick", Hidden).Invoke(form.BadRegLabel, {EventArgs.Empty})
@@ -168,7 +154,7 @@ Public Class SoftphoneCallTests
     Public Sub IncomingCall_ShowsCaller_AcceptWritesCallerId_LoggedAsIn()
         Using work As New WorkFolder()
             Dim form = Online(work)
-            Raise(form, "OnIncomingCall", Incoming("c1", "+1Ann Lee", "+15551234567"))
+            FarEnd(form, "OnIncomingCall", Incoming("c1", "+1Ann Lee", "+15551234567"))
             Assert.Equal("Ann Lee", form.CIDNameLab.Text)
             Assert.Equal("5551234567", form.EditPhoneNo.Text)
             Assert.True(form.RejectClick.Visible)
@@ -187,7 +173,7 @@ Public Class SoftphoneCallTests
     Public Sub IncomingCall_Reject_LogsMissed()
         Using work As New WorkFolder()
             Dim form = Online(work)
-            Raise(form, "OnIncomingCall", Incoming("c1", "Ann", "5551234567"))
+            FarEnd(form, "OnIncomingCall", Incoming("c1", "Ann", "5551234567"))
             form.BtnReject.PerformClick()
             Assert.Empty(form.ListIncomingCall.Items)
             Assert.False(form.RejectClick.Visible)
@@ -201,7 +187,7 @@ Public Class SoftphoneCallTests
             Dim form = Online(work)
             DialAndConnect(form, "5550000001")
             WaitFor(Function() form.cidLine1.Text = "Line-1 : BUSY")
-            Raise(form, "OnIncomingCall", Incoming("c2", "Bob", "5550000002"))
+            FarEnd(form, "OnIncomingCall", Incoming("c2", "Bob", "5550000002"))
             AssertLogged(work, "5550000002,0,[^,]+,[^,]+,M")
             Assert.True(form.missedCallLabel.Visible)
             Assert.True(form.VaxSIPUserAgentOCX.IsLineBusy(0))

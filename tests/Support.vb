@@ -79,12 +79,24 @@ Public Module Ui
         File.WriteAllText(opener, "#!/bin/sh" & vbLf & "echo opened > """ & IO.Path.Combine(work.Path, "mark") & """" & vbLf)
         Process.Start("chmod", "+x """ & opener & """").WaitForExit()
         action()
-        Dim until = Date.Now.AddSeconds(5)
-        While work.Read("mark") Is Nothing And Date.Now < until
-            Pump(50)
-        End While
+        WaitFor(Function() work.Read("mark") IsNot Nothing)
         Return work.Read("mark") IsNot Nothing
     End Function
+
+    ''' <summary>Lets the forms run until done() holds, for ten seconds at the most.</summary>
+    Public Sub WaitFor(done As Func(Of Boolean))
+        Dim until = Date.Now.AddSeconds(10)
+        While Not done() AndAlso Date.Now < until
+            Pump(50)
+        End While
+    End Sub
+
+    ''' <summary>The far end of 001's calls: raises the SIP stand-in's event through its backing field, then lets the form run.</summary>
+    Public Sub FarEnd(form As Project.MainForm, name As String, args As Object, Optional settle As Integer = 100)
+        Dim ocx = form.VaxSIPUserAgentOCX
+        CType(ocx.GetType().GetField(name & "Event", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(ocx), [Delegate]).DynamicInvoke(ocx, args)
+        Pump(settle)
+    End Sub
 
     ''' <summary>Lets the form's timers and queued work run for the given time.</summary>
     Public Sub Pump(milliseconds As Integer)
