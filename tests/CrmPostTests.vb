@@ -253,6 +253,39 @@ Public Class CrmPostTests
         End Using
     End Sub
 
+    ''' <summary>005 with a lead whose fields hold XML's and a form body's own characters, and a name outside ASCII.</summary>
+    <Fact>
+    Public Sub Zoho_PostNow_FieldsWithAmpersandAngleAndAccent_LandWhole()
+        Using work As New WorkFolder(), api As New CrmApi(work)
+            work.Write("c:\powerdialer\bin\apilead.txt", "[Data]", "COMPANY=Smith & Sons <Ltd>", "FIRSTNAME=José", "NOTE=a+b=c")
+            Ini(work, "zohoapi.ini", "token=" & Zoho, "apiurl=" & api.Url)
+            Dim form As WindowsApplication1.Form1 = StartPart(New WindowsApplication1.My.MyApplication())
+            Dim record = Built(form.TextBox1)
+            Assert.Empty(AnswerDialogs(AddressOf form.Button4.PerformClick))
+            Assert.Equal("Record added.", form.TextBox1.Text)
+            Assert.Equal("zoho " & record & Environment.NewLine, api.Landed())
+            Dim fields = XDocument.Parse(record).Descendants("FL").ToLookup(Function(f) f.Attribute("val").Value, Function(f) f.Value)
+            Assert.Equal({"Smith & Sons <Ltd>", "José", "a+b=c"}, {fields("Company").Single(), fields("First Name").Single(), fields("Description").Single()})
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Zoho_PostNow_NoServer_ShowsErrorAndStaysOpen()
+        Using work As New WorkFolder()
+            Lead(work)
+            Dim probe As New TcpListener(IPAddress.Loopback, 0)
+            probe.Start()
+            Ini(work, "zohoapi.ini", "token=" & Zoho, "autoclose=1", "apiurl=http://127.0.0.1:" & CType(probe.LocalEndpoint, IPEndPoint).Port)
+            probe.Stop()
+            Dim form As WindowsApplication1.Form1 = StartPart(New WindowsApplication1.My.MyApplication())
+            Built(form.TextBox1)
+            Assert.Empty(AnswerDialogs(AddressOf form.Button4.PerformClick))
+            Assert.Equal("Error check token or data format.", form.TextBox1.Text)
+            Assert.True(form.Button4.Enabled)
+            Assert.False(form.IsDisposed)
+        End Using
+    End Sub
+
     <Theory, InlineData(True), InlineData(False)>
     Public Sub Less_PostNow(goodToken As Boolean)
         Using work As New WorkFolder(), api As New CrmApi(work)
@@ -321,14 +354,15 @@ Public Class CrmPostTests
         End Using
     End Sub
 
-    <Fact>
-    Public Sub Zoho_GetToken_OpensTheTokenAddress()
+    ''' <summary>The email and password go into the address encoded, so a password holding "&amp;" or a space stays whole.</summary>
+    <Theory, InlineData("pw", "pw"), InlineData("p&w 1", "p%26w+1")>
+    Public Sub Zoho_GetToken_OpensTheTokenAddress(password As String, inAddress As String)
         Using work As New WorkFolder()
             Dim form As WindowsApplication1.Form1 = StartPart(New WindowsApplication1.My.MyApplication())
             form.TabControl1.SelectedTab = form.TabPage2
             form.TextBox3.Text = "ann@zoho.test"
-            form.TextBox4.Text = "pw"
-            Assert.True(Opens(work, "https://accounts.zoho.com/apiauthtoken/nb/create?SCOPE=ZohoCRM/crmapi&EMAIL_ID=ann@zoho.test&PASSWORD=pw&DISPLAY_NAME=dolphin",
+            form.TextBox4.Text = password
+            Assert.True(Opens(work, "https://accounts.zoho.com/apiauthtoken/nb/create?SCOPE=ZohoCRM/crmapi&EMAIL_ID=ann%40zoho.test&PASSWORD=" & inAddress & "&DISPLAY_NAME=dolphin",
                 AddressOf form.Button5.PerformClick))
         End Using
     End Sub

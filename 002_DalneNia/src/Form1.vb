@@ -1,7 +1,7 @@
 Public Class Form1
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         Dim url As String
-        url = "https://app3.records.example/lm_sp.asp?&w=" & TextBox3.Text & "&phone=" & TextBox1.Text
+        url = "https://app3.records.example/lm_sp.asp?&w=" & Uri.EscapeDataString(TextBox3.Text) & "&phone=" & TextBox1.Text
         Process.Start(url)
         Me.Dispose()
     End Sub

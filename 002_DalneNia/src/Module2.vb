@@ -39,8 +39,9 @@ Module Module2
 
             Dim Temp As String
 
-            ' Failure returns zero rather than raising, so the catch does not see it.
+            ' Failure returns zero rather than raising, so it is shown here.
             Temp = WritePrivateProfileString(iSection, iKeyName, iNewString, iFileName)
+            If Temp = "0" Then MsgBox("Could not save " & iKeyName & " to " & iFileName)
         Catch e As Exception
             MsgBox(e.Message)
         End Try

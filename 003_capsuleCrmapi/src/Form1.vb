@@ -28,6 +28,7 @@ Public Class Form1
 
         readstream = New StreamReader(resp.GetResponseStream())
         Dim everything As String = readstream.ReadToEnd()
+        resp.Close()
 
         Return everything
     End Function
@@ -200,6 +201,7 @@ Public Class Form1
 
         readstream = New StreamReader(resp.GetResponseStream())
         status.Text = readstream.ReadToEnd()
+        resp.Close()
 
         ' Reached only when GetResponse succeeded. The response body read above is replaced by
         ' this fixed text.

@@ -20,7 +20,8 @@ Public Class Form1
 
         Dim responseStream As Stream = response.GetResponseStream()
         Dim reader As StreamReader = New StreamReader(responseStream)
-        Return reader.ReadToEnd()
+        postData = reader.ReadToEnd()
+        response.Close()
     End Function
     Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         On Error Resume Next
@@ -74,15 +75,15 @@ Public Class Form1
     Private Sub Button6_Click(sender As Object, e As EventArgs) Handles Button6.Click
 
         Dim z0 = """"
-        Dim z1 = "<Leads><row no=" & z0 & "1" & z0 & "><FL val=" & z0 & "Lead Source" & z0 & ">Dolphin Api</FL><FL val=" & z0 & "Company" & z0 & ">" & com.Text & "</FL>"
-        Dim z2 = "<FL val=" & z0 & "First Name" & z0 & ">" & fn.Text & "</FL><FL val=" & z0 & "Last Name" & z0 & ">" & ln.Text & "</FL><FL val=" & z0 & "Email" & z0 & ">" & email.Text & "</FL>"
-        Dim z3 = "<FL val=" & z0 & "Title" & z0 & ">" & title.Text & "</FL><FL val=" & z0 & "Phone" & z0 & ">" & p1.Text & "</FL><FL val=" & z0 & "Home Phone" & z0 & ">" & p2.Text & "</FL>"
-        Dim z4 = "<FL val=" & z0 & "Other Phone" & z0 & ">" & p3.Text & "</FL><FL val=" & z0 & "Fax" & z0 & ">" & fax.Text & "</FL><FL val=" & z0 & "Mobile" & z0 & ">" & p2.Text & "</FL><FL val=" & z0 & "Lead Status" & z0 & ">" & last.Text & "</FL>"
-        Dim z5 = "<FL val=" & z0 & "City" & z0 & ">" & city.Text & "</FL><FL val=" & z0 & "Street" & z0 & ">" & ad1.Text & "</FL><FL val=" & z0 & "State" & z0 & ">" & st.Text & "</FL><FL val=" & z0 & "Zip Code" & z0 & ">" & zip.Text & "</FL>"
-        Dim z6 = "<FL val=" & z0 & "Country" & z0 & "> </FL><FL val=" & z0 & "Website" & z0 & ">" & web.Text & "</FL><FL val=" & z0 & "Industry" & z0 & "></FL><FL val=" & z0 & "Description" & z0 & ">" & note.Text & "</FL>"
-        Dim z7 = "<FL val=" & z0 & l1.Text & z0 & ">" & u1.Text & "</FL><FL val=" & z0 & l2.Text & z0 & ">" & u2.Text & "</FL><FL val=" & z0 & l3.Text & z0 & ">" & u3.Text & "</FL><FL val=" & z0 & l4.Text & z0 & ">" & u4.Text & "</FL><FL val=" & z0 & l5.Text & z0 & ">" & u5.Text & "</FL>"
-        Dim z8 = "<FL val=" & z0 & l6.Text & z0 & ">" & u6.Text & "</FL><FL val=" & z0 & l7.Text & z0 & ">" & u7.Text & "</FL><FL val=" & z0 & l8.Text & z0 & ">" & u8.Text & "</FL>"
-        Dim z9 = "<FL val=" & z0 & l9.Text & z0 & ">" & u9.Text & "</FL><FL val=" & z0 & l10.Text & z0 & ">" & u10.Text & "</FL>"
+        Dim z1 = "<Leads><row no=" & z0 & "1" & z0 & "><FL val=" & z0 & "Lead Source" & z0 & ">Dolphin Api</FL><FL val=" & z0 & "Company" & z0 & ">" & SecurityElement.Escape(com.Text) & "</FL>"
+        Dim z2 = "<FL val=" & z0 & "First Name" & z0 & ">" & SecurityElement.Escape(fn.Text) & "</FL><FL val=" & z0 & "Last Name" & z0 & ">" & SecurityElement.Escape(ln.Text) & "</FL><FL val=" & z0 & "Email" & z0 & ">" & SecurityElement.Escape(email.Text) & "</FL>"
+        Dim z3 = "<FL val=" & z0 & "Title" & z0 & ">" & SecurityElement.Escape(title.Text) & "</FL><FL val=" & z0 & "Phone" & z0 & ">" & SecurityElement.Escape(p1.Text) & "</FL><FL val=" & z0 & "Home Phone" & z0 & ">" & SecurityElement.Escape(p2.Text) & "</FL>"
+        Dim z4 = "<FL val=" & z0 & "Other Phone" & z0 & ">" & SecurityElement.Escape(p3.Text) & "</FL><FL val=" & z0 & "Fax" & z0 & ">" & SecurityElement.Escape(fax.Text) & "</FL><FL val=" & z0 & "Mobile" & z0 & ">" & SecurityElement.Escape(p2.Text) & "</FL><FL val=" & z0 & "Lead Status" & z0 & ">" & SecurityElement.Escape(last.Text) & "</FL>"
+        Dim z5 = "<FL val=" & z0 & "City" & z0 & ">" & SecurityElement.Escape(city.Text) & "</FL><FL val=" & z0 & "Street" & z0 & ">" & SecurityElement.Escape(ad1.Text) & "</FL><FL val=" & z0 & "State" & z0 & ">" & SecurityElement.Escape(st.Text) & "</FL><FL val=" & z0 & "Zip Code" & z0 & ">" & SecurityElement.Escape(zip.Text) & "</FL>"
+        Dim z6 = "<FL val=" & z0 & "Country" & z0 & "> </FL><FL val=" & z0 & "Website" & z0 & ">" & SecurityElement.Escape(web.Text) & "</FL><FL val=" & z0 & "Industry" & z0 & "></FL><FL val=" & z0 & "Description" & z0 & ">" & SecurityElement.Escape(note.Text) & "</FL>"
+        Dim z7 = "<FL val=" & z0 & SecurityElement.Escape(l1.Text) & z0 & ">" & SecurityElement.Escape(u1.Text) & "</FL><FL val=" & z0 & SecurityElement.Escape(l2.Text) & z0 & ">" & SecurityElement.Escape(u2.Text) & "</FL><FL val=" & z0 & SecurityElement.Escape(l3.Text) & z0 & ">" & SecurityElement.Escape(u3.Text) & "</FL><FL val=" & z0 & SecurityElement.Escape(l4.Text) & z0 & ">" & SecurityElement.Escape(u4.Text) & "</FL><FL val=" & z0 & SecurityElement.Escape(l5.Text) & z0 & ">" & SecurityElement.Escape(u5.Text) & "</FL>"
+        Dim z8 = "<FL val=" & z0 & SecurityElement.Escape(l6.Text) & z0 & ">" & SecurityElement.Escape(u6.Text) & "</FL><FL val=" & z0 & SecurityElement.Escape(l7.Text) & z0 & ">" & SecurityElement.Escape(u7.Text) & "</FL><FL val=" & z0 & SecurityElement.Escape(l8.Text) & z0 & ">" & SecurityElement.Escape(u8.Text) & "</FL>"
+        Dim z9 = "<FL val=" & z0 & SecurityElement.Escape(l9.Text) & z0 & ">" & SecurityElement.Escape(u9.Text) & "</FL><FL val=" & z0 & SecurityElement.Escape(l10.Text) & z0 & ">" & SecurityElement.Escape(u10.Text) & "</FL>"
         Dim z10 = "</row></Leads>"
 
         TextBox1.Text = z1 & z2 & z3 & z4 & z5 & z6 & z7 & z8 & z9 & z10
@@ -104,14 +105,14 @@ Public Class Form1
 
     Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
 
-        On Error Resume Next
+        On Error GoTo failed
 
         Dim url = "https://crm.zoho.com/crm/private/xml/Leads/insertRecords?newFormat=1&authtoken=" & TextBox2.Text
         ' apiurl in [System] of the INI, when set, takes the place of the CRM's scheme and host
         ' (for example http://127.0.0.1:8080 for the stubs/crmapi stand-in).
         Dim apiurl As String = ReadINI("System", "apiurl", "c:\powerdialer\bin\zohoapi.ini")
         If apiurl <> "" Then url = Replace(url, "https://crm.zoho.com", apiurl, 1, 1)
-        Dim post = "&scope=" & "&crmapi" & "&xmlData=" & TextBox1.Text
+        Dim post = "&scope=" & "crmapi" & "&xmlData=" & WebUtility.UrlEncode(TextBox1.Text)
 
 
         Dim request As Net.HttpWebRequest = HttpWebRequest.Create(url)
@@ -130,6 +131,7 @@ Public Class Form1
 
 
         TextBox1.Text = reader.ReadToEnd()
+        response.Close()
 
         Dim hdr_pos As Integer
         Dim msgResult As String
@@ -158,6 +160,9 @@ Public Class Form1
         If CheckBox1.CheckState = CheckState.Checked Then
             Me.Dispose()
         End If
+        Exit Sub
+failed:
+        TextBox1.Text = "Error check token or data format."
     End Sub
 
     Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click
@@ -167,7 +172,7 @@ Public Class Form1
         Dim pwd As String = "&PASSWORD="
         Dim caption As String = "&DISPLAY_NAME=dolphin"
 
-        message = uri & TextBox3.Text & pwd & TextBox4.Text & caption
+        message = uri & WebUtility.UrlEncode(TextBox3.Text) & pwd & WebUtility.UrlEncode(TextBox4.Text) & caption
 
         target = message
 

@@ -22,6 +22,7 @@ Public Class Form1
         Dim webresponse As HttpWebResponse = Logon.GetResponse()
         Dim sr As StreamReader = New StreamReader(webresponse.GetResponseStream())
         Dim CodeSource As String = sr.ReadToEnd()
+        webresponse.Close()
         Return CodeSource
     End Function
     Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -183,6 +184,7 @@ Public Class Form1
         ' Encoding.Default is the system ANSI code page.
         Dim sr As StreamReader = New StreamReader(webresponse.GetResponseStream(), Encoding.Default)
         status.Text = sr.ReadToEnd()
+        webresponse.Close()
         TextBox1.Text = "Record added."
         status.Text = "Post Accepted"
         ' This is reached only after a response without error, so auto close never fires on

@@ -33,7 +33,8 @@ Public Class Form1
 
         Dim respStreamReader As StreamReader = New StreamReader(respStream)
 
-        Return respStreamReader.ReadToEnd
+        postData = respStreamReader.ReadToEnd
+        HttpWebResponse.Close()
 
 
     End Function
@@ -219,6 +220,7 @@ Public Class Form1
 
 
         status.Text = respStreamReader.ReadToEnd
+        HttpWebResponse.Close()
 
         Dim mas As String = "Post Sucessful"
 

@@ -68,12 +68,15 @@ Module CrmApi
                 Send(context, 200, "{""saved"":true}")
             End If
         ElseIf path = "/crm/private/xml/Leads/insertRecords" Then
-            ' 005: authtoken is in the address and the XML record is the form field xmlData. The
-            ' caller reads the element name between "</message></" and "></response>": "error" is
-            ' a failure, anything else a success, so both answers are 200.
-            Dim record As String = HttpUtility.ParseQueryString(body)("xmlData")
+            ' 005: authtoken is in the address; the form fields scope (crmapi) and xmlData, the XML
+            ' record, are the body. The caller reads the element name between "</message></" and
+            ' "></response>": "error" is a failure, anything else a success, so both answers are 200.
+            Dim form = HttpUtility.ParseQueryString(body)
+            Dim record As String = form("xmlData")
             If req.QueryString("authtoken") <> arg(7) Then
                 Send(context, 200, "<response><error><message>bad authtoken</message></error></response>")
+            ElseIf form("scope") <> "crmapi" Then
+                Send(context, 200, "<response><error><message>bad scope</message></error></response>")
             ElseIf Not IsXml(record) Then
                 Send(context, 200, "<response><error><message>bad xmlData</message></error></response>")
             Else
