@@ -110,6 +110,68 @@ Public Class SoftphoneStartTests
         End Using
     End Sub
 
+    Private Const Book = "C:\powerdialer\phonebooks\phonebook1.csv"
+
+    ''' <summary>Starts the softphone on a phonebook of these lines and opens the phonebook form from it.</summary>
+    Private Shared Function OpenBook(work As WorkFolder, ParamArray lines() As String) As Project.phonebook
+        work.Write(Book, lines)
+        Start().editBookCmd.PerformClick()
+        Return Application.OpenForms.OfType(Of Project.phonebook)().Single()
+    End Function
+
+    <Fact>
+    Public Sub Phonebook_EditWithSeveralSelectedReplacesTheRowShown()
+        Using work As New WorkFolder()
+            Dim pb = OpenBook(work, "Adams,Ann,5550000001,,,,,1", "Baker,Bob,5550000002,,,,,1")
+            pb.lsv.Items(0).Selected = True
+            pb.lsv.Items(1).Selected = True
+            Assert.Equal("Bob", pb.TextBox2.Text)
+            pb.editRecCmd.PerformClick()
+            pb.TextBox3.Text = "5550000009"
+            pb.Button1.PerformClick()
+            Assert.Contains("Adams,Ann,5550000001,,,,,1", work.Read(Book))
+            Assert.Contains("Baker,Bob,5550000009,,,,", work.Read(Book))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Phonebook_EditIsOffWhenTheRowIsDeselected()
+        Using work As New WorkFolder()
+            Dim pb = OpenBook(work, "Adams,Ann,5550000001,,,,,1")
+            pb.lsv.Items(0).Selected = True
+            Assert.True(pb.editRecCmd.Enabled)
+            pb.lsv.Items(0).Selected = False
+            Assert.False(pb.editRecCmd.Enabled)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Phonebook_FailedSaveOrReloadIsShown()
+        Using work As New WorkFolder()
+            Dim pb = OpenBook(work, "Adams,Ann,5550000001,,,,,1")
+            IO.File.Delete(IO.Path.Combine(work.Path, Book))
+            IO.Directory.CreateDirectory(IO.Path.Combine(work.Path, Book))
+            pb.Button2.PerformClick()
+            pb.TextBox1.Text = "Baker"
+            Assert.Single(AnswerDialogs(AddressOf pb.Button1.PerformClick))
+            Assert.Single(AnswerDialogs(AddressOf pb.LoadUpdate.PerformClick))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Phonebook_CommaInAValueKeepsTheColumns()
+        Using work As New WorkFolder()
+            Dim pb = OpenBook(work, "Adams,Ann,5550000001,,,,,1")
+            pb.Button2.PerformClick()
+            pb.TextBox1.Text = "Baker"
+            pb.TextBox2.Text = "Bob, Jr."
+            pb.TextBox7.Text = "bob@x.example"
+            pb.Button1.PerformClick()
+            Dim baker = pb.lsv.Items.Cast(Of ListViewItem).First(Function(i) i.Text = "Baker")
+            Assert.Equal({"Baker", "Bob; Jr.", "", "", "", "", "bob@x.example"}, baker.SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(x) x.Text))
+        End Using
+    End Sub
+
     <Fact>
     Public Sub Help_TutorialsOpenTheBrandsPage()
         Using work As New WorkFolder()

@@ -218,8 +218,7 @@ Partial Public Class MainForm
         EditPlayFileName.Text = "c:\powerdialer\pammessages\" & ListBox1.Text
     End Sub
     Private Sub loadBook_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles loadBook.Click
-        ' Until the columns are built, an error jumps to booknone. That label rebuilds the log
-        ' list ListView1, not lsv.
+        ' Until the columns are built, an error jumps to booknone, which shows an empty phonebook.
         On Error GoTo booknone
 
         Dim ts As System.IO.StreamReader
@@ -275,19 +274,21 @@ Partial Public Class MainForm
         Exit Sub
 
 booknone:
-        With Me.ListView1
+        With Me.lsv
             .Clear()
             .View = View.Details
             .FullRowSelect = True
             .GridLines = True
             .LabelEdit = True
             .MultiSelect = True
-            .Columns.Add("rec", 1, HorizontalAlignment.Left)
-            .Columns.Add("Number", 75, HorizontalAlignment.Left)
-            .Columns.Add("Sec", 33, HorizontalAlignment.Left)
-            .Columns.Add("Date", 56, HorizontalAlignment.Left)
-            .Columns.Add("Time", 58, HorizontalAlignment.Left)
-            .Columns.Add("T", 20, HorizontalAlignment.Left)
+            .Columns.Add("Last Name", 120, HorizontalAlignment.Left)
+            .Columns.Add("First Name", 120, HorizontalAlignment.Left)
+            .Columns.Add("Work", 100, HorizontalAlignment.Right)
+            .Columns.Add("Mobile", 100, HorizontalAlignment.Right)
+            .Columns.Add("Home", 100, HorizontalAlignment.Right)
+            .Columns.Add("Other", 100, HorizontalAlignment.Right)
+            .Columns.Add("Email", 100, HorizontalAlignment.Left)
+            .Columns.Add("Rec", 10, HorizontalAlignment.Left)
 
 
         End With
@@ -439,8 +440,7 @@ booknone:
         ' runs the loop once.
         i = lsv.Columns.Count - 1
         If i < 1 Then i = 1
-        ' A row with fewer fields than columns throws on SubItems(j). It is caught here, which
-        ' stops copying that row's remaining fields.
+        ' A row with fewer fields than columns leaves the remaining boxes empty.
         Try
             With lsv
                 For Each lv In .SelectedItems
@@ -448,10 +448,10 @@ booknone:
                     TextBox1.Text = ExtractedPhoneNo
                     For j = 1 To i
                         If j < i Then
-                            ExtractedPhoneNo = lv.SubItems(j).Text
+                            ExtractedPhoneNo = If(j < lv.SubItems.Count, lv.SubItems(j).Text, "")
                             mytext2(j).Text = ExtractedPhoneNo
                         Else
-                            ExtractedPhoneNo = lv.SubItems(j).Text
+                            ExtractedPhoneNo = If(j < lv.SubItems.Count, lv.SubItems(j).Text, "")
                         End If
                     Next
                     ExtractedPhoneNo = ""
@@ -603,7 +603,7 @@ booknone:
             ListView1.Items.Add(lvItem)
         Next
 
-        lsv.Sort()
+        ListView1.Sort()
         ts.Close()
         Exit Sub
 

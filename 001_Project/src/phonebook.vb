@@ -33,7 +33,7 @@ Public Class phonebook
             .GridLines = True
             .LabelEdit = True
             ' This replaces the designer's single-select setting. Remove deletes every selected
-            ' row, while edit replaces only the first.
+            ' row, while edit replaces the last, whose values the boxes hold.
             .MultiSelect = True
             .Columns.Add("Last Name", 100, HorizontalAlignment.Left)
             .Columns.Add("First Name", 100, HorizontalAlignment.Left)
@@ -80,8 +80,9 @@ Public Class phonebook
 
 
 ' This is reached on success and when opening the file fails, so the window is made topmost either
-' way.
+' way. A file that is there but cannot be read is reported, since a save would overwrite it.
 ErrorTrap:
+        If Err.Number <> 0 And File.Exists("C:\powerdialer\phonebooks\phonebook1.csv") Then MsgBox(Err.Description, MsgBoxStyle.Exclamation, "Load Error")
         Me.TopMost = True
     End Sub
 
@@ -112,9 +113,9 @@ ErrorTrap:
                 ' // LOOP THROUGH EACH OF THE SUBITEMS
                 Dim s As ListViewItem.ListViewSubItem
                 For Each s In i.SubItems
-                    ' Every subitem is written, including Rec. Values are not quoted, so a comma
-                    ' inside one becomes an extra field on reload.
-                    line &= s.Text & ","
+                    ' Every subitem is written, including Rec. Both readers split on every comma,
+                    ' so a comma inside a value is written as a semicolon.
+                    line &= Replace(s.Text, ",", ";") & ","
                 Next
 
                 ' // STRIP THE LAST COMMA (",") FROM THE LINE
@@ -128,18 +129,20 @@ ErrorTrap:
 
 
         ' Reloading re-reads what was just written and resets the stripes. An error while writing
-        ' jumps past this.
+        ' jumps past this and is shown.
         LoadUpdate.PerformClick()
+        Exit Sub
 
 ErrorTrap:
-
+        MsgBox(Err.Description, MsgBoxStyle.Exclamation, "Save Error")
     End Sub
 
     ''' <summary>
-    ''' No error handler precedes opening the file here, so a missing file raises from the click.
+    ''' A file that cannot be opened is reported and the list is left as it was.
     ''' </summary>
     Private Sub LoadUpdate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LoadUpdate.Click
         '===============READING CSV FILE=====================================
+        On Error GoTo ErrorTrap
 
         Dim browser As New StreamReader("C:\powerdialer\phonebooks\phonebook1.csv")
         Dim line As String = ""
@@ -190,7 +193,10 @@ ErrorTrap:
         lsv.Sort()
 
         browser.Close()
+        Exit Sub
 
+ErrorTrap:
+        MsgBox(Err.Description, MsgBoxStyle.Exclamation, "Load Error")
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
@@ -203,18 +209,21 @@ ErrorTrap:
 
         ElseIf doWhatTxT.Text = "E" Then
 
-            ' Mode E is set only by the edit button, which is enabled after a selection.
-            tempItem = lsv.SelectedItems(0)
+            ' Mode E is set only by the edit button, which is enabled while a row is selected. The
+            ' boxes hold the last selected row, so that row is the one replaced.
+            tempItem = lsv.SelectedItems(lsv.SelectedItems.Count - 1)
             i = tempItem.Index
             ' The replacement has seven fields, so the Rec value is not carried over.
             newItem = New ListViewItem(TextBox1.Text, 0)
-            tempItem.Remove()
             newItem.SubItems.Add(TextBox2.Text)
             newItem.SubItems.Add(TextBox3.Text)
             newItem.SubItems.Add(TextBox4.Text)
             newItem.SubItems.Add(TextBox5.Text)
             newItem.SubItems.Add(TextBox6.Text)
             newItem.SubItems.Add(TextBox7.Text)
+            ' Removing a selected row refills the boxes from the rows still selected, so the boxes
+            ' are read first.
+            tempItem.Remove()
             lsv.Items.AddRange(New ListViewItem() {newItem})
             Panel1.Visible = False
             ' Saving writes the file and then reloads the grid.
@@ -267,7 +276,7 @@ ErrorTrap:
         Dim totalLinesNeeded() As String
 
         totalLinesNeeded = TextBox1.Lines
-        editRecCmd.Enabled = True
+        editRecCmd.Enabled = lsv.SelectedItems.Count > 0
         removeItem.Enabled = True
 
         ' With the eight columns this is 7. Subitems 1 to 6 fill TextBox2 to TextBox7, and subitem
@@ -285,11 +294,10 @@ ErrorTrap:
                     colItemText = lItem.Text
                     TextBox1.Text = colItemText
 
-                    ' A row with fewer fields throws at SubItems(i), and the Catch ends the loop.
-                    ' The remaining boxes keep their earlier text.
+                    ' A row with fewer fields leaves the remaining boxes empty.
                     For i = 1 To cols
                         If i < cols Then
-                            colItemText = lItem.SubItems(i).Text
+                            colItemText = If(i < lItem.SubItems.Count, lItem.SubItems(i).Text, "")
                             If i = 1 Then
                                 TextBox2.Text = colItemText
                             End If
@@ -310,7 +318,7 @@ ErrorTrap:
                             End If
 
                         Else
-                            colItemText = lItem.SubItems(i).Text
+                            colItemText = If(i < lItem.SubItems.Count, lItem.SubItems(i).Text, "")
                         End If
 
                     Next
