@@ -108,6 +108,35 @@ Public Class SoftphoneAudioTests
     End Sub
 
     <Fact>
+    Public Sub ForwardCall_EmptyNumberWarnsOnce_UncheckAfterClearingTurnsItOff()
+        Using work As New WorkFolder()
+            Dim form = StartOnline(work)
+            Dim forwardTo = Function() form.VaxSIPUserAgentOCX.GetType().GetField("forwardTo", Hidden).GetValue(form.VaxSIPUserAgentOCX)
+            Assert.Equal({"Please enter a phone number."}, AnswerDialogs(Sub() form.CheckForwardCall.Checked = True))
+            Assert.False(form.CheckForwardCall.Checked)
+            form.EditForwardCallPhoneNo.Text = "5559990000"
+            form.CheckForwardCall.Checked = True
+            Assert.Equal("5559990000", forwardTo())
+            form.EditForwardCallPhoneNo.Text = ""
+            Assert.Empty(AnswerDialogs(Sub() form.CheckForwardCall.Checked = False))
+            Assert.Null(forwardTo())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Chat_ContactWithStatusShown_CanBeRemoved()
+        Using work As New WorkFolder()
+            Dim form = StartOnline(work)
+            form.EditChatContact.Text = "bob"
+            form.BtnAddChatContact.PerformClick()
+            FarEnd(form, "OnChatContactStatus", New AxVAXSIPUSERAGENTOCXLib._DVaxSIPUserAgentOCXEvents_OnChatContactStatusEvent("bob", 0))
+            Assert.Equal("bob [Online]", form.ListChatContact.Items(0))
+            form.BtnRemoveChatContact.PerformClick()
+            Assert.Empty(form.ListChatContact.Items)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub RecordName_CustomCmdNamesTheRecordingOfTheCall()
         Using work As New WorkFolder()
             Dim form = StartOnline(work)

@@ -169,6 +169,35 @@ Public Class SoftphoneCallTests
         End Using
     End Sub
 
+    <Theory>
+    <InlineData("BtnAccept")>
+    <InlineData("Answer2")>
+    Public Sub IncomingCall_AcceptRefused_ShowsErrorAndNoCall(button As String)
+        Using work As New WorkFolder()
+            Dim form = Online(work)
+            FarEnd(form, "OnIncomingCall", Incoming("c1", "Ann", "5551234567"))
+            form.BtnOnline.PerformClick() ' offline: the lines are closed
+            GetType(Control).GetMethod("OnClick", Hidden).Invoke(form.Controls.Find(button, True).Single(), {EventArgs.Empty})
+            Assert.Contains("Error: Line 0 is not open.", form.ListStatusLog.Items.Cast(Of String))
+            Assert.Equal("Line-1 : FREE", form.ListLines.Items(0))
+            Assert.False(form.BtnHangUp.Visible)
+            Assert.NotEqual("BUSY", form.CallStateTxT.Text)
+            Assert.Single(form.ListIncomingCall.Items)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub IncomingCall_PopCrm_OpensTheRecordOverHttps()
+        Using work As New WorkFolder()
+            Dim form = Online(work)
+            form.LMUser.Text = "ann"
+            form.LMPass.Text = "pw1"
+            form.LMWGroup.Text = "grp7"
+            FarEnd(form, "OnIncomingCall", Incoming("c1", "Bob", "5551234567"))
+            Assert.True(Opens(work, "https://app.crmtool.net/lm_sp.asp?u=ann&p=pw1&w=grp7&phone=5551234567", AddressOf form.PopUrlClick.PerformClick))
+        End Using
+    End Sub
+
     <Fact>
     Public Sub IncomingCall_Reject_LogsMissed()
         Using work As New WorkFolder()

@@ -66,6 +66,34 @@ Public Class SoftphoneStartTests
     End Sub
 
     <Fact>
+    Public Sub Online_EmptyLineCount_ShowsMessageAndStaysOffline()
+        Using work As New WorkFolder()
+            Dim form = Start()
+            form.cusNumber.Text = "CT1234ABCDEFGH"
+            form.EditTotalLine.Text = ""
+            Assert.Equal({"Total number of lines must be greater than 0."}, AnswerDialogs(AddressOf form.BtnOnline.PerformClick))
+            Assert.Equal("Online", form.BtnOnline.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Online_OneLine_GoesOnline_SecondLineButtonsRefusedWithoutFailing()
+        Using work As New WorkFolder()
+            work.Write(Ini, "[Data]", "customernumber=CT1234ABCDEFGH", "AuthLogin=ABCDEFGH", "Password=pw", "SIPProxy=1234.voiphost.example", "OutBoundProxy=proxy.example")
+            Dim form = Start()
+            form.EditTotalLine.Text = "1" ' before StartUpTimer goes online
+            WaitFor(Function() form.ListLines.Items.Count > 0)
+            Assert.Equal("Offline", form.BtnOnline.Text)
+            Assert.Equal({"Line-1 : FREE"}, Texts(form.ListLines.Items))
+            form.EditTransferPhoneNo.Text = "5554440004"
+            form.CallTranClick.PerformClick()
+            form.HangupLine2.PerformClick()
+            Assert.Contains("Error: Line 1 is not open.", Texts(form.ListStatusLog.Items))
+            Assert.False(form.VaxSIPUserAgentOCX.IsLineBusy(0))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub CallLogs_ShowAllAndFilterInOutMissed()
         Using work As New WorkFolder()
             Dim month = Date.Now.ToString("MM"), logs = "C:\powerdialer\logs\"
@@ -118,6 +146,17 @@ Public Class SoftphoneStartTests
             form.helpCmd.PerformClick()
             Dim help = Application.OpenForms.OfType(Of Project.helpfrm)().Single()
             Assert.True(Opens(work, "http://www.ralnefen.com/ralvonex-voice-tutorials", AddressOf help.TutorialsCmd.PerformClick))
+            Assert.True(help.IsDisposed)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Help_TutorialsWithoutBrandOpenNothingAndClose()
+        Using work As New WorkFolder()
+            Dim form = Start()
+            form.helpCmd.PerformClick()
+            Dim help = Application.OpenForms.OfType(Of Project.helpfrm)().Single()
+            help.TutorialsCmd.PerformClick()
             Assert.True(help.IsDisposed)
         End Using
     End Sub

@@ -312,7 +312,9 @@ Partial Public Class MainForm
             Exit Sub
         End If
 
-        If (VaxSIPUserAgentOCX.ChatRemoveContact(CStr(ListChatContact.Items(ListChatContact.SelectedIndex))) = False) Then
+        ' The SDK knows the contact by its name alone, without the " [Status]" suffix that
+        ' OnChatContactStatus adds to the entry.
+        If (VaxSIPUserAgentOCX.ChatRemoveContact(Split(CStr(ListChatContact.Items(ListChatContact.SelectedIndex)), " [")(0)) = False) Then
             ErrorMessages()
             Exit Sub
         End If
@@ -358,9 +360,9 @@ Partial Public Class MainForm
         For i = 0 To ListChatContact.Items.Count - 1
             strTemp = CStr(ListChatContact.Items(i))
             strTemp = strTemp.ToUpper
-            ' The match is case-insensitive and on a substring, so an entry that already carries a
-            ' " [Status]" suffix is still found and rewritten with the new status.
-            If (strTemp.IndexOf(e.userName.ToUpper) <> -1) Then
+            ' The match is case-insensitive and on the name before any " [Status]" suffix, so an
+            ' entry that already carries one is still found and rewritten with the new status.
+            If (Split(strTemp, " [")(0) = e.userName.ToUpper) Then
                 ListChatContact.Items(i) = e.userName & " [" & GetStatusText(e.statusId) & "]"
             End If
         Next
@@ -402,9 +404,9 @@ Partial Public Class MainForm
     End Sub
 
     Private Sub CheckForwardCall_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckForwardCall.CheckedChanged
-        ' Forwarding needs a target number. The box is unchecked again before any SDK call is
-        ' made.
-        If (EditForwardCallPhoneNo.Text = "") Then
+        ' Turning forwarding on needs a target number; without one the box is unchecked again,
+        ' which runs this handler once more to turn it off. Turning it off needs no number.
+        If (CheckForwardCall.Checked And EditForwardCallPhoneNo.Text = "") Then
             MsgBox("Please enter a phone number.")
             CheckForwardCall.Checked = False
             Exit Sub
@@ -657,11 +659,11 @@ Partial Public Class MainForm
 
     Private Sub btnRead_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRead.Click
 
+        On Error Resume Next
+
         If My.Computer.Clipboard.GetText = "" Then
             Exit Sub
         End If
-
-        On Error Resume Next
 
         Dim Req_clipboard As String
         Dim txtNotepad As Integer

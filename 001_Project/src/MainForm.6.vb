@@ -38,8 +38,8 @@ Partial Public Class MainForm
                 Exit Sub
             End If
 
-            ' Convert.ToInt32 throws on empty or non-numeric text, and nothing catches it here.
-            m_nTotalLine = Convert.ToInt32(EditTotalLine.Text)
+            ' Empty or non-numeric text leaves 0, which the message below refuses.
+            Integer.TryParse(EditTotalLine.Text, m_nTotalLine)
             If m_nTotalLine <= 0 Then
                 MsgBox("Total number of lines must be greater than 0.")
                 Exit Sub
@@ -145,9 +145,8 @@ Partial Public Class MainForm
             EditForwardCallPhoneNo.Text = ""
 
             ComboConsultLineA.SelectedIndex = 0
-            ' Selecting index 1 needs at least two items, so this throws when the total line count
-            ' is 1.
-            ComboConsultLineB.SelectedIndex = 1
+            ' Line B is the second line; with a single line both combos name line 1.
+            ComboConsultLineB.SelectedIndex = Math.Min(1, m_nTotalLine - 1)
 
             m_bPlayDialTone = CheckPlayDialTone.Checked
 
@@ -656,7 +655,7 @@ Partial Public Class MainForm
 
         If CIDPhone.Text = "" Then
         Else
-            Dim universal As String = "http://app.crmtool.net/lm_sp.asp?u=" & Uri.EscapeDataString(LMUser.Text) & "&p=" & Uri.EscapeDataString(LMPass.Text) & "&w=" & Uri.EscapeDataString(LMWGroup.Text) & "&phone=" & Uri.EscapeDataString(CIDPhone.Text)
+            Dim universal As String = "https://app.crmtool.net/lm_sp.asp?u=" & Uri.EscapeDataString(LMUser.Text) & "&p=" & Uri.EscapeDataString(LMPass.Text) & "&w=" & Uri.EscapeDataString(LMWGroup.Text) & "&phone=" & Uri.EscapeDataString(CIDPhone.Text)
 
             Process.Start(universal)
         End If
@@ -698,6 +697,10 @@ Partial Public Class MainForm
 
 
         bResult = VaxSIPUserAgentOCX.AcceptCall(nLineIndex, strCallId, ComboAudioIn.SelectedIndex - 1, ComboAudioOut.SelectedIndex - 1)
+        If Not bResult Then
+            ErrorMessages()
+            Exit Sub
+        End If
 
         StopTone()
 
@@ -831,7 +834,7 @@ Partial Public Class MainForm
 
                 ' Each value is escaped so spaces or '&' in credentials cannot split the query
                 ' string.
-                universal = "http://app.crmtool.net/lm_sp.asp?u=" & Uri.EscapeDataString(LMUser.Text) & "&p=" & Uri.EscapeDataString(LMPass.Text) & "&w=" & Uri.EscapeDataString(LMWGroup.Text) & "&phone=" & Uri.EscapeDataString(CIDPhone.Text)
+                universal = "https://app.crmtool.net/lm_sp.asp?u=" & Uri.EscapeDataString(LMUser.Text) & "&p=" & Uri.EscapeDataString(LMPass.Text) & "&w=" & Uri.EscapeDataString(LMWGroup.Text) & "&phone=" & Uri.EscapeDataString(CIDPhone.Text)
             End If
             Process.Start(universal)
         End If
@@ -889,6 +892,10 @@ Partial Public Class MainForm
         End If
 
         bResult = VaxSIPUserAgentOCX.AcceptCall(nLineIndex, strCallId, ComboAudioIn.SelectedIndex - 1, ComboAudioOut.SelectedIndex - 1)
+        If Not bResult Then
+            ErrorMessages()
+            Exit Sub
+        End If
 
         StopTone()
 
@@ -921,9 +928,9 @@ Partial Public Class MainForm
             Exit Sub
         End If
 
-        ' The transfer leg always uses the second line (index 1), so at least two lines must be
-        ' open.
-        ListLines.SelectedIndex = 1
+        ' The transfer leg always uses the second line (index 1); with a single line it is not
+        ' open, and the dial below is refused and logged.
+        ListLines.SelectedIndex = Math.Min(1, ListLines.Items.Count - 1)
         Dim dialnum As String
         Dim diallen As Integer
         Dim numdial As String = ""

@@ -147,7 +147,7 @@ Err_Handler:
         Exit Sub
 Err_Handler:
 
-        With ListView1
+        With logView
             .Clear()
             .View = View.Details
             .FullRowSelect = True
@@ -221,7 +221,7 @@ Err_Handler:
         Exit Sub
 Err_Handler:
 
-        With ListView1
+        With logView
             .Clear()
             .View = View.Details
             .FullRowSelect = True
@@ -441,6 +441,8 @@ Err_Handler:
 
         ' Forces the second line (index 1) for the disconnect and the log entry. The selection is
         ' set back to 0 at the end, so later dial and transfer buttons act on the first line.
+        ' With a single line there is no second line to hang up.
+        If ListLines.Items.Count < 2 Then Exit Sub
         ListLines.SelectedIndex = 1
 
         Dim lineNo As Integer = ListLines.SelectedIndex
@@ -627,7 +629,7 @@ Err_Handler:
         My.Computer.Clipboard.SetText(macAddressTxT.Text)
 
         lMsg = "If you do NOT have a DIY please click No. " & vbCrLf & vbCrLf & "If you have access to your portal click Yes." & vbCrLf & vbCrLf & " Your Password has been copied to the clipboard. [ " & macAddressTxT.Text & " ]"
-        style = vbYesNo + vbCritical + vbQuestion + vbDefaultButton2   ' Define buttons.
+        style = vbYesNo + vbQuestion + vbDefaultButton2   ' Define buttons.
         myString = "      Your Password has been copied to the clipboard."
 
         ' Display message.

@@ -20,7 +20,7 @@ Public Class helpfrm
     Private Sub TutorialsCmd_Click(sender As Object, e As EventArgs) Handles TutorialsCmd.Click
         Dim tutorialUrl As String = ""
         ' The first character of the customer number picks the brand's page; only L, K and C set a
-        ' tutorial address.
+        ' tutorial address, and for any other nothing is opened.
         If Mid(MainForm.cusNumber.Text, 1, 1) = "L" Then
             tutorialUrl = "http://www.ralnefen.com/ralvonex-voice-tutorials" 'This opens the tutorials page
 
@@ -35,7 +35,7 @@ Public Class helpfrm
         End If
         Dim WebStrings As String
         WebStrings = tutorialUrl
-        System.Diagnostics.Process.Start(WebStrings)
+        If WebStrings <> "" Then System.Diagnostics.Process.Start(WebStrings)
         Me.Dispose()
     End Sub
 

@@ -36,6 +36,9 @@ Namespace AxVAXSIPUSERAGENTOCXLib
         Private micVolume As Integer = 125
         Private micMuted, spkMuted, micBoost As Boolean
         Private codecs As New List(Of Integer)
+        ''' <summary>The chat contacts added, and the number that calls are forwarded to (Nothing when off).</summary>
+        Private contacts As New List(Of String)
+        Private forwardTo As String
         Private WithEvents playClock As New System.Windows.Forms.Timer With {.Interval = 100}
 
         Public Event OnConnecting(ByVal sender As Object, ByVal e As _DVaxSIPUserAgentOCXEvents_OnConnectingEvent)
@@ -412,6 +415,7 @@ Namespace AxVAXSIPUSERAGENTOCXLib
 
         Public Function ForwardCall(ByVal enable As Boolean, ByVal number As String) As Boolean
             If Not initialized Then Return Fail("Not initialized.")
+            forwardTo = If(enable, number, Nothing)
             Return True
         End Function
 
@@ -523,11 +527,14 @@ Namespace AxVAXSIPUSERAGENTOCXLib
 
         Public Function ChatAddContact(ByVal userName As String) As Boolean
             If Not registered Then Return Fail("Not registered.")
-            Return userName <> "" OrElse Fail("No contact name.")
+            If userName = "" Then Return Fail("No contact name.")
+            contacts.Add(userName)
+            Return True
         End Function
 
         Public Function ChatRemoveContact(ByVal userName As String) As Boolean
-            Return registered OrElse Fail("Not registered.")
+            If Not registered Then Return Fail("Not registered.")
+            Return contacts.Remove(userName) OrElse Fail("No contact " & userName & ".")
         End Function
 
         Public Function ChatSetMyStatus(ByVal statusId As Integer) As Boolean
