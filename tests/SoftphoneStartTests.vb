@@ -170,6 +170,13 @@ Public Class SoftphoneStartTests
             Assert.True(pb.editRecCmd.Enabled)
             pb.lsv.Items(0).Selected = False
             Assert.False(pb.editRecCmd.Enabled)
+            ' Deselected while the edit panel is open: saving keeps the boxes as a new entry.
+            pb.lsv.Items(0).Selected = True
+            pb.editRecCmd.PerformClick()
+            pb.lsv.Items(0).Selected = False
+            pb.TextBox1.Text = "Baker"
+            pb.Button1.PerformClick()
+            Assert.Equal(2, pb.lsv.Items.Count)
         End Using
     End Sub
 

@@ -66,7 +66,7 @@ Partial Public Class MainForm
 
         Next
 
-        Me.lsv.Sort()
+        Me.ListView1.Sort()
 
 
         logReader11.Close()
@@ -140,7 +140,7 @@ Err_Handler:
 
         Next
 
-        Me.lsv.Sort()
+        Me.logView.Sort()
 
 
         logReader12.Close()
@@ -214,7 +214,7 @@ Err_Handler:
 
         Next
 
-        Me.lsv.Sort()
+        Me.logView.Sort()
 
 
         logReader3.Close()

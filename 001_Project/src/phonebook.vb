@@ -207,10 +207,11 @@ ErrorTrap:
         If TextBox1.Text = "" Then
             Panel1.Visible = False
 
-        ElseIf doWhatTxT.Text = "E" Then
+        ElseIf doWhatTxT.Text = "E" And lsv.SelectedItems.Count > 0 Then
 
-            ' Mode E is set only by the edit button, which is enabled while a row is selected. The
-            ' boxes hold the last selected row, so that row is the one replaced.
+            ' Mode E is set only by the edit button, which is enabled while a row is selected; a row
+            ' deselected since then leaves nothing to replace, and the boxes are saved as a new
+            ' entry below. The boxes hold the last selected row, so that row is the one replaced.
             tempItem = lsv.SelectedItems(lsv.SelectedItems.Count - 1)
             i = tempItem.Index
             ' The replacement has seven fields, so the Rec value is not carried over.
