@@ -1,7 +1,6 @@
 Imports System.IO
 Imports System.Net
 Imports System.Net.Sockets
-Imports System.Reflection
 Imports Xunit
 
 ''' <summary>
@@ -21,10 +20,7 @@ Public Class CrmPostTests
         Private ReadOnly server As Process
 
         Public Sub New(work As WorkFolder)
-            Dim probe As New TcpListener(IPAddress.Loopback, 0)
-            probe.Start()
-            Dim port = CType(probe.LocalEndpoint, IPEndPoint).Port
-            probe.Stop()
+            Dim port = FreePort()
             Url = "http://127.0.0.1:" & port
             Records = Path.Combine(work.Path, "records.txt")
             Dim exe = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "crmapi.exe")
@@ -44,6 +40,14 @@ Public Class CrmPostTests
             server.Dispose()
         End Sub
     End Class
+
+    ''' <summary>A loopback port that nothing listens on.</summary>
+    Private Shared Function FreePort() As Integer
+        Dim probe As New TcpListener(IPAddress.Loopback, 0)
+        probe.Start()
+        FreePort = CType(probe.LocalEndpoint, IPEndPoint).Port
+        probe.Stop()
+    End Function
 
     Private Shared ReadOnly LeadKeys As String() = "ACCOUNT COMPANY FIRSTNAME LASTNAME CONTACT ADDRESS1 CITY STATE ZIP LASTRESULT PHONE1 PHONE2 PHONE3 WEBSITE EMAIL TITLE FAX NOTE".Split(" "c) _
         .Concat(Enumerable.Range(1, 10).Select(Function(i) "USERFIELD" & i)).Concat(Enumerable.Range(1, 10).Select(Function(i) "USER" & i)).ToArray()
@@ -68,11 +72,6 @@ Public Class CrmPostTests
         Pump(1300)
         Return record.Text
     End Function
-
-    ''' <summary>A user's action on a control that has no Perform method: its On... method, with these arguments.</summary>
-    Private Shared Sub Raise(control As Control, name As String, args As EventArgs)
-        control.GetType().GetMethod("On" & name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(control, {args})
-    End Sub
 
     ''' <summary>The custom fields of the lead as 006 and 007 write them.</summary>
     Private Shared Function Custom(format As String) As String
@@ -273,10 +272,7 @@ Public Class CrmPostTests
     Public Sub Zoho_PostNow_NoServer_ShowsErrorAndStaysOpen()
         Using work As New WorkFolder()
             Lead(work)
-            Dim probe As New TcpListener(IPAddress.Loopback, 0)
-            probe.Start()
-            Ini(work, "zohoapi.ini", "token=" & Zoho, "autoclose=1", "apiurl=http://127.0.0.1:" & CType(probe.LocalEndpoint, IPEndPoint).Port)
-            probe.Stop()
+            Ini(work, "zohoapi.ini", "token=" & Zoho, "autoclose=1", "apiurl=http://127.0.0.1:" & FreePort())
             Dim form As WindowsApplication1.Form1 = StartPart(New WindowsApplication1.My.MyApplication())
             Built(form.TextBox1)
             Assert.Empty(AnswerDialogs(AddressOf form.Button4.PerformClick))

@@ -80,7 +80,7 @@ Public Class SoftphoneAudioTests
             form.messagePush.PerformClick()
             Assert.Equal({"hello.wav"}, form.ListBox1.Items.Cast(Of Object).Select(Function(i) i.ToString()).ToArray())
             form.ListBox1.SelectedIndex = 0
-            GetType(Control).GetMethod("OnClick", Hidden).Invoke(form.ListBox1, {EventArgs.Empty})
+            Raise(form.ListBox1, "Click", EventArgs.Empty)
             form.BtnStartPlay.PerformClick()
             Pump(1200)
             Assert.Equal("Line-1 : PLAYING", form.ListLines.Items(0))

@@ -145,7 +145,7 @@ Public Class SoftphoneCallTests
             FarEnd(form, "OnFailToRegisterEx", New _DVaxSIPUserAgentOCXEvents_OnFailToRegisterExEvent("403 Forbidden"))
             Assert.True(form.BadRegLabel.Visible)
             Assert.StartsWith("Registering failed.", form.BadRegLabel.Text)
-            GetType(Control).GetMethod("OnDoubleClick", Hidden).Invoke(form.BadRegLabel, {EventArgs.Empty})
+            Raise(form.BadRegLabel, "DoubleClick", EventArgs.Empty)
             Assert.False(form.BadRegLabel.Visible)
         End Using
     End Sub
@@ -177,7 +177,7 @@ Public Class SoftphoneCallTests
             Dim form = Online(work)
             FarEnd(form, "OnIncomingCall", Incoming("c1", "Ann", "5551234567"))
             form.BtnOnline.PerformClick() ' offline: the lines are closed
-            GetType(Control).GetMethod("OnClick", Hidden).Invoke(form.Controls.Find(button, True).Single(), {EventArgs.Empty})
+            Raise(form.Controls.Find(button, True).Single(), "Click", EventArgs.Empty)
             Assert.Contains("Error: Line 0 is not open.", form.ListStatusLog.Items.Cast(Of String))
             Assert.Equal("Line-1 : FREE", form.ListLines.Items(0))
             Assert.False(form.BtnHangUp.Visible)

@@ -50,6 +50,11 @@ Public Module Ui
         Return form
     End Function
 
+    ''' <summary>A user's action on a control that has no Perform method: its On... method, with these arguments.</summary>
+    Public Sub Raise(control As Control, name As String, args As EventArgs)
+        control.GetType().GetMethod("On" & name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(control, {args})
+    End Sub
+
     ''' <summary>Runs the action, answering each message box that it shows; returns their texts.</summary>
     Public Function AnswerDialogs(action As Action) As List(Of String)
         Dim texts As New List(Of String)
