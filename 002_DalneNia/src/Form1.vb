@@ -15,50 +15,50 @@ Public Class Form1
 
     Sub LoadIniData()
 
-        Dim ItmFile As String
+        Dim fileName As String
 
         On Error Resume Next
-        ItmFile = "c:\powerdialer\bin\apilead.txt"
+        fileName = "c:\powerdialer\bin\apilead.txt"
         ' Setting this text fires TextBox2_TextChanged, which fills TextBox1 with the digits, so
         ' no separate step is needed.
-        TextBox2.Text = (ReadINI("Data", "phone1", ItmFile))
+        TextBox2.Text = (ReadINI("Data", "phone1", fileName))
 
-        ItmFile = "c:\powerdialer\bin\zoomacc.ini"
-        TextBox3.Text = (ReadINI("Data", "LMWGroup", ItmFile))
+        fileName = "c:\powerdialer\bin\zoomacc.ini"
+        TextBox3.Text = (ReadINI("Data", "LMWGroup", fileName))
 
 
     End Sub
 
     Private Sub TextBox2_TextChanged(sender As Object, e As EventArgs) Handles TextBox2.TextChanged
-        Dim P As String
-        Dim a As String
-        Dim xy As Integer
+        Dim phone As String
+        Dim character As String
+        Dim length As Integer
 
-        P = TextBox2.Text
+        phone = TextBox2.Text
 
-        xy = Len(P)
+        length = Len(phone)
 
-        a = ""
-        Dim cc As String = ""
-        For i = 1 To xy
-            a = Mid(P, i, 1)
-            Dim charCode As Integer = CInt(Val(Asc(a)))
+        character = ""
+        Dim digits As String = ""
+        For i = 1 To length
+            character = Mid(phone, i, 1)
+            Dim charCode As Integer = Asc(character)
             ' Codes 48 to 57 are the characters 0 to 9. Everything else is dropped, so "(555)
             ' 123-4567" becomes "5551234567", and empty text gives an empty TextBox1.
             If charCode < 48 Or charCode > 57 Then
-                a = ""
+                character = ""
             End If
 
-            cc = cc & a
+            digits = digits & character
 
         Next
 
-        TextBox1.Text = cc
+        TextBox1.Text = digits
     End Sub
 
     Private Sub TextBox3_DoubleClick(sender As Object, e As EventArgs) Handles TextBox3.DoubleClick
-        Dim ItmFile As String
-        ItmFile = "c:\powerdialer\bin\zoomacc.ini"
-        WriteINI("Data", "LMWGroup", TextBox3.Text, ItmFile)
+        Dim fileName As String
+        fileName = "c:\powerdialer\bin\zoomacc.ini"
+        WriteINI("Data", "LMWGroup", TextBox3.Text, fileName)
     End Sub
 End Class

@@ -1,6 +1,6 @@
 Imports System.Runtime.InteropServices
 
-Module Module2
+Module IniFile
     Public Declare Function WritePrivateProfileString Lib "kernel32" _
     Alias "WritePrivateProfileStringA" (ByVal lpApplicationname As String, _
     ByVal lpKeyname As String, ByVal lpString As String, _
@@ -18,13 +18,12 @@ Module Module2
 
     Function ReadINI(ByVal iSection As String, ByVal iKeyName As String, ByVal iFileName As String)
         Dim SB As New System.Text.StringBuilder(1024)
-        Dim temp As Integer
         Try
 
 
             ' A missing file, section or key yields the empty default. Values over 1023 characters
             ' are cut, because the buffer also holds the terminator. The returned count is unused.
-            temp = GetPrivateProfileString(iSection, iKeyName, "", SB, SB.Capacity, iFileName)
+            GetPrivateProfileString(iSection, iKeyName, "", SB, SB.Capacity, iFileName)
             Return SB.ToString()
         Catch e As Exception
             MsgBox(e.Message)
@@ -37,11 +36,8 @@ Module Module2
         Try
 
 
-            Dim Temp As String
-
             ' Failure returns zero rather than raising, so it is shown here.
-            Temp = WritePrivateProfileString(iSection, iKeyName, iNewString, iFileName)
-            If Temp = "0" Then MsgBox("Could not save " & iKeyName & " to " & iFileName)
+            If WritePrivateProfileString(iSection, iKeyName, iNewString, iFileName) = 0 Then MsgBox("Could not save " & iKeyName & " to " & iFileName)
         Catch e As Exception
             MsgBox(e.Message)
         End Try
