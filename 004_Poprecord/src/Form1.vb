@@ -4,18 +4,16 @@ Imports System.Diagnostics
 Public Class Form1
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        Dim StrParam As String
-        StrParam = "https://www.lessannoyingcrm.com/app/Browse?Search=" & Uri.EscapeDataString(TextBox1.Text)
-        Process.Start(StrParam)
+        Dim url As String
+        url = "https://www.lessannoyingcrm.com/app/Browse?Search=" & Uri.EscapeDataString(TextBox1.Text)
+        Process.Start(url)
 
         Me.Dispose()
     End Sub
 
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
-        Dim BlnExist As Boolean
         ' If the file is missing, both boxes stay empty and the timer still searches.
-        BlnExist = CheckIni("c:\powerdialer\bin\callerid.ini")
-        If BlnExist Then
+        If CheckIni("c:\powerdialer\bin\callerid.ini") Then
             LoadIniData()
         End If
 
@@ -31,15 +29,15 @@ Public Class Form1
     End Sub
 
     Private Sub TextBox2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox2.TextChanged
-        Dim stra As String
-        Dim strb As String
-        Dim strc As String
+        Dim areaCode As String
+        Dim exchange As String
+        Dim lineNumber As String
         ' Splits the text into 3-3-4 groups, e.g. 5551234567 gives 555-123-4567; empty text gives
         ' "--".
-        stra = Mid(TextBox2.Text, 1, 3)
-        strb = Mid(TextBox2.Text, 4, 3)
-        strc = Mid(TextBox2.Text, 7, 4)
-        TextBox1.Text = stra & "-" & strb & "-" & strc
+        areaCode = Mid(TextBox2.Text, 1, 3)
+        exchange = Mid(TextBox2.Text, 4, 3)
+        lineNumber = Mid(TextBox2.Text, 7, 4)
+        TextBox1.Text = areaCode & "-" & exchange & "-" & lineNumber
 
     End Sub
 

@@ -1,7 +1,7 @@
 Imports System.Runtime.InteropServices
 Imports System.Text
 
-Module Module2
+Module IniFile
     Public Declare Function WritePrivateProfileString Lib "kernel32" Alias "WritePrivateProfileStringA" _
     (ByVal lpApplicationname As String, ByVal lpKeyname As String, ByVal lpString As String, _
     ByVal lpFileName As String) As Integer
@@ -14,13 +14,13 @@ Module Module2
     Function ReadINI(ByVal iSection As String, ByVal iKeyName As String, ByVal iFileName As String)
 
         Try
-            Dim MyObj As StringBuilder
-            MyObj = New StringBuilder(1024)
+            Dim buffer As StringBuilder
+            buffer = New StringBuilder(1024)
             ' A missing file, section or key returns the empty default; values longer than 1023
             ' characters are cut to fit the 1024-character buffer.
-            Dim i As Integer = GetPrivateProfileString(iSection, iKeyName, "", MyObj, MyObj.Capacity, iFileName)
+            GetPrivateProfileString(iSection, iKeyName, "", buffer, buffer.Capacity, iFileName)
 
-            ReadINI = MyObj.ToString
+            ReadINI = buffer.ToString
 
         Catch ex As Exception
             ' Failures show a message box and return Nothing instead of throwing.
@@ -34,7 +34,7 @@ Module Module2
     Sub WriteINI(ByVal iSection As String, ByVal iKeyName As String, ByVal iNewString As String, ByVal iFileName As String)
 
         Try
-            Dim ret As String = WritePrivateProfileString(iSection, iKeyName, iNewString, iFileName)
+            WritePrivateProfileString(iSection, iKeyName, iNewString, iFileName)
 
         Catch ex As Exception
             MsgBox(ex.Message)
