@@ -40,10 +40,7 @@ Public Class Form1
         On Error Resume Next
 
         Dim inipath As String = "c:\powerdialer\bin\capsuleapi.ini"
-        Dim data As String
-        data = ReadINI("System", "token", inipath)
-
-        TextBox2.Text = data
+        TextBox2.Text = ReadINI("System", "token", inipath)
 
         TextBox3.Text = ReadINI("System", "user", inipath)
 
@@ -118,37 +115,28 @@ Public Class Form1
     End Sub
 
     Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click
-        Dim timenow As String
-        timenow = Format(Now(), "mm-dd-yyyy")
+        Dim party, addresses, phoneNumbers, emailAddresses, closing As String
 
-        Dim string1, stateO, stateT, stateZ, stateTH, stateF, stateFI, stateS, stateSE, stateE, stateN As String
-
-        Dim comma, commaQuote, quote, quoteComma, quoteColon As String
+        Dim comma, commaQuote, quote, quoteColon As String
         Dim quoteColonCurly, closeQComma, quoteColonQ, openSqBracket As String
         comma = ","
         commaQuote = ","""
         quote = """"
-        quoteComma = ""","
         quoteColon = """:"
         quoteColonCurly = """:{"""
         closeQComma = """,""" : quoteColonQ = """:""" : openSqBracket = """:[{"""
-        Dim lastrs, faxlbl, contactlbl, nullx As String
-        lastrs = "Last Result" : faxlbl = "Fax" : contactlbl = "Contact" : nullx = "null"
-
-        Dim contact As String
-
         ' Field values must not contain a double quote or backslash, because they are inserted
         ' unescaped. Output starts like
         ' {"party":{"type":"person","about":null,"title":null,"firstName":"Ann",... and ends with
-        ' "," so stateZ begins inside that opened key.
-        stateO = "{" & quote & "party" & quoteColonCurly & "type" & quoteColonQ & "person" & closeQComma & "about" & quoteColon & "null" & commaQuote & "title" & quoteColon & "null" & comma & quote & "firstName" & quoteColonQ & fn.Text & closeQComma & "lastName" & quoteColonQ & ln.Text & closeQComma & "jobTitle" & quoteColonQ & title.Text & closeQComma
-        stateZ = "addresses" & openSqBracket & "type" & quoteColon & nullx & comma & quote & "street" & quoteColonQ & ad1.Text & closeQComma & "city" & quoteColonQ & city.Text & closeQComma & "state" & quoteColonQ & st.Text & closeQComma & "zip" & quoteColonQ & zip.Text & closeQComma & "Country" & quoteColonQ & "USA" & quote & "}]"
+        ' "," so addresses begins inside that opened key.
+        party = "{" & quote & "party" & quoteColonCurly & "type" & quoteColonQ & "person" & closeQComma & "about" & quoteColon & "null" & commaQuote & "title" & quoteColon & "null" & comma & quote & "firstName" & quoteColonQ & fn.Text & closeQComma & "lastName" & quoteColonQ & ln.Text & closeQComma & "jobTitle" & quoteColonQ & title.Text & closeQComma
+        addresses = "addresses" & openSqBracket & "type" & quoteColon & "null" & comma & quote & "street" & quoteColonQ & ad1.Text & closeQComma & "city" & quoteColonQ & city.Text & closeQComma & "state" & quoteColonQ & st.Text & closeQComma & "zip" & quoteColonQ & zip.Text & closeQComma & "Country" & quoteColonQ & "USA" & quote & "}]"
         ' p2 and p3 may hold the placeholder "null", which goes out quoted as "number":"null", not
         ' as a JSON null.
-        stateTH = commaQuote & "phoneNumbers" & openSqBracket & "type" & quoteColonQ & "Work" & closeQComma & "number" & quoteColonQ & p1.Text & quote & "},{" & quote & "type" & quoteColonQ & "Home" & closeQComma & "number" & quoteColonQ & p2.Text & quote & "},{" & quote & "type" & quoteColonQ & "Mobile" & closeQComma & "number" & quoteColonQ & p3.Text & quote & "}]"
-        stateF = commaQuote & "emailAddresses" & openSqBracket & "type" & quoteColonQ & "Work" & closeQComma & "address" & quoteColonQ & email.Text & quote & "}]"
-        stateE = "}}"
-        TextBox1.Text = stateO & stateZ & stateTH & stateF & stateE
+        phoneNumbers = commaQuote & "phoneNumbers" & openSqBracket & "type" & quoteColonQ & "Work" & closeQComma & "number" & quoteColonQ & p1.Text & quote & "},{" & quote & "type" & quoteColonQ & "Home" & closeQComma & "number" & quoteColonQ & p2.Text & quote & "},{" & quote & "type" & quoteColonQ & "Mobile" & closeQComma & "number" & quoteColonQ & p3.Text & quote & "}]"
+        emailAddresses = commaQuote & "emailAddresses" & openSqBracket & "type" & quoteColonQ & "Work" & closeQComma & "address" & quoteColonQ & email.Text & quote & "}]"
+        closing = "}}"
+        TextBox1.Text = party & addresses & phoneNumbers & emailAddresses & closing
     End Sub
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
