@@ -25,76 +25,76 @@ Public Class Form1
     End Function
     Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         On Error Resume Next
-        Dim Filename = "c:\powerdialer\bin\zohoapi.ini"
-        TextBox2.Text = ReadINI("System", "token", Filename)
-        TextBox3.Text = ReadINI("System", "user", Filename)
-        TextBox4.Text = ReadINI("System", "password", Filename)
-        CheckBox1.CheckState = ReadINI("System", "autoclose", Filename)
+        Dim settingsFile = "c:\powerdialer\bin\zohoapi.ini"
+        TextBox2.Text = ReadINI("System", "token", settingsFile)
+        TextBox3.Text = ReadINI("System", "user", settingsFile)
+        TextBox4.Text = ReadINI("System", "password", settingsFile)
+        CheckBox1.CheckState = ReadINI("System", "autoclose", settingsFile)
 
-        Dim Filename2 = "c:\powerdialer\bin\apilead.txt"
-        acc.Text = ReadINI("Data", "ACCOUNT", Filename2)
-        com.Text = ReadINI("Data", "COMPANY", Filename2)
-        fn.Text = ReadINI("Data", "FIRSTNAME", Filename2)
-        ln.Text = ReadINI("Data", "LASTNAME", Filename2)
-        con.Text = ReadINI("Data", "CONTACT", Filename2)
-        ad1.Text = ReadINI("Data", "ADDRESS1", Filename2)
-        city.Text = ReadINI("Data", "CITY", Filename2)
-        st.Text = ReadINI("Data", "STATE", Filename2)
-        zip.Text = ReadINI("Data", "ZIP", Filename2)
-        last.Text = ReadINI("Data", "LASTRESULT", Filename2)
-        p1.Text = ReadINI("Data", "PHONE1", Filename2)
-        p2.Text = ReadINI("Data", "PHONE2", Filename2)
-        p3.Text = ReadINI("Data", "PHONE3", Filename2)
-        web.Text = ReadINI("Data", "WEBSITE", Filename2)
-        email.Text = ReadINI("Data", "EMAIL", Filename2)
-        title.Text = ReadINI("Data", "TITLE", Filename2)
-        fax.Text = ReadINI("Data", "FAX", Filename2)
-        note.Text = ReadINI("Data", "NOTE", Filename2)
-        u1.Text = ReadINI("Data", "USERFIELD1", Filename2)
-        u2.Text = ReadINI("Data", "USERFIELD2", Filename2)
-        u3.Text = ReadINI("Data", "USERFIELD3", Filename2)
-        u4.Text = ReadINI("Data", "USERFIELD4", Filename2)
-        u5.Text = ReadINI("Data", "USERFIELD5", Filename2)
-        u6.Text = ReadINI("Data", "USERFIELD6", Filename2)
-        u7.Text = ReadINI("Data", "USERFIELD7", Filename2)
-        u8.Text = ReadINI("Data", "USERFIELD8", Filename2)
-        u9.Text = ReadINI("Data", "USERFIELD9", Filename2)
-        u10.Text = ReadINI("Data", "USERFIELD10", Filename2)
-        l1.Text = ReadINI("Data", "USER1", Filename2)
-        l2.Text = ReadINI("Data", "USER2", Filename2)
-        l3.Text = ReadINI("Data", "USER3", Filename2)
-        l4.Text = ReadINI("Data", "USER4", Filename2)
-        l5.Text = ReadINI("Data", "USER5", Filename2)
-        l6.Text = ReadINI("Data", "USER6", Filename2)
-        l7.Text = ReadINI("Data", "USER7", Filename2)
-        l8.Text = ReadINI("Data", "USER8", Filename2)
-        l9.Text = ReadINI("Data", "USER9", Filename2)
-        l10.Text = ReadINI("Data", "USER10", Filename2)
+        Dim leadFile = "c:\powerdialer\bin\apilead.txt"
+        acc.Text = ReadINI("Data", "ACCOUNT", leadFile)
+        com.Text = ReadINI("Data", "COMPANY", leadFile)
+        fn.Text = ReadINI("Data", "FIRSTNAME", leadFile)
+        ln.Text = ReadINI("Data", "LASTNAME", leadFile)
+        con.Text = ReadINI("Data", "CONTACT", leadFile)
+        ad1.Text = ReadINI("Data", "ADDRESS1", leadFile)
+        city.Text = ReadINI("Data", "CITY", leadFile)
+        st.Text = ReadINI("Data", "STATE", leadFile)
+        zip.Text = ReadINI("Data", "ZIP", leadFile)
+        last.Text = ReadINI("Data", "LASTRESULT", leadFile)
+        p1.Text = ReadINI("Data", "PHONE1", leadFile)
+        p2.Text = ReadINI("Data", "PHONE2", leadFile)
+        p3.Text = ReadINI("Data", "PHONE3", leadFile)
+        web.Text = ReadINI("Data", "WEBSITE", leadFile)
+        email.Text = ReadINI("Data", "EMAIL", leadFile)
+        title.Text = ReadINI("Data", "TITLE", leadFile)
+        fax.Text = ReadINI("Data", "FAX", leadFile)
+        note.Text = ReadINI("Data", "NOTE", leadFile)
+        u1.Text = ReadINI("Data", "USERFIELD1", leadFile)
+        u2.Text = ReadINI("Data", "USERFIELD2", leadFile)
+        u3.Text = ReadINI("Data", "USERFIELD3", leadFile)
+        u4.Text = ReadINI("Data", "USERFIELD4", leadFile)
+        u5.Text = ReadINI("Data", "USERFIELD5", leadFile)
+        u6.Text = ReadINI("Data", "USERFIELD6", leadFile)
+        u7.Text = ReadINI("Data", "USERFIELD7", leadFile)
+        u8.Text = ReadINI("Data", "USERFIELD8", leadFile)
+        u9.Text = ReadINI("Data", "USERFIELD9", leadFile)
+        u10.Text = ReadINI("Data", "USERFIELD10", leadFile)
+        l1.Text = ReadINI("Data", "USER1", leadFile)
+        l2.Text = ReadINI("Data", "USER2", leadFile)
+        l3.Text = ReadINI("Data", "USER3", leadFile)
+        l4.Text = ReadINI("Data", "USER4", leadFile)
+        l5.Text = ReadINI("Data", "USER5", leadFile)
+        l6.Text = ReadINI("Data", "USER6", leadFile)
+        l7.Text = ReadINI("Data", "USER7", leadFile)
+        l8.Text = ReadINI("Data", "USER8", leadFile)
+        l9.Text = ReadINI("Data", "USER9", leadFile)
+        l10.Text = ReadINI("Data", "USER10", leadFile)
     End Sub
 
     Private Sub Button6_Click(sender As Object, e As EventArgs) Handles Button6.Click
 
-        Dim z0 = """"
-        Dim z1 = "<Leads><row no=" & z0 & "1" & z0 & "><FL val=" & z0 & "Lead Source" & z0 & ">Dolphin Api</FL><FL val=" & z0 & "Company" & z0 & ">" & SecurityElement.Escape(com.Text) & "</FL>"
-        Dim z2 = "<FL val=" & z0 & "First Name" & z0 & ">" & SecurityElement.Escape(fn.Text) & "</FL><FL val=" & z0 & "Last Name" & z0 & ">" & SecurityElement.Escape(ln.Text) & "</FL><FL val=" & z0 & "Email" & z0 & ">" & SecurityElement.Escape(email.Text) & "</FL>"
-        Dim z3 = "<FL val=" & z0 & "Title" & z0 & ">" & SecurityElement.Escape(title.Text) & "</FL><FL val=" & z0 & "Phone" & z0 & ">" & SecurityElement.Escape(p1.Text) & "</FL><FL val=" & z0 & "Home Phone" & z0 & ">" & SecurityElement.Escape(p2.Text) & "</FL>"
-        Dim z4 = "<FL val=" & z0 & "Other Phone" & z0 & ">" & SecurityElement.Escape(p3.Text) & "</FL><FL val=" & z0 & "Fax" & z0 & ">" & SecurityElement.Escape(fax.Text) & "</FL><FL val=" & z0 & "Mobile" & z0 & ">" & SecurityElement.Escape(p2.Text) & "</FL><FL val=" & z0 & "Lead Status" & z0 & ">" & SecurityElement.Escape(last.Text) & "</FL>"
-        Dim z5 = "<FL val=" & z0 & "City" & z0 & ">" & SecurityElement.Escape(city.Text) & "</FL><FL val=" & z0 & "Street" & z0 & ">" & SecurityElement.Escape(ad1.Text) & "</FL><FL val=" & z0 & "State" & z0 & ">" & SecurityElement.Escape(st.Text) & "</FL><FL val=" & z0 & "Zip Code" & z0 & ">" & SecurityElement.Escape(zip.Text) & "</FL>"
-        Dim z6 = "<FL val=" & z0 & "Country" & z0 & "> </FL><FL val=" & z0 & "Website" & z0 & ">" & SecurityElement.Escape(web.Text) & "</FL><FL val=" & z0 & "Industry" & z0 & "></FL><FL val=" & z0 & "Description" & z0 & ">" & SecurityElement.Escape(note.Text) & "</FL>"
-        Dim z7 = "<FL val=" & z0 & SecurityElement.Escape(l1.Text) & z0 & ">" & SecurityElement.Escape(u1.Text) & "</FL><FL val=" & z0 & SecurityElement.Escape(l2.Text) & z0 & ">" & SecurityElement.Escape(u2.Text) & "</FL><FL val=" & z0 & SecurityElement.Escape(l3.Text) & z0 & ">" & SecurityElement.Escape(u3.Text) & "</FL><FL val=" & z0 & SecurityElement.Escape(l4.Text) & z0 & ">" & SecurityElement.Escape(u4.Text) & "</FL><FL val=" & z0 & SecurityElement.Escape(l5.Text) & z0 & ">" & SecurityElement.Escape(u5.Text) & "</FL>"
-        Dim z8 = "<FL val=" & z0 & SecurityElement.Escape(l6.Text) & z0 & ">" & SecurityElement.Escape(u6.Text) & "</FL><FL val=" & z0 & SecurityElement.Escape(l7.Text) & z0 & ">" & SecurityElement.Escape(u7.Text) & "</FL><FL val=" & z0 & SecurityElement.Escape(l8.Text) & z0 & ">" & SecurityElement.Escape(u8.Text) & "</FL>"
-        Dim z9 = "<FL val=" & z0 & SecurityElement.Escape(l9.Text) & z0 & ">" & SecurityElement.Escape(u9.Text) & "</FL><FL val=" & z0 & SecurityElement.Escape(l10.Text) & z0 & ">" & SecurityElement.Escape(u10.Text) & "</FL>"
-        Dim z10 = "</row></Leads>"
+        Dim quote = """"
+        Dim leadStart = "<Leads><row no=" & quote & "1" & quote & "><FL val=" & quote & "Lead Source" & quote & ">Dolphin Api</FL><FL val=" & quote & "Company" & quote & ">" & SecurityElement.Escape(com.Text) & "</FL>"
+        Dim nameFields = "<FL val=" & quote & "First Name" & quote & ">" & SecurityElement.Escape(fn.Text) & "</FL><FL val=" & quote & "Last Name" & quote & ">" & SecurityElement.Escape(ln.Text) & "</FL><FL val=" & quote & "Email" & quote & ">" & SecurityElement.Escape(email.Text) & "</FL>"
+        Dim titleAndPhoneFields = "<FL val=" & quote & "Title" & quote & ">" & SecurityElement.Escape(title.Text) & "</FL><FL val=" & quote & "Phone" & quote & ">" & SecurityElement.Escape(p1.Text) & "</FL><FL val=" & quote & "Home Phone" & quote & ">" & SecurityElement.Escape(p2.Text) & "</FL>"
+        Dim otherPhoneFields = "<FL val=" & quote & "Other Phone" & quote & ">" & SecurityElement.Escape(p3.Text) & "</FL><FL val=" & quote & "Fax" & quote & ">" & SecurityElement.Escape(fax.Text) & "</FL><FL val=" & quote & "Mobile" & quote & ">" & SecurityElement.Escape(p2.Text) & "</FL><FL val=" & quote & "Lead Status" & quote & ">" & SecurityElement.Escape(last.Text) & "</FL>"
+        Dim addressFields = "<FL val=" & quote & "City" & quote & ">" & SecurityElement.Escape(city.Text) & "</FL><FL val=" & quote & "Street" & quote & ">" & SecurityElement.Escape(ad1.Text) & "</FL><FL val=" & quote & "State" & quote & ">" & SecurityElement.Escape(st.Text) & "</FL><FL val=" & quote & "Zip Code" & quote & ">" & SecurityElement.Escape(zip.Text) & "</FL>"
+        Dim detailFields = "<FL val=" & quote & "Country" & quote & "> </FL><FL val=" & quote & "Website" & quote & ">" & SecurityElement.Escape(web.Text) & "</FL><FL val=" & quote & "Industry" & quote & "></FL><FL val=" & quote & "Description" & quote & ">" & SecurityElement.Escape(note.Text) & "</FL>"
+        Dim customFields = "<FL val=" & quote & SecurityElement.Escape(l1.Text) & quote & ">" & SecurityElement.Escape(u1.Text) & "</FL><FL val=" & quote & SecurityElement.Escape(l2.Text) & quote & ">" & SecurityElement.Escape(u2.Text) & "</FL><FL val=" & quote & SecurityElement.Escape(l3.Text) & quote & ">" & SecurityElement.Escape(u3.Text) & "</FL><FL val=" & quote & SecurityElement.Escape(l4.Text) & quote & ">" & SecurityElement.Escape(u4.Text) & "</FL><FL val=" & quote & SecurityElement.Escape(l5.Text) & quote & ">" & SecurityElement.Escape(u5.Text) & "</FL>"
+        Dim moreCustomFields = "<FL val=" & quote & SecurityElement.Escape(l6.Text) & quote & ">" & SecurityElement.Escape(u6.Text) & "</FL><FL val=" & quote & SecurityElement.Escape(l7.Text) & quote & ">" & SecurityElement.Escape(u7.Text) & "</FL><FL val=" & quote & SecurityElement.Escape(l8.Text) & quote & ">" & SecurityElement.Escape(u8.Text) & "</FL>"
+        Dim lastCustomFields = "<FL val=" & quote & SecurityElement.Escape(l9.Text) & quote & ">" & SecurityElement.Escape(u9.Text) & "</FL><FL val=" & quote & SecurityElement.Escape(l10.Text) & quote & ">" & SecurityElement.Escape(u10.Text) & "</FL>"
+        Dim leadEnd = "</row></Leads>"
 
-        TextBox1.Text = z1 & z2 & z3 & z4 & z5 & z6 & z7 & z8 & z9 & z10
+        TextBox1.Text = leadStart & nameFields & titleAndPhoneFields & otherPhoneFields & addressFields & detailFields & customFields & moreCustomFields & lastCustomFields & leadEnd
     End Sub
 
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
-        Dim Filename = "c:\powerdialer\bin\zohoapi.ini"
-        WriteINI("System", "token", TextBox2.Text, Filename)
-        WriteINI("System", "user", TextBox3.Text, Filename)
-        WriteINI("System", "password", TextBox4.Text, Filename)
+        Dim settingsFile = "c:\powerdialer\bin\zohoapi.ini"
+        WriteINI("System", "token", TextBox2.Text, settingsFile)
+        WriteINI("System", "user", TextBox3.Text, settingsFile)
+        WriteINI("System", "password", TextBox4.Text, settingsFile)
         MsgBox("Zoho token saved.")
     End Sub
 
@@ -167,16 +167,14 @@ failed:
 
     Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click
 
-        Dim message, target As String
-        Dim uri As String = "https://accounts.zoho.com/apiauthtoken/nb/create?SCOPE=ZohoCRM/crmapi&EMAIL_ID="
-        Dim pwd As String = "&PASSWORD="
-        Dim caption As String = "&DISPLAY_NAME=dolphin"
+        Dim url As String
+        Dim tokenAddress As String = "https://accounts.zoho.com/apiauthtoken/nb/create?SCOPE=ZohoCRM/crmapi&EMAIL_ID="
+        Dim passwordField As String = "&PASSWORD="
+        Dim displayNameField As String = "&DISPLAY_NAME=dolphin"
 
-        message = uri & WebUtility.UrlEncode(TextBox3.Text) & pwd & WebUtility.UrlEncode(TextBox4.Text) & caption
+        url = tokenAddress & WebUtility.UrlEncode(TextBox3.Text) & passwordField & WebUtility.UrlEncode(TextBox4.Text) & displayNameField
 
-        target = message
-
-        Process.Start(target)
+        Process.Start(url)
     End Sub
 
     Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
@@ -189,8 +187,8 @@ failed:
     End Sub
 
     Private Sub CheckBox1_Click(sender As Object, e As EventArgs) Handles CheckBox1.Click
-        Dim Filename = "c:\powerdialer\bin\zohoapi.ini"
-        WriteINI("System", "autoclose", CStr(CInt(CheckBox1.CheckState)), Filename)
+        Dim settingsFile = "c:\powerdialer\bin\zohoapi.ini"
+        WriteINI("System", "autoclose", CheckBox1.CheckState, settingsFile)
     End Sub
 
     Private Sub Label3_DoubleClick(sender As Object, e As EventArgs) Handles Label3.DoubleClick
