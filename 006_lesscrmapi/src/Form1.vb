@@ -8,86 +8,86 @@ Public Class Form1
  ''' body as text. It shows the body in a message box first.
  ''' </summary>
  Public Function postData(ByRef URL As String, ByRef POST As String) As Object
-        Dim Logon As HttpWebRequest = WebRequest.Create(URL)
-        Logon.ContentType = "application/x-www-form-urlencoded"
+        Dim request As HttpWebRequest = WebRequest.Create(URL)
+        request.ContentType = "application/x-www-form-urlencoded"
         MsgBox(POST)
-        Logon.ContentLength = POST.Length()
-        Logon.Method = "POST"
-        Logon.AllowAutoRedirect = False
+        request.ContentLength = POST.Length()
+        request.Method = "POST"
+        request.AllowAutoRedirect = False
         Dim sendStream As Stream
-        sendStream = Logon.GetRequestStream()
+        sendStream = request.GetRequestStream()
         Dim byteArray As [Byte]() = Encoding.ASCII.GetBytes(POST)
         sendStream.Write(byteArray, 0, byteArray.Length)
         sendStream.Close()
-        Dim webresponse As HttpWebResponse = Logon.GetResponse()
+        Dim webresponse As HttpWebResponse = request.GetResponse()
         Dim sr As StreamReader = New StreamReader(webresponse.GetResponseStream())
-        Dim CodeSource As String = sr.ReadToEnd()
+        Dim responseText As String = sr.ReadToEnd()
         webresponse.Close()
-        Return CodeSource
+        Return responseText
     End Function
     Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' A missing file or key raises an error that is skipped. That box keeps its designed text
         ' and loading goes on with the next one.
         On Error Resume Next
-        Dim sfile As String
-        Dim nfile As String
+        Dim settingsFile As String
+        Dim leadFile As String
         ' Button2 and CheckBox1 write to this same path, so all three must match.
-        sfile = "c:\powerdialer\bin\lessapi.ini"
-        TextBox2.Text = ReadINI("System", "token", sfile)
-        TextBox3.Text = ReadINI("System", "user", sfile)
+        settingsFile = "c:\powerdialer\bin\lessapi.ini"
+        TextBox2.Text = ReadINI("System", "token", settingsFile)
+        TextBox3.Text = ReadINI("System", "user", settingsFile)
         ' CheckBox1_Click stores this as 0 or 1. A missing or non-numeric value makes CInt fail,
         ' and the box stays unchecked.
-        CheckBox1.CheckState = CInt(ReadINI("System", "autoclose", sfile))
+        CheckBox1.CheckState = CInt(ReadINI("System", "autoclose", settingsFile))
         'API Data layout
         Me.Height = 465
-        nfile = "c:\powerdialer\bin\apilead.txt"
-        acc.Text = ReadINI("Data", "ACCOUNT", nfile)
-        com.Text = ReadINI("Data", "COMPANY", nfile)
-        fn.Text = ReadINI("Data", "FIRSTNAME", nfile)
-        ln.Text = ReadINI("Data", "LASTNAME", nfile)
-        con.Text = ReadINI("Data", "CONTACT", nfile)
-        ad1.Text = ReadINI("Data", "ADDRESS1", nfile)
-        city.Text = ReadINI("Data", "CITY", nfile)
-        st.Text = ReadINI("Data", "STATE", nfile)
-        zip.Text = ReadINI("Data", "ZIP", nfile)
-        last.Text = ReadINI("Data", "LASTRESULT", nfile)
-        p1.Text = ReadINI("Data", "PHONE1", nfile)
-        p2.Text = ReadINI("Data", "PHONE2", nfile)
-        p3.Text = ReadINI("Data", "PHONE3", nfile)
-        web.Text = ReadINI("Data", "WEBSITE", nfile)
-        email.Text = ReadINI("Data", "EMAIL", nfile)
-        title.Text = ReadINI("Data", "TITLE", nfile)
-        fax.Text = ReadINI("Data", "FAX", nfile)
-        note.Text = ReadINI("Data", "NOTE", nfile)
-        u1.Text = ReadINI("Data", "USERFIELD1", nfile)
-        u2.Text = ReadINI("Data", "USERFIELD2", nfile)
-        u3.Text = ReadINI("Data", "USERFIELD3", nfile)
-        u4.Text = ReadINI("Data", "USERFIELD4", nfile)
-        u5.Text = ReadINI("Data", "USERFIELD5", nfile)
-        u6.Text = ReadINI("Data", "USERFIELD6", nfile)
-        u7.Text = ReadINI("Data", "USERFIELD7", nfile)
-        u8.Text = ReadINI("Data", "USERFIELD8", nfile)
-        u9.Text = ReadINI("Data", "USERFIELD9", nfile)
-        u10.Text = ReadINI("Data", "USERFIELD10", nfile)
-        l1.Text = ReadINI("Data", "USER1", nfile)
-        l2.Text = ReadINI("Data", "USER2", nfile)
-        l3.Text = ReadINI("Data", "USER3", nfile)
-        l4.Text = ReadINI("Data", "USER4", nfile)
-        l5.Text = ReadINI("Data", "USER5", nfile)
-        l6.Text = ReadINI("Data", "USER6", nfile)
-        l7.Text = ReadINI("Data", "USER7", nfile)
-        l8.Text = ReadINI("Data", "USER8", nfile)
-        l9.Text = ReadINI("Data", "USER9", nfile)
-        l10.Text = ReadINI("Data", "USER10", nfile)
+        leadFile = "c:\powerdialer\bin\apilead.txt"
+        acc.Text = ReadINI("Data", "ACCOUNT", leadFile)
+        com.Text = ReadINI("Data", "COMPANY", leadFile)
+        fn.Text = ReadINI("Data", "FIRSTNAME", leadFile)
+        ln.Text = ReadINI("Data", "LASTNAME", leadFile)
+        con.Text = ReadINI("Data", "CONTACT", leadFile)
+        ad1.Text = ReadINI("Data", "ADDRESS1", leadFile)
+        city.Text = ReadINI("Data", "CITY", leadFile)
+        st.Text = ReadINI("Data", "STATE", leadFile)
+        zip.Text = ReadINI("Data", "ZIP", leadFile)
+        last.Text = ReadINI("Data", "LASTRESULT", leadFile)
+        p1.Text = ReadINI("Data", "PHONE1", leadFile)
+        p2.Text = ReadINI("Data", "PHONE2", leadFile)
+        p3.Text = ReadINI("Data", "PHONE3", leadFile)
+        web.Text = ReadINI("Data", "WEBSITE", leadFile)
+        email.Text = ReadINI("Data", "EMAIL", leadFile)
+        title.Text = ReadINI("Data", "TITLE", leadFile)
+        fax.Text = ReadINI("Data", "FAX", leadFile)
+        note.Text = ReadINI("Data", "NOTE", leadFile)
+        u1.Text = ReadINI("Data", "USERFIELD1", leadFile)
+        u2.Text = ReadINI("Data", "USERFIELD2", leadFile)
+        u3.Text = ReadINI("Data", "USERFIELD3", leadFile)
+        u4.Text = ReadINI("Data", "USERFIELD4", leadFile)
+        u5.Text = ReadINI("Data", "USERFIELD5", leadFile)
+        u6.Text = ReadINI("Data", "USERFIELD6", leadFile)
+        u7.Text = ReadINI("Data", "USERFIELD7", leadFile)
+        u8.Text = ReadINI("Data", "USERFIELD8", leadFile)
+        u9.Text = ReadINI("Data", "USERFIELD9", leadFile)
+        u10.Text = ReadINI("Data", "USERFIELD10", leadFile)
+        l1.Text = ReadINI("Data", "USER1", leadFile)
+        l2.Text = ReadINI("Data", "USER2", leadFile)
+        l3.Text = ReadINI("Data", "USER3", leadFile)
+        l4.Text = ReadINI("Data", "USER4", leadFile)
+        l5.Text = ReadINI("Data", "USER5", leadFile)
+        l6.Text = ReadINI("Data", "USER6", leadFile)
+        l7.Text = ReadINI("Data", "USER7", leadFile)
+        l8.Text = ReadINI("Data", "USER8", leadFile)
+        l9.Text = ReadINI("Data", "USER9", leadFile)
+        l10.Text = ReadINI("Data", "USER10", leadFile)
     End Sub
 
     Private Sub Button5_Click(sender As Object, e As EventArgs) Handles Button5.Click
-        Dim xnow As String
-        xnow = Format(Now, "MM-dd-yyyy")
+        Dim today As String
+        today = Format(Now, "MM-dd-yyyy")
         Dim address As String
-        Dim vnotes As String
-        Dim bday As String
-        Dim comall As String
+        Dim notes As String
+        Dim birthday As String
+        Dim company As String
         Dim custstart As String
         Dim custend As String
         Dim custopen As String
@@ -107,13 +107,13 @@ Public Class Form1
         lastlabel = "Last Result"
         faxlabel = "Fax"
         contactlabel = "Contact"
-        Dim titlex As String
-        Dim web2 As String
+        Dim jobTitle As String
+        Dim website As String
         Dim street As String = "0"
         ' Field text is placed between quotes unchanged, so it must not hold double quotes or
         ' backslashes.
         fullname = "{" & Qt & "FullName" & colon & fn.Text & " " & ln.Text & sep
-        comall = "CompanyName" & colon & com.Text & sep
+        company = "CompanyName" & colon & com.Text & sep
         allemail = "Email" & listopen & "Text" & colon & email.Text & sep & "Type" & colon & "Work" & Qt & "}]," & Qt
         ' All three phone entries are sent even when a box is empty.
         phones = "Phone" & listopen & "Text" & colon & p1.Text & sep & "Type" & colon & "Work" & Qt & "},{" & Qt _
@@ -122,12 +122,12 @@ Public Class Form1
         address = "Address" & listopen & ",Street" & colon & street & sep & "Street" & colon & ad1.Text & sep _
         & "City" & colon & city.Text & sep & "State" & colon & st.Text & sep & "Zip" & colon & zip.Text & sep _
         & "Country" & colon & "USA" & sep & "Type" & colon & "Work" & Qt & "}]," & Qt
-        web2 = "Website" & listopen & "Text" & colon & web.Text & Qt & "}]," & Qt
-        titlex = "Title" & colon & title.Text & sep
+        website = "Website" & listopen & "Text" & colon & web.Text & Qt & "}]," & Qt
+        jobTitle = "Title" & colon & title.Text & sep
         ' Birthday is always today's date, written month-day-year with a four-digit year.
-        bday = "Birthday" & colon & xnow & sep
+        birthday = "Birthday" & colon & today & sep
         ' RTrim drops trailing spaces only.
-        vnotes = "BackgroundInfo" & colon & RTrim(note.Text) & sep
+        notes = "BackgroundInfo" & colon & RTrim(note.Text) & sep
         ' Labels l1 to l10 become the custom field keys and u1 to u10 their values. custstart ends
         ' without sep because custend begins with one.
         custstart = "CustomFields" & custopen & l1.Text & colon & u1.Text & sep & l2.Text & colon & u2.Text & sep _
@@ -139,14 +139,14 @@ Public Class Form1
         custclose = Qt & "}}"
         ' Each fragment ends with an opening quote so the next fragment's key starts inside it.
         ' With fn "Ann" and ln "Lee" the text begins {"FullName":"Ann Lee","CompanyName":"...
-        TextBox1.Text = fullname & comall & allemail & phones & address & titlex & web2 & bday & vnotes & custstart & custend & custclose
+        TextBox1.Text = fullname & company & allemail & phones & address & jobTitle & website & birthday & notes & custstart & custend & custclose
     End Sub
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
-        Dim sfile As String
-        sfile = "c:\powerdialer\bin\lessapi.ini"
-        WriteINI("System", "token", Trim(TextBox2.Text), sfile)
-        WriteINI("System", "user", Trim(TextBox3.Text), sfile)
+        Dim settingsFile As String
+        settingsFile = "c:\powerdialer\bin\lessapi.ini"
+        WriteINI("System", "token", Trim(TextBox2.Text), settingsFile)
+        WriteINI("System", "user", Trim(TextBox3.Text), settingsFile)
         MsgBox("Api Settings Have Been Saved.")
         Me.Height = 465
 
@@ -170,17 +170,17 @@ Public Class Form1
         ' (for example http://127.0.0.1:8080 for the stubs/crmapi stand-in).
         Dim apiurl As String = ReadINI("System", "apiurl", "c:\powerdialer\bin\lessapi.ini")
         If apiurl <> "" Then URLString = Replace(URLString, "https://api.lessannoyingcrm.com", apiurl, 1, 1)
-        Dim Logon As HttpWebRequest = WebRequest.Create(URLString)
-        Logon.ContentType = "application/json; charset=utf-8"
-        Logon.ContentLength = Encoding.UTF8.GetByteCount(ApiDataJson)
-        Logon.Method = "POST"
-        Logon.AllowAutoRedirect = False
+        Dim request As HttpWebRequest = WebRequest.Create(URLString)
+        request.ContentType = "application/json; charset=utf-8"
+        request.ContentLength = Encoding.UTF8.GetByteCount(ApiDataJson)
+        request.Method = "POST"
+        request.AllowAutoRedirect = False
         Dim sendStream As Stream
-        sendStream = Logon.GetRequestStream()
+        sendStream = request.GetRequestStream()
         Dim byteArray As [Byte]() = Encoding.UTF8.GetBytes(ApiDataJson)
         sendStream.Write(byteArray, 0, byteArray.Length)
         sendStream.Close()
-        Dim webresponse As HttpWebResponse = Logon.GetResponse()
+        Dim webresponse As HttpWebResponse = request.GetResponse()
         ' Encoding.Default is the system ANSI code page.
         Dim sr As StreamReader = New StreamReader(webresponse.GetResponseStream(), Encoding.Default)
         status.Text = sr.ReadToEnd()
@@ -202,9 +202,9 @@ errout:
     End Sub
 
     Private Sub CheckBox1_Click(sender As Object, e As EventArgs) Handles CheckBox1.Click
-        Dim sfile As String
-        sfile = "c:\powerdialer\bin\lessapi.ini"
-        WriteINI("System", "autoclose", CInt(CheckBox1.CheckState), sfile)
+        Dim settingsFile As String
+        settingsFile = "c:\powerdialer\bin\lessapi.ini"
+        WriteINI("System", "autoclose", CheckBox1.CheckState, settingsFile)
     End Sub
 
     Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
