@@ -27,14 +27,14 @@ Public Class Form1
         requestStream.Write(byteArray, 0, byteArray.Length)
         requestStream.Close()
 
-        Dim HttpWebResponse As System.Net.HttpWebResponse = request.GetResponse
-        Dim respStream As Stream = HttpWebResponse.GetResponseStream
+        Dim response As System.Net.HttpWebResponse = request.GetResponse
+        Dim respStream As Stream = response.GetResponseStream
 
 
         Dim respStreamReader As StreamReader = New StreamReader(respStream)
 
         postData = respStreamReader.ReadToEnd
-        HttpWebResponse.Close()
+        response.Close()
 
 
     End Function
@@ -46,56 +46,56 @@ Public Class Form1
         On Error Resume Next
         ' 386 hides the settings controls below y 348; Button1 sets 540 to show them.
         Me.Height = 386
-        Dim u As String = "c:\powerdialer\bin\agileapi.ini"
+        Dim settingsFile As String = "c:\powerdialer\bin\agileapi.ini"
 
-        TextBox2.Text = ReadINI("System", "token", u)
-        TextBox3.Text = ReadINI("System", "user", u)
-        TextBox4.Text = ReadINI("System", "rest", u)
-        TextBox5.Text = ReadINI("System", "web", u)
+        TextBox2.Text = ReadINI("System", "token", settingsFile)
+        TextBox3.Text = ReadINI("System", "user", settingsFile)
+        TextBox4.Text = ReadINI("System", "rest", settingsFile)
+        TextBox5.Text = ReadINI("System", "web", settingsFile)
 
-        CheckBox1.CheckState = ReadINI("System", "autoclose", u)
+        CheckBox1.CheckState = ReadINI("System", "autoclose", settingsFile)
 
-        Dim i As String = "c:\powerdialer\bin\apilead.txt"
+        Dim leadFile As String = "c:\powerdialer\bin\apilead.txt"
 
-        acc.Text = ReadINI("Data", "ACCOUNT", i)
-        com.Text = ReadINI("Data", "COMPANY", i)
-        fn.Text = ReadINI("Data", "FIRSTNAME", i)
-        ln.Text = ReadINI("Data", "LASTNAME", i)
-        con.Text = ReadINI("Data", "CONTACT", i)
-        ad1.Text = ReadINI("Data", "ADDRESS1", i)
-        city.Text = ReadINI("Data", "CITY", i)
-        st.Text = ReadINI("Data", "STATE", i)
-        zip.Text = ReadINI("Data", "ZIP", i)
-        last.Text = ReadINI("Data", "LASTRESULT", i)
-        p1.Text = ReadINI("Data", "PHONE1", i)
-        p2.Text = ReadINI("Data", "PHONE2", i)
-        p3.Text = ReadINI("Data", "PHONE3", i)
-        web.Text = ReadINI("Data", "WEBSITE", i)
-        email.Text = ReadINI("Data", "EMAIL", i)
-        title.Text = ReadINI("Data", "TITLE", i)
-        fax.Text = ReadINI("Data", "FAX", i)
-        note.Text = ReadINI("Data", "NOTE", i)
-        u1.Text = ReadINI("Data", "USERFIELD1", i)
-        u2.Text = ReadINI("Data", "USERFIELD2", i)
-        u3.Text = ReadINI("Data", "USERFIELD3", i)
-        u4.Text = ReadINI("Data", "USERFIELD4", i)
-        u5.Text = ReadINI("Data", "USERFIELD5", i)
-        u6.Text = ReadINI("Data", "USERFIELD6", i)
-        u7.Text = ReadINI("Data", "USERFIELD7", i)
-        u8.Text = ReadINI("Data", "USERFIELD8", i)
-        u9.Text = ReadINI("Data", "USERFIELD9", i)
-        u10.Text = ReadINI("Data", "USERFIELD10", i)
+        acc.Text = ReadINI("Data", "ACCOUNT", leadFile)
+        com.Text = ReadINI("Data", "COMPANY", leadFile)
+        fn.Text = ReadINI("Data", "FIRSTNAME", leadFile)
+        ln.Text = ReadINI("Data", "LASTNAME", leadFile)
+        con.Text = ReadINI("Data", "CONTACT", leadFile)
+        ad1.Text = ReadINI("Data", "ADDRESS1", leadFile)
+        city.Text = ReadINI("Data", "CITY", leadFile)
+        st.Text = ReadINI("Data", "STATE", leadFile)
+        zip.Text = ReadINI("Data", "ZIP", leadFile)
+        last.Text = ReadINI("Data", "LASTRESULT", leadFile)
+        p1.Text = ReadINI("Data", "PHONE1", leadFile)
+        p2.Text = ReadINI("Data", "PHONE2", leadFile)
+        p3.Text = ReadINI("Data", "PHONE3", leadFile)
+        web.Text = ReadINI("Data", "WEBSITE", leadFile)
+        email.Text = ReadINI("Data", "EMAIL", leadFile)
+        title.Text = ReadINI("Data", "TITLE", leadFile)
+        fax.Text = ReadINI("Data", "FAX", leadFile)
+        note.Text = ReadINI("Data", "NOTE", leadFile)
+        u1.Text = ReadINI("Data", "USERFIELD1", leadFile)
+        u2.Text = ReadINI("Data", "USERFIELD2", leadFile)
+        u3.Text = ReadINI("Data", "USERFIELD3", leadFile)
+        u4.Text = ReadINI("Data", "USERFIELD4", leadFile)
+        u5.Text = ReadINI("Data", "USERFIELD5", leadFile)
+        u6.Text = ReadINI("Data", "USERFIELD6", leadFile)
+        u7.Text = ReadINI("Data", "USERFIELD7", leadFile)
+        u8.Text = ReadINI("Data", "USERFIELD8", leadFile)
+        u9.Text = ReadINI("Data", "USERFIELD9", leadFile)
+        u10.Text = ReadINI("Data", "USERFIELD10", leadFile)
 
-        l1.Text = ReadINI("Data", "USER1", i)
-        l2.Text = ReadINI("Data", "USER2", i)
-        l3.Text = ReadINI("Data", "USER3", i)
-        l4.Text = ReadINI("Data", "USER4", i)
-        l5.Text = ReadINI("Data", "USER5", i)
-        l6.Text = ReadINI("Data", "USER6", i)
-        l7.Text = ReadINI("Data", "USER7", i)
-        l8.Text = ReadINI("Data", "USER8", i)
-        l9.Text = ReadINI("Data", "USER9", i)
-        l10.Text = ReadINI("Data", "USER10", i)
+        l1.Text = ReadINI("Data", "USER1", leadFile)
+        l2.Text = ReadINI("Data", "USER2", leadFile)
+        l3.Text = ReadINI("Data", "USER3", leadFile)
+        l4.Text = ReadINI("Data", "USER4", leadFile)
+        l5.Text = ReadINI("Data", "USER5", leadFile)
+        l6.Text = ReadINI("Data", "USER6", leadFile)
+        l7.Text = ReadINI("Data", "USER7", leadFile)
+        l8.Text = ReadINI("Data", "USER8", leadFile)
+        l9.Text = ReadINI("Data", "USER9", leadFile)
+        l10.Text = ReadINI("Data", "USER10", leadFile)
     End Sub
 
     ''' <summary>
@@ -103,71 +103,59 @@ Public Class Form1
     ''' are posted.
     ''' </summary>
     Private Sub Button6_Click(sender As Object, e As EventArgs) Handles Button6.Click
-        Dim Xq As String
-        Dim dateNow As String = Format(Now, "mm-dd-yyyy")
-
-
-        Dim Xfields As String
-        Dim Xstring As String
-        Dim QN As String = """"
-        Dim Xcomp As String = "},"
-        Dim Xcom As String = ","
-        Dim Xaddy As String
-        Dim Xcom2 As String = ",\"
-        Dim Xcus1, Xcus2, Xcus3, Xcus4, Xcus5, Xcus6, Xcus7, Xcus8, Xcus9, Xcus10 As String
-        Dim addr As String = "\"",\"""
-        Dim QC As String = ""","
-        Dim tfstart As String = """:{"""
-        Dim CO2 As String = ""","""
-        Dim CHcomp As String = """:"""
-        Dim continfo As String = """:[{"""
-        Dim LR As String = "Last Result"
-        Dim Xfax As String = "Fax"
-        Dim Xcont As String = "Contact"
-        Dim Xtitle As String
-        Dim Ximage, Xcompany, Xemail, Xphone, Xaddress, Xlast As String
-        Dim Xzero = "0"
-        Xq = "{" + QN + "properties" + QN + ":["
+        Dim propertiesStart As String
+        Dim firstName As String
+        Dim lastName As String
+        Dim quote As String = """"
+        Dim objectEnd As String = "},"
+        Dim propertiesEnd As String
+        Dim custom1, custom2, custom3, custom4, custom5, custom6, custom7, custom8, custom9, custom10 As String
+        Dim escapedSep As String = "\"",\"""
+        Dim sep As String = ""","""
+        Dim colon As String = """:"""
+        Dim jobTitle As String
+        Dim image, company, workEmail, workPhone, address, lastResult As String
+        propertiesStart = "{" + quote + "properties" + quote + ":["
         ' Field text is joined in as it stands, so a double quote or backslash in any lead value
         ' ends its JSON string early.
-        Xfields = "{" + QN + "type" + CHcomp + "SYSTEM" + CO2 + "name" + CHcomp + "first_name" + CO2 + "value" + CHcomp + fn.Text + QN + Xcomp
-        Xstring = "{" + QN + "type" + CHcomp + "SYSTEM" + CO2 + "name" + CHcomp + "last_name" + CO2 + "value" + CHcomp + ln.Text + QN + Xcomp
-        Ximage = "{" + QN + "type" + CHcomp + "SYSTEM" + CO2 + "name" + CHcomp + "image" + CO2 + "value" + CHcomp + "null" + QN + Xcomp
-        Xcompany = "{" + QN + "type" + CHcomp + "SYSTEM" + CO2 + "name" + CHcomp + "company" + CO2 + "value" + CHcomp + com.Text + QN + Xcomp
-        Xtitle = "{" + QN + "type" + CHcomp + "SYSTEM" + CO2 + "name" + CHcomp + "title" + CO2 + "value" + CHcomp + title.Text + QN + Xcomp
-        Xemail = "{" + QN + "name" + CHcomp + "email" + CO2 + "value" + CHcomp + email.Text + CO2 + "subtype" + CHcomp + "work" + QN + Xcomp
-        Xphone = "{" + QN + "name" + CHcomp + "phone" + CO2 + "value" + CHcomp + p1.Text + CO2 + "subtype" + CHcomp + "work" + QN + Xcomp
+        firstName = "{" + quote + "type" + colon + "SYSTEM" + sep + "name" + colon + "first_name" + sep + "value" + colon + fn.Text + quote + objectEnd
+        lastName = "{" + quote + "type" + colon + "SYSTEM" + sep + "name" + colon + "last_name" + sep + "value" + colon + ln.Text + quote + objectEnd
+        image = "{" + quote + "type" + colon + "SYSTEM" + sep + "name" + colon + "image" + sep + "value" + colon + "null" + quote + objectEnd
+        company = "{" + quote + "type" + colon + "SYSTEM" + sep + "name" + colon + "company" + sep + "value" + colon + com.Text + quote + objectEnd
+        jobTitle = "{" + quote + "type" + colon + "SYSTEM" + sep + "name" + colon + "title" + sep + "value" + colon + title.Text + quote + objectEnd
+        workEmail = "{" + quote + "name" + colon + "email" + sep + "value" + colon + email.Text + sep + "subtype" + colon + "work" + quote + objectEnd
+        workPhone = "{" + quote + "name" + colon + "phone" + sep + "value" + colon + p1.Text + sep + "subtype" + colon + "work" + quote + objectEnd
         ' The address is sent as one JSON string holding an escaped object. For example, ad1 "1
         ' Main" and city "Troy" become "{\"address\":\"1 Main\",\"city\":\"Troy\",...".
-        Xaddress = "{" + QN + "name" + CHcomp + "address" + CO2 + "value" + CHcomp + "{\" + QN + "address\" + QN + ":\" + QN + ad1.Text + addr + "city\" + QN + ":\" + QN + city.Text + addr + "state\" + QN + ":\" + QN + st.Text + addr + "zip\" + QN + ":\" + QN + zip.Text + "\" + QN + "}"
-        Xlast = "{" + QN + "name" + CHcomp + "last result" + CO2 + "type" + CHcomp + "CUSTOM" + CO2 + "value" + CHcomp + last.Text + QN + Xcomp
+        address = "{" + quote + "name" + colon + "address" + sep + "value" + colon + "{\" + quote + "address\" + quote + ":\" + quote + ad1.Text + escapedSep + "city\" + quote + ":\" + quote + city.Text + escapedSep + "state\" + quote + ":\" + quote + st.Text + escapedSep + "zip\" + quote + ":\" + quote + zip.Text + "\" + quote + "}"
+        lastResult = "{" + quote + "name" + colon + "last result" + sep + "type" + colon + "CUSTOM" + sep + "value" + colon + last.Text + quote + objectEnd
 
         ' Custom field names come from l1..l10 (USER1..USER10) and values from u1..u10. A pair is
         ' sent even when both are empty.
-        Xcus1 = "{" + QN + "name" + CHcomp + l1.Text + CO2 + "type" + CHcomp + "CUSTOM" + CO2 + "value" + CHcomp + u1.Text + QN + Xcomp
-        Xcus2 = "{" + QN + "name" + CHcomp + l2.Text + CO2 + "type" + CHcomp + "CUSTOM" + CO2 + "value" + CHcomp + u2.Text + QN + Xcomp
-        Xcus3 = "{" + QN + "name" + CHcomp + l3.Text + CO2 + "type" + CHcomp + "CUSTOM" + CO2 + "value" + CHcomp + u3.Text + QN + Xcomp
-        Xcus4 = "{" + QN + "name" + CHcomp + l4.Text + CO2 + "type" + CHcomp + "CUSTOM" + CO2 + "value" + CHcomp + u4.Text + QN + Xcomp
-        Xcus5 = "{" + QN + "name" + CHcomp + l5.Text + CO2 + "type" + CHcomp + "CUSTOM" + CO2 + "value" + CHcomp + u5.Text + QN + Xcomp
-        Xcus6 = "{" + QN + "name" + CHcomp + l6.Text + CO2 + "type" + CHcomp + "CUSTOM" + CO2 + "value" + CHcomp + u6.Text + QN + Xcomp
-        Xcus7 = "{" + QN + "name" + CHcomp + l7.Text + CO2 + "type" + CHcomp + "CUSTOM" + CO2 + "value" + CHcomp + u7.Text + QN + Xcomp
-        Xcus8 = "{" + QN + "name" + CHcomp + l8.Text + CO2 + "type" + CHcomp + "CUSTOM" + CO2 + "value" + CHcomp + u8.Text + QN + Xcomp
-        Xcus9 = "{" + QN + "name" + CHcomp + l9.Text + CO2 + "type" + CHcomp + "CUSTOM" + CO2 + "value" + CHcomp + u9.Text + QN + Xcomp
-        Xcus10 = "{" + QN + "name" + CHcomp + l10.Text + CO2 + "type" + CHcomp + "CUSTOM" + CO2 + "value" + CHcomp + u10.Text + QN + Xcomp
-        Xaddy = QN + "}]}"
+        custom1 = "{" + quote + "name" + colon + l1.Text + sep + "type" + colon + "CUSTOM" + sep + "value" + colon + u1.Text + quote + objectEnd
+        custom2 = "{" + quote + "name" + colon + l2.Text + sep + "type" + colon + "CUSTOM" + sep + "value" + colon + u2.Text + quote + objectEnd
+        custom3 = "{" + quote + "name" + colon + l3.Text + sep + "type" + colon + "CUSTOM" + sep + "value" + colon + u3.Text + quote + objectEnd
+        custom4 = "{" + quote + "name" + colon + l4.Text + sep + "type" + colon + "CUSTOM" + sep + "value" + colon + u4.Text + quote + objectEnd
+        custom5 = "{" + quote + "name" + colon + l5.Text + sep + "type" + colon + "CUSTOM" + sep + "value" + colon + u5.Text + quote + objectEnd
+        custom6 = "{" + quote + "name" + colon + l6.Text + sep + "type" + colon + "CUSTOM" + sep + "value" + colon + u6.Text + quote + objectEnd
+        custom7 = "{" + quote + "name" + colon + l7.Text + sep + "type" + colon + "CUSTOM" + sep + "value" + colon + u7.Text + quote + objectEnd
+        custom8 = "{" + quote + "name" + colon + l8.Text + sep + "type" + colon + "CUSTOM" + sep + "value" + colon + u8.Text + quote + objectEnd
+        custom9 = "{" + quote + "name" + colon + l9.Text + sep + "type" + colon + "CUSTOM" + sep + "value" + colon + u9.Text + quote + objectEnd
+        custom10 = "{" + quote + "name" + colon + l10.Text + sep + "type" + colon + "CUSTOM" + sep + "value" + colon + u10.Text + quote + objectEnd
+        propertiesEnd = quote + "}]}"
 
-        ' Xaddress must stay last. Every other fragment ends in "}," and needs another element
-        ' after it, while Xaddy adds the quote that closes the address value and then "}]}" to
+        ' address must stay last. Every other fragment ends in "}," and needs another element
+        ' after it, while propertiesEnd adds the quote that closes the address value and then "}]}" to
         ' close the properties array and the outer object.
-        TextBox1.Text = Xq + Xfields + Xstring + Ximage + Xcompany + Xemail + Xtitle + Xphone + Xlast + Xcus1 + Xcus2 + Xcus3 + Xcus4 + Xcus5 + Xcus6 + Xcus7 + Xcus8 + Xcus9 + Xcus10 + Xaddress + Xaddy
+        TextBox1.Text = propertiesStart + firstName + lastName + image + company + workEmail + jobTitle + workPhone + lastResult + custom1 + custom2 + custom3 + custom4 + custom5 + custom6 + custom7 + custom8 + custom9 + custom10 + address + propertiesEnd
     End Sub
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
-        Dim u As String = "c:\powerdialer\bin\agileapi.ini"
-        WriteINI("System", "token", Trim(TextBox2.Text), u)
-        WriteINI("System", "user", Trim(TextBox3.Text), u)
-        WriteINI("System", "rest", Trim(TextBox4.Text), u)
-        WriteINI("System", "web", Trim(TextBox5.Text), u)
+        Dim settingsFile As String = "c:\powerdialer\bin\agileapi.ini"
+        WriteINI("System", "token", Trim(TextBox2.Text), settingsFile)
+        WriteINI("System", "user", Trim(TextBox3.Text), settingsFile)
+        WriteINI("System", "rest", Trim(TextBox4.Text), settingsFile)
+        WriteINI("System", "web", Trim(TextBox5.Text), settingsFile)
         MsgBox("Api Settings Have Been Saved.")
         Me.Height = 386
 
@@ -179,57 +167,55 @@ Public Class Form1
     End Sub
 
     Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
-        ' Any failure jumps to xm, including an error status from GetResponse, which throws
+        ' Any failure jumps to failed, including an error status from GetResponse, which throws
         ' WebException. That is the only path that turns the button back on.
-        On Error GoTo xm
-        Dim q As String
-        Dim Xapicon = "https://" + TextBox5.Text + ".agilecrm.com/dev/api/contacts"
+        On Error GoTo failed
+        Dim record As String
+        Dim url = "https://" + TextBox5.Text + ".agilecrm.com/dev/api/contacts"
         ' apiurl in [System] of the INI, when set, takes the place of the CRM's scheme and host
         ' (for example http://127.0.0.1:8080 for the stubs/crmapi stand-in); the web name then
         ' leads the path.
         Dim apiurl As String = ReadINI("System", "apiurl", "c:\powerdialer\bin\agileapi.ini")
-        If apiurl <> "" Then Xapicon = apiurl + "/" + TextBox5.Text + "/dev/api/contacts"
+        If apiurl <> "" Then url = apiurl + "/" + TextBox5.Text + "/dev/api/contacts"
 
 
         ' On success the button stays disabled, so the same lead cannot be posted twice from this
         ' window.
         Button4.Enabled = False
-        q = Trim(TextBox1.Text)
+        record = Trim(TextBox1.Text)
 
         Dim token As String = Trim(TextBox2.Text)
 
-        Dim request As HttpWebRequest = WebRequest.Create(Xapicon)
+        Dim request As HttpWebRequest = WebRequest.Create(url)
 
         request.ContentType = "application/json"
         ' The token is the Base64 text made by Button5, not the raw key.
         request.Headers.Add("Authorization", "Basic " & token)
-        request.ContentLength = Encoding.UTF8.GetByteCount(q)
+        request.ContentLength = Encoding.UTF8.GetByteCount(record)
 
         request.Method = "POST"
         request.AllowAutoRedirect = False
         Dim requestStream As Stream = request.GetRequestStream()
         '=== Get byte stream of the post data
-        Dim byteArray As Byte() = Encoding.UTF8.GetBytes(q)
+        Dim byteArray As Byte() = Encoding.UTF8.GetBytes(record)
         '=== Write the post data to the request stream
         requestStream.Write(byteArray, 0, byteArray.Length)
         requestStream.Close()
 
-        Dim HttpWebResponse As System.Net.HttpWebResponse = request.GetResponse
-        Dim respStream As Stream = HttpWebResponse.GetResponseStream
+        Dim response As System.Net.HttpWebResponse = request.GetResponse
+        Dim respStream As Stream = response.GetResponseStream
         Dim respStreamReader As StreamReader = New StreamReader(respStream)
 
 
         status.Text = respStreamReader.ReadToEnd
-        HttpWebResponse.Close()
-
-        Dim mas As String = "Post Sucessful"
+        response.Close()
 
         If CheckBox1.CheckState = CheckState.Checked Then
             Dispose()
         End If
         TextBox1.Text = "Record added."
         Exit Sub
-xm:
+failed:
         Button4.Enabled = True
         MsgBox("You had a problem posting to the server. Check your Token or Email Address.")
 
@@ -241,9 +227,9 @@ xm:
     End Sub
 
     Private Sub CheckBox1_Click(sender As Object, e As EventArgs) Handles CheckBox1.Click
-        Dim u As String = "c:\powerdialer\bin\agileapi.ini"
+        Dim settingsFile As String = "c:\powerdialer\bin\agileapi.ini"
         ' Saved at once on click, separately from Save Settings.
-        WriteINI("System", "autoclose", CStr(CheckBox1.CheckState), u)
+        WriteINI("System", "autoclose", CheckBox1.CheckState, settingsFile)
 
     End Sub
 
