@@ -4,12 +4,12 @@ Imports System.Text
 Imports System
 Imports System.Windows.Forms
 
-Module Module2
+Module IniFile
     ''' <summary>
     ''' Built when the module is first used, from the text boxes on the MainForm default instance;
     ''' index 0 is TextBox1 and index 6 is TextBox7.
     ''' </summary>
-    Public mytext2() As TextBox = {MainForm.TextBox1, MainForm.TextBox2, MainForm.TextBox3, MainForm.TextBox4, MainForm.TextBox5, MainForm.TextBox6, MainForm.TextBox7}
+    Public bookTextBoxes() As TextBox = {MainForm.TextBox1, MainForm.TextBox2, MainForm.TextBox3, MainForm.TextBox4, MainForm.TextBox5, MainForm.TextBox6, MainForm.TextBox7}
     ''' <summary>
     ''' The "A" entry point sends all four strings as ANSI, so characters outside the system code
     ''' page are not written as typed.
@@ -20,12 +20,11 @@ Module Module2
 
     Function ReadINI(ByVal iSection As String, ByVal iKeyName As String, ByVal iFileName As String)
         Try
-            Dim intCharCount As Integer
             ' Holds at most 1024 characters, so longer values come back cut short.
             Dim objResult As New StringBuilder(1024)
             ' A missing file, section or key yields the "" default, so the caller gets an empty
             ' string rather than Nothing.
-            intCharCount = GetPrivateProfileString( _
+            GetPrivateProfileString( _
                               iSection, _
                               iKeyName, _
                               "", _
@@ -46,8 +45,7 @@ Module Module2
     End Function
     Sub WriteINI(ByVal iSection As String, ByVal iKeyName As String, ByVal iNewString As String, ByVal iFileName As String)
         Try
-            Dim lRet As String
-            lRet = WritePrivateProfileString(iSection, iKeyName, iNewString, iFileName)
+            WritePrivateProfileString(iSection, iKeyName, iNewString, iFileName)
         Catch ex As Exception
             MsgBox(ex.Message)
         Finally

@@ -11,9 +11,7 @@ Public Class helpfrm
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         Dim siteUrl As String = "www.ipchicken.com" 'This opens an IP checker
-        Dim WebStrings As String
-        WebStrings = siteUrl
-        System.Diagnostics.Process.Start(WebStrings)
+        System.Diagnostics.Process.Start(siteUrl)
         Me.Dispose()
     End Sub
 
@@ -33,9 +31,7 @@ Public Class helpfrm
             tutorialUrl = "http://www.ralnefen.com/cricket-tutorials" 'This opens the tutorials page
 
         End If
-        Dim WebStrings As String
-        WebStrings = tutorialUrl
-        If WebStrings <> "" Then System.Diagnostics.Process.Start(WebStrings)
+        If tutorialUrl <> "" Then System.Diagnostics.Process.Start(tutorialUrl)
         Me.Dispose()
     End Sub
 
@@ -73,18 +69,14 @@ Public Class helpfrm
 
     Private Sub Button4_Click(sender As Object, e As EventArgs) Handles Button4.Click
         Dim siteUrl As String = "https://addons.mozilla.org/en-US/firefox/addon/calraro-click-to-call/" 'This opens the Firefox add-on
-        Dim WebStrings As String
-        WebStrings = siteUrl
-        System.Diagnostics.Process.Start(WebStrings)
+        System.Diagnostics.Process.Start(siteUrl)
         Me.Dispose()
     End Sub
 
     Private Sub Button3_Click_1(sender As Object, e As EventArgs) Handles Button3.Click
 
         Dim siteUrl As String = "https://chrome.google.com/webstore/detail/calraro-click-to-call/bpljeibfknnhppeohpknaeknjdgbllfl?hl=en-US" 'This opens chrome
-        Dim WebStrings As String
-        WebStrings = siteUrl
-        System.Diagnostics.Process.Start(WebStrings)
+        System.Diagnostics.Process.Start(siteUrl)
         Me.Dispose()
     End Sub
 End Class

@@ -245,8 +245,6 @@ Module modLoadSave
 
 
         Dim SaveFileDialog1 As New SaveFileDialog
-        Dim Template As String
-        Template = Listbox.Text
         Try
             SaveFileDialog1.Title = "Save List"
             SaveFileDialog1.Filter = "Text File | *.txt"

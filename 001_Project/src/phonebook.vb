@@ -2,25 +2,23 @@ Imports System.IO
 
 Public Class phonebook
 
-    Dim myTextBoxArray() As TextBox
-
     Private Sub phonebook_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
         MainForm.loadBook.PerformClick()
 
     End Sub
 
 
-    Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub phonebook_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
 
         ' EXCEPTIONAL HANDLING OF ERRORS
         On Error GoTo ErrorTrap
 
         '===============READING CSV FILE=====================================
-        Dim browser As New StreamReader("C:\powerdialer\phonebooks\phonebook1.csv")
-        Dim line As String = ""
-        While browser.Peek() >= 0
-            line &= browser.ReadLine & vbNewLine
+        Dim reader As New StreamReader("C:\powerdialer\phonebooks\phonebook1.csv")
+        Dim contents As String = ""
+        While reader.Peek() >= 0
+            contents &= reader.ReadLine & vbNewLine
         End While
 
         '===============SETTING UP LISTVIEW===================================
@@ -50,7 +48,7 @@ Public Class phonebook
         On Error Resume Next
 
         Dim records() As String
-        records = Split(line, vbNewLine)
+        records = Split(contents, vbNewLine)
 
         Dim i As Integer
         ' The text always ends with a line break, so Split leaves an empty last element. Stopping
@@ -76,7 +74,7 @@ Public Class phonebook
         Next i
         lsv.Sort()
 
-        browser.Close()
+        reader.Close()
 
 
 ' This is reached on success and when opening the file fails, so the window is made topmost either
@@ -144,10 +142,10 @@ ErrorTrap:
         '===============READING CSV FILE=====================================
         On Error GoTo ErrorTrap
 
-        Dim browser As New StreamReader("C:\powerdialer\phonebooks\phonebook1.csv")
-        Dim line As String = ""
-        While browser.Peek() >= 0
-            line &= browser.ReadLine & vbNewLine
+        Dim reader As New StreamReader("C:\powerdialer\phonebooks\phonebook1.csv")
+        Dim contents As String = ""
+        While reader.Peek() >= 0
+            contents &= reader.ReadLine & vbNewLine
         End While
 
         '===============SETTING UP LISTVIEW===================================
@@ -172,7 +170,7 @@ ErrorTrap:
         '===============PLACE VALUES IN LISTVIEW=============================
         On Error Resume Next
         Dim records() As String
-        records = Split(line, vbNewLine)
+        records = Split(contents, vbNewLine)
 
         Dim i As Integer
         For i = 0 To UBound(records) - 1
@@ -192,7 +190,7 @@ ErrorTrap:
         Next i
         lsv.Sort()
 
-        browser.Close()
+        reader.Close()
         Exit Sub
 
 ErrorTrap:
@@ -272,11 +270,8 @@ ErrorTrap:
         Dim cols As Integer = 0
         Dim lItem As ListViewItem
         Dim colItemText As String = ""
-        Dim reportText As String = ""
         Dim i As Integer = 0
-        Dim totalLinesNeeded() As String
 
-        totalLinesNeeded = TextBox1.Lines
         editRecCmd.Enabled = lsv.SelectedItems.Count > 0
         removeItem.Enabled = True
 
