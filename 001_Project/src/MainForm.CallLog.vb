@@ -11,16 +11,16 @@ Partial Public Class MainForm
         ' Only opening and reading the file goes to Err_Handler; a missing log file ends there
         ' with an empty grid that still has its headers.
         On Error GoTo Err_Handler
-        Dim logReader11 As System.IO.StreamReader = _
+        Dim logReader As System.IO.StreamReader = _
             New System.IO.StreamReader("C:\powerdialer\logs\" & dateTxT.Text & dayTxT.Text & "calllog.csv")
-        Dim lstr1 As String = ""
+        Dim logText As String = ""
 
-        Do While logReader11.Peek >= 0
-            lstr1 = lstr1 & logReader11.ReadLine() & vbNewLine
+        Do While logReader.Peek >= 0
+            logText = logText & logReader.ReadLine() & vbNewLine
         Loop
-        Dim ls1() As String
+        Dim rows() As String
         Dim i As Integer
-        Dim thing1() As String
+        Dim fields() As String
         With ListView1
             .Clear()
             .View = View.Details
@@ -35,41 +35,41 @@ Partial Public Class MainForm
             .Columns.Add("Time", 58, HorizontalAlignment.Left)
             .Columns.Add("T", 20, HorizontalAlignment.Left)
         End With
-        Dim Itm1 As ListViewItem
+        Dim item As ListViewItem
 
         ' From here on, a bad line is passed over without leaving the Sub, so one malformed row
         ' does not stop the others loading.
         On Error Resume Next
 
-        ls1 = Split(lstr1, vbNewLine)
+        rows = Split(logText, vbNewLine)
         ' The text always ends in vbNewLine, so the last Split element is empty and is skipped by
         ' stopping at UBound - 1. Three lines give four elements and rows 0 to 2. An empty file
         ' gives one empty element, so no rows are added.
-        For i = 0 To UBound(ls1) - 1
-            thing1 = Split(ls1(i), ",")
+        For i = 0 To UBound(rows) - 1
+            fields = Split(rows(i), ",")
             ' The first field becomes the item text, shown in the 1-pixel "rec" column; the other
             ' fields fill Number, Sec, Date, Time and T in order. A field that itself holds a
             ' comma would push the later values one column right.
-            Itm1 = New ListViewItem(thing1, 2)
+            item = New ListViewItem(fields, 2)
 
 
             ' True for even rows, so rows 0, 2, 4 are Lavender and the odd rows White.
             If i / 2 = Int(i / 2) Then
-                Itm1.BackColor = Color.Lavender
+                item.BackColor = Color.Lavender
             Else
 
-                Itm1.BackColor = Color.White
+                item.BackColor = Color.White
             End If
 
 
-            ListView1.Items.Add(Itm1)
+            ListView1.Items.Add(item)
 
         Next
 
         Me.ListView1.Sort()
 
 
-        logReader11.Close()
+        logReader.Close()
         Exit Sub
 Err_Handler:
 
@@ -93,17 +93,17 @@ Err_Handler:
 
 
         On Error GoTo Err_Handler
-        Dim logReader12 As System.IO.StreamReader = _
+        Dim logReader As System.IO.StreamReader = _
             New System.IO.StreamReader("C:\powerdialer\logs\" & dateTxT.Text & "calllog.csv")
-        Dim lstr2 As String = ""
+        Dim logText As String = ""
 
-        Do While logReader12.Peek >= 0
-            lstr2 = lstr2 & logReader12.ReadLine() & vbNewLine
+        Do While logReader.Peek >= 0
+            logText = logText & logReader.ReadLine() & vbNewLine
         Loop
 
-        Dim ls2() As String
+        Dim rows() As String
         Dim i As Integer
-        Dim thing2() As String
+        Dim fields() As String
         With logView
             .Clear()
             .View = View.Details
@@ -118,32 +118,32 @@ Err_Handler:
             .Columns.Add("Time", 58, HorizontalAlignment.Left)
             .Columns.Add("T", 20, HorizontalAlignment.Left)
         End With
-        Dim Itm As ListViewItem
+        Dim item As ListViewItem
 
         On Error Resume Next
 
-        ls2 = Split(lstr2, vbNewLine)
-        For i = 0 To UBound(ls2) - 1
-            thing2 = Split(ls2(i), ",")
-            Itm = New ListViewItem(thing2, 2)
+        rows = Split(logText, vbNewLine)
+        For i = 0 To UBound(rows) - 1
+            fields = Split(rows(i), ",")
+            item = New ListViewItem(fields, 2)
 
 
             If i / 2 = Int(i / 2) Then
-                Itm.BackColor = Color.Lavender
+                item.BackColor = Color.Lavender
             Else
 
-                Itm.BackColor = Color.White
+                item.BackColor = Color.White
             End If
 
 
-            logView.Items.Add(Itm)
+            logView.Items.Add(item)
 
         Next
 
         Me.logView.Sort()
 
 
-        logReader12.Close()
+        logReader.Close()
         Exit Sub
 Err_Handler:
 
@@ -167,17 +167,17 @@ Err_Handler:
 
   
         On Error GoTo Err_Handler
-        Dim logReader3 As System.IO.StreamReader = _
+        Dim logReader As System.IO.StreamReader = _
             New System.IO.StreamReader("C:\powerdialer\logs\" & dateTxT.Text & dayTxT.Text & "calllog.csv")
-        Dim lstr2 As String = ""
+        Dim logText As String = ""
 
-        Do While logReader3.Peek >= 0
-            lstr2 = lstr2 & logReader3.ReadLine() & vbNewLine
+        Do While logReader.Peek >= 0
+            logText = logText & logReader.ReadLine() & vbNewLine
         Loop
 
-        Dim ls2() As String
+        Dim rows() As String
         Dim i As Integer
-        Dim thing2() As String
+        Dim fields() As String
         With logView
             .Clear()
             .View = View.Details
@@ -192,32 +192,32 @@ Err_Handler:
             .Columns.Add("Time", 58, HorizontalAlignment.Left)
             .Columns.Add("T", 20, HorizontalAlignment.Left)
         End With
-        Dim Itm As ListViewItem
+        Dim item As ListViewItem
 
         On Error Resume Next
 
-        ls2 = Split(lstr2, vbNewLine)
-        For i = 0 To UBound(ls2) - 1
-            thing2 = Split(ls2(i), ",")
-            Itm = New ListViewItem(thing2, 2)
+        rows = Split(logText, vbNewLine)
+        For i = 0 To UBound(rows) - 1
+            fields = Split(rows(i), ",")
+            item = New ListViewItem(fields, 2)
 
 
             If i / 2 = Int(i / 2) Then
-                Itm.BackColor = Color.Lavender
+                item.BackColor = Color.Lavender
             Else
 
-                Itm.BackColor = Color.White
+                item.BackColor = Color.White
             End If
 
 
-            logView.Items.Add(Itm)
+            logView.Items.Add(item)
 
         Next
 
         Me.logView.Sort()
 
 
-        logReader3.Close()
+        logReader.Close()
         Exit Sub
 Err_Handler:
 
@@ -240,16 +240,8 @@ Err_Handler:
     Private Sub ListView1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListView1.DoubleClick
 
 
-        Dim i As Integer = 0
         Dim lwi As ListViewItem
         Dim lstr As String = ""
-        Dim lstr5 As String = ""
-        Dim tmp As Integer = 0
-
-
-        i = lsv.Columns.Count - 1
-
-        If i < 1 Then i = 1
 
 
         Try
@@ -456,18 +448,18 @@ Err_Handler:
         StopDialTone()
 
         Dim CurrDate As Date = Date.Now
-        Dim TimeFormat1 As String = "hh:mm tt"
-        Dim DateFormat1 As String = "MM/dd/yy"
-        Dim timeStr1, dateStr1, cidLog1 As String
-        timeStr1 = CurrDate.ToString(TimeFormat1)
-        dateStr1 = CurrDate.ToString(DateFormat1)
-        cidLog1 = "NO CID"
-        If lineNo = 0 Then cidLog1 = cidLogNum1.Text
-        If lineNo = 1 Then cidLog1 = cidLogNum2.Text
+        Dim timePattern As String = "hh:mm tt"
+        Dim datePattern As String = "MM/dd/yy"
+        Dim timeText, dateText, callerNumber As String
+        timeText = CurrDate.ToString(timePattern)
+        dateText = CurrDate.ToString(datePattern)
+        callerNumber = "NO CID"
+        If lineNo = 0 Then callerNumber = cidLogNum1.Text
+        If lineNo = 1 Then callerNumber = cidLogNum2.Text
         ' The field order must match the reader's columns: rec, Number, Sec, Date, Time, T. With
         ' "hh:mm tt" and "MM/dd/yy" a row reads like "...,03/07/24,02:15 PM,...", using a 12-hour
         ' clock.
-        Dim logStr As String = milTxT.Text & "," & cidLog1 & "," & calllenLab1.Text & "," & dateStr1 & "," & timeStr1 & "," & callt.Text
+        Dim logStr As String = milTxT.Text & "," & callerNumber & "," & calllenLab1.Text & "," & dateText & "," & timeText & "," & callt.Text
 
         Dim SavedDataFile As String = "C:\powerdialer\logs\" & dateTxT.Text & "calllog.csv"
         Dim oWrite As System.IO.StreamWriter
@@ -563,15 +555,15 @@ Err_Handler:
         StopDialTone()
 
         Dim CurrDate As Date = Date.Now
-        Dim TimeFormat1 As String = "hh:mm tt"
-        Dim DateFormat1 As String = "MM/dd/yy"
-        Dim timeStr1, dateStr1, cidLog1 As String
-        timeStr1 = CurrDate.ToString(TimeFormat1)
-        dateStr1 = CurrDate.ToString(DateFormat1)
-        cidLog1 = "NO CID"
-        If lineNo = 0 Then cidLog1 = cidLogNum1.Text
-        If lineNo = 1 Then cidLog1 = cidLogNum2.Text
-        Dim logStr As String = milTxT.Text & "," & cidLog1 & "," & calllenLab1.Text & "," & dateStr1 & "," & timeStr1 & "," & callt.Text
+        Dim timePattern As String = "hh:mm tt"
+        Dim datePattern As String = "MM/dd/yy"
+        Dim timeText, dateText, callerNumber As String
+        timeText = CurrDate.ToString(timePattern)
+        dateText = CurrDate.ToString(datePattern)
+        callerNumber = "NO CID"
+        If lineNo = 0 Then callerNumber = cidLogNum1.Text
+        If lineNo = 1 Then callerNumber = cidLogNum2.Text
+        Dim logStr As String = milTxT.Text & "," & callerNumber & "," & calllenLab1.Text & "," & dateText & "," & timeText & "," & callt.Text
 
         Dim SavedDataFile As String = "C:\powerdialer\logs\" & dateTxT.Text & "calllog.csv"
         Dim oWrite As System.IO.StreamWriter
@@ -620,8 +612,8 @@ Err_Handler:
 
     Private Sub websiteCmd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles websiteCmd.Click
 
-        Dim ordr As String
-        Dim lMsg, style, response, myString As Object
+        Dim hostNumber As String
+        Dim lMsg, style, response, title As Object
 
 
         ' Puts this text on the clipboard before the prompt, so it stays there whether the user
@@ -630,23 +622,23 @@ Err_Handler:
 
         lMsg = "If you do NOT have a DIY please click No. " & vbCrLf & vbCrLf & "If you have access to your portal click Yes." & vbCrLf & vbCrLf & " Your Password has been copied to the clipboard. [ " & macAddressTxT.Text & " ]"
         style = vbYesNo + vbQuestion + vbDefaultButton2   ' Define buttons.
-        myString = "      Your Password has been copied to the clipboard."
+        title = "      Your Password has been copied to the clipboard."
 
         ' Display message.
-        response = MsgBox(lMsg, style, myString)
+        response = MsgBox(lMsg, style, title)
 
         If response = vbYes Then
 
 
             ' Takes characters 3 to 6 (1-based) of the customer number, for example "AB1234XY"
             ' gives "1234". A shorter entry yields fewer characters and a different host name.
-            ordr = (Mid(cusNumber.Text, 3, 4))
+            hostNumber = (Mid(cusNumber.Text, 3, 4))
 
-            Dim AddressCombo As String
+            Dim portalUrl As String
 
 
-            AddressCombo = "http://pbx" & ordr & ".melvenia.com"
-            Process.Start(AddressCombo)
+            portalUrl = "http://pbx" & hostNumber & ".melvenia.com"
+            Process.Start(portalUrl)
 
             ' Answering Yes opens the portal and then closes this form.
             Me.Close()
@@ -731,11 +723,11 @@ Err_Handler:
     Private Sub progCombo_SelectedValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles progCombo.SelectedValueChanged
         On Error Resume Next
 
-        Dim data1 As String
+        Dim settingsFile As String
 
-        data1 = "c:\powerdialer\bin\zoomacc.ini"
+        settingsFile = "c:\powerdialer\bin\zoomacc.ini"
         ' Stores the redial delay in the ini file under section Data, key progdelay.
-        WriteINI("Data", "progdelay", (progCombo.Text), data1)
+        WriteINI("Data", "progdelay", progCombo.Text, settingsFile)
     End Sub
 
     Private Sub LMtimer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LMtimer.Tick
@@ -828,15 +820,13 @@ Err_Handler:
 
     Private Sub CheckBox1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBox1.Click
 
-        Dim CurrDate1 As Date = Date.Now
-        Dim TimeFormat As String = "ss"
-        Dim timeStr As String = CurrDate1.ToString(TimeFormat)
+        Dim seconds As String = Date.Now.ToString("ss")
 
         If CheckBox1.CheckState = CheckState.Checked Then
             ' The port becomes "57" plus the current second, so the range is 5700 to 5759; at
             ' 14:03:27 it is "5727". Unchecking restores 5560. Either value is saved through
             ' SaveIniData.
-            portLabel.Text = "57" & timeStr
+            portLabel.Text = "57" & seconds
 
         End If
 

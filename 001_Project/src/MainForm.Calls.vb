@@ -15,7 +15,6 @@ Partial Public Class MainForm
         Dim nLineIndex As Integer
         Dim strMyIP As String
         Dim bResult As Boolean
-        Dim nUBound As Integer
         ' The button caption is the only online/offline state. "Offline" means the agent is
         ' currently online.
         If BtnOnline.Text = "Offline" Then
@@ -443,37 +442,36 @@ Partial Public Class MainForm
         ' empty, the boxes are cleared and nothing is dialed.
         On Error Resume Next
 
-        Dim numcall As String
-        Dim numval As Integer
+        Dim lastNumber As String
+        Dim charCode As Integer
         Dim sPath As String
         sPath = "C:\powerdialer\bin\lastnumbercalled.txt"
         Dim reader As New System.IO.StreamReader(sPath)
         RedialClick.Enabled = False
 
-        numcall = reader.ReadToEnd
+        lastNumber = reader.ReadToEnd
         reader.Close()
 
-        Dim dialednumber As String = numcall
-        Dim dialedLen As Integer = Len(dialednumber)
-        Dim diallen As Integer
-        Dim dialnum As String = ""
-        Dim dialcheck As String = ""
+        Dim length As Integer = Len(lastNumber)
+        Dim pos As Integer
+        Dim character As String = ""
+        Dim digits As String = ""
 
 
         ' Only ASCII 48 to 57 ('0' to '9') are kept. For example, "(555) 123-4567" becomes
         ' 5551234567.
-        For diallen = 1 To dialedLen
-            dialnum = Mid(dialednumber, diallen, 1)
-            numval = Val(Asc(dialnum))
-            If numval < 48 Or numval > 57 Then
-                dialnum = ""
+        For pos = 1 To length
+            character = Mid(lastNumber, pos, 1)
+            charCode = Asc(character)
+            If charCode < 48 Or charCode > 57 Then
+                character = ""
 
             End If
-            dialcheck = dialcheck & dialnum
+            digits = digits & character
 
         Next
-        EditPhoneNo.Text = dialcheck
-        PhoneNumTxT.Text = dialcheck
+        EditPhoneNo.Text = digits
+        PhoneNumTxT.Text = digits
 
         ' Auto-dial happens only for exactly ten digits, so a number with a leading 1 (eleven
         ' digits) is filled in but not dialed.
@@ -483,9 +481,7 @@ Partial Public Class MainForm
     End Sub
 
     Private Sub timelab_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles timetick.Tick
-        Dim ctime As String
-        ctime = Now
-        dateLab.Text = (ctime)
+        dateLab.Text = Now
 
         calllenLab.Text = Val(calllenLab.Text) + 1
         calllenLab1.Text = Val(calllenLab1.Text) + 1
@@ -625,10 +621,10 @@ Partial Public Class MainForm
         LogPanel.Left = 275
     End Sub
     Private Sub updateSoftware_Click(ByVal sender As Object, ByVal e As EventArgs) Handles updateSoftware.Click
-        Dim WS As String
-        WS = "http://www.softphone-vendor.example/downloads/softphone/softphone_update.exe"
+        Dim url As String
+        url = "http://www.softphone-vendor.example/downloads/softphone/softphone_update.exe"
         ' Starts the download in the default handler, then closes the form.
-        Process.Start(WS)
+        Process.Start(url)
         Me.Close()
     End Sub
 
@@ -655,9 +651,9 @@ Partial Public Class MainForm
 
         If CIDPhone.Text = "" Then
         Else
-            Dim universal As String = "https://app.crmtool.net/lm_sp.asp?u=" & Uri.EscapeDataString(LMUser.Text) & "&p=" & Uri.EscapeDataString(LMPass.Text) & "&w=" & Uri.EscapeDataString(LMWGroup.Text) & "&phone=" & Uri.EscapeDataString(CIDPhone.Text)
+            Dim url As String = "https://app.crmtool.net/lm_sp.asp?u=" & Uri.EscapeDataString(LMUser.Text) & "&p=" & Uri.EscapeDataString(LMPass.Text) & "&w=" & Uri.EscapeDataString(LMWGroup.Text) & "&phone=" & Uri.EscapeDataString(CIDPhone.Text)
 
-            Process.Start(universal)
+            Process.Start(url)
         End If
 
     End Sub
@@ -776,7 +772,7 @@ Partial Public Class MainForm
         Dim fmt1 As String
         Dim formatTime As String
         Dim formatDate As String
-        Dim CTime, callLen, line As String
+        Dim callLen As String
         'Format Time
         nowTime = System.DateTime.Now
         fmt = "hh:mm tt"
@@ -807,7 +803,7 @@ Partial Public Class MainForm
         Dim objWriter As New System.IO.StreamWriter(fileName, True)
         objWriter.WriteLine(Record)
         objWriter.Close()
-        'Once weekly log -----------
+        'Daily log -----------
         fileNameday = "C:\powerdialer\logs\" & dateTxT.Text & dayTxT.Text & "calllog.csv"
         Dim objWriterday As New System.IO.StreamWriter(fileNameday, True)
         objWriterday.WriteLine(Record)
@@ -820,7 +816,7 @@ Partial Public Class MainForm
     End Sub
 
     Private Sub PopUrlClick_Click(ByVal sender As Object, ByVal e As EventArgs) Handles PopUrlClick.Click
-        Dim universal As String = ""
+        Dim url As String = ""
         ' An empty caller number opens nothing.
         If CIDPhone.Text = "" Then
         Else
@@ -828,15 +824,15 @@ Partial Public Class MainForm
                 ' The first three characters of CIDPhone come first, then LMPass unescaped, then
                 ' up to eight characters from position 4. For example, "5551234567" gives "555" &
                 ' LMPass & "1234567".
-                universal = "https://secure.solve360.com/phonenumber/" & Uri.EscapeDataString(Mid(CIDPhone.Text, 1, 3)) & Trim(LMPass.Text) & Uri.EscapeDataString(Mid(CIDPhone.Text, 4, 8))
+                url = "https://secure.solve360.com/phonenumber/" & Uri.EscapeDataString(Mid(CIDPhone.Text, 1, 3)) & Trim(LMPass.Text) & Uri.EscapeDataString(Mid(CIDPhone.Text, 4, 8))
 
             Else
 
                 ' Each value is escaped so spaces or '&' in credentials cannot split the query
                 ' string.
-                universal = "https://app.crmtool.net/lm_sp.asp?u=" & Uri.EscapeDataString(LMUser.Text) & "&p=" & Uri.EscapeDataString(LMPass.Text) & "&w=" & Uri.EscapeDataString(LMWGroup.Text) & "&phone=" & Uri.EscapeDataString(CIDPhone.Text)
+                url = "https://app.crmtool.net/lm_sp.asp?u=" & Uri.EscapeDataString(LMUser.Text) & "&p=" & Uri.EscapeDataString(LMPass.Text) & "&w=" & Uri.EscapeDataString(LMWGroup.Text) & "&phone=" & Uri.EscapeDataString(CIDPhone.Text)
             End If
-            Process.Start(universal)
+            Process.Start(url)
         End If
     End Sub
 
@@ -931,30 +927,30 @@ Partial Public Class MainForm
         ' The transfer leg always uses the second line (index 1); with a single line it is not
         ' open, and the dial below is refused and logged.
         ListLines.SelectedIndex = Math.Min(1, ListLines.Items.Count - 1)
-        Dim dialnum As String
-        Dim diallen As Integer
-        Dim numdial As String = ""
-        Dim numval As Integer
-        Dim dialednumber As String = (EditTransferPhoneNo.Text)
-        Dim dialedLen As Integer = Len(dialednumber)
+        Dim character As String
+        Dim pos As Integer
+        Dim digits As String = ""
+        Dim charCode As Integer
+        Dim number As String = EditTransferPhoneNo.Text
+        Dim length As Integer = Len(number)
         Dim nLineIndex2 As Integer = 1
-        dialnum = ""
+        character = ""
 
         Dim bResult As Boolean
 
         ' Same digit-only filter as redial: anything outside '0' to '9' is dropped before dialing.
-        For diallen = 1 To dialedLen
-            dialnum = Mid(dialednumber, diallen, 1)
-            numval = Val(Asc(dialnum))
-            If numval < 48 Or numval > 57 Then
-                dialnum = ""
+        For pos = 1 To length
+            character = Mid(number, pos, 1)
+            charCode = Asc(character)
+            If charCode < 48 Or charCode > 57 Then
+                character = ""
             End If
-            numdial = numdial & (dialnum)
+            digits = digits & character
 
         Next
-        dialednumber = numdial
+        number = digits
 
-        bResult = VaxSIPUserAgentOCX.DialCall(nLineIndex2, dialednumber, ComboAudioIn.SelectedIndex - 1, ComboAudioOut.SelectedIndex - 1)
+        bResult = VaxSIPUserAgentOCX.DialCall(nLineIndex2, number, ComboAudioIn.SelectedIndex - 1, ComboAudioOut.SelectedIndex - 1)
 
         If Not bResult Then
             ErrorMessages()

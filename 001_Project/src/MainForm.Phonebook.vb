@@ -20,30 +20,29 @@ Partial Public Class MainForm
     End Sub
 
     Private Sub BtnTransferCall_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnTransferCall.Click
-        Dim number As String
-        Dim i, ib As Integer
-        Dim num As Integer
-        Dim bb, c As String
+        Dim character As String
+        Dim i, length As Integer
+        Dim charCode As Integer
+        Dim digits As String
         Dim ret As Boolean
         Dim phone As String
 
         phone = EditTransferPhoneNo.Text
 
-        bb = phone
-        ib = Len(bb)
-        number = ""
-        c = ""
+        length = Len(phone)
+        character = ""
+        digits = ""
         ' Keeps only characters with codes 48-57 ('0'-'9'). For example, "(555) 123-4567" becomes
         ' "5551234567".
-        For i = 1 To ib
-            number = Mid(bb, i, 1)
-            num = (Val(Asc(number)))
-            If num < 48 Or num > 57 Then
-                number = ""
+        For i = 1 To length
+            character = Mid(phone, i, 1)
+            charCode = Asc(character)
+            If charCode < 48 Or charCode > 57 Then
+                character = ""
             End If
-            c = c & number
+            digits = digits & character
         Next
-        phone = c
+        phone = digits
 
         Dim index As Integer
 
@@ -110,8 +109,8 @@ Partial Public Class MainForm
     ''' login "ABCDEFGH". A shorter code yields shorter or empty parts.
     ''' </summary>
     Private Sub cusNumber_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cusNumber.TextChanged
-        Dim dailer As String
-        dailer = "          Ver.1.0.72"
+        Dim version As String
+        version = "          Ver.1.0.72"
         ' Hidden first, then shown again below only for the three prefixes that also set a title.
         websiteCmd.Visible = False
         ' Within each pair, one prefix takes the password from the MAC address box and the other
@@ -123,7 +122,7 @@ Partial Public Class MainForm
             EditAccountAuthPassword.Text = cusNumber.Text
         End If
         If Mid(cusNumber.Text, 1, 2) = "LM" Then
-            Me.Text = "Ringwell               " & dailer
+            Me.Text = "Ringwell               " & version
         End If
 
         If Mid(cusNumber.Text, 1, 2) = "KS" Then
@@ -133,7 +132,7 @@ Partial Public Class MainForm
             EditAccountAuthPassword.Text = cusNumber.Text
         End If
         If Mid(cusNumber.Text, 1, 2) = "KS" Then
-            Me.Text = "Talkbird               " & dailer
+            Me.Text = "Talkbird               " & version
         End If
 
         If Mid(cusNumber.Text, 1, 2) = "CT" Then
@@ -143,7 +142,7 @@ Partial Public Class MainForm
             EditAccountAuthPassword.Text = cusNumber.Text
         End If
         If Mid(cusNumber.Text, 1, 2) = "CT" Then
-            Me.Text = "Click Dialer          " & dailer
+            Me.Text = "Click Dialer          " & version
         End If
 
         ' Mid returns "" when the code is 6 characters or fewer, so user name and login are
@@ -256,13 +255,13 @@ Partial Public Class MainForm
         ' continues.
         On Error Resume Next
 
-        Dim NibArray() As String = Split(block, vbCrLf)
+        Dim rows() As String = Split(block, vbCrLf)
         Dim intCounter As Integer
         ' UBound - 1 skips the empty element left by the trailing vbCrLf.
-        For intCounter = 0 To UBound(NibArray) - 1
+        For intCounter = 0 To UBound(rows) - 1
             ' Fields map to columns in order: last, first, work, mobile, home, other, email, rec.
             ' A name containing a comma shifts every later field.
-            Dim FieldArray() As String = Split(NibArray(intCounter), ",")
+            Dim FieldArray() As String = Split(rows(intCounter), ",")
             Dim lvItem As New System.Windows.Forms.ListViewItem(FieldArray, 2)
             ' Even rows are lavender and odd rows white, counted from 0.
             If intCounter / 2 = Int(intCounter / 2) Then lvItem.BackColor = Color.Lavender Else lvItem.BackColor = Color.White
@@ -296,25 +295,24 @@ booknone:
     Private Sub lsv_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim i As Integer = 0
         Dim lv As ListViewItem
-        Dim ExtractedPhoneNo As String = ""
-        Dim ExtractedAgenda As String = ""
+        Dim cellText As String = ""
         Dim j As Integer = 0
         i = lsv.Columns.Count - 1
         If i < 1 Then i = 1
         Try
             With lsv
                 For Each lv In .SelectedItems
-                    ExtractedPhoneNo = lv.Text
-                    TextBox1.Text = ExtractedPhoneNo
+                    cellText = lv.Text
+                    TextBox1.Text = cellText
                     For j = 1 To i
                         If j < i Then
-                            ExtractedPhoneNo = lv.SubItems(j).Text
-                            mytext2(j).Text = ExtractedPhoneNo
+                            cellText = lv.SubItems(j).Text
+                            bookTextBoxes(j).Text = cellText
                         Else
-                            ExtractedPhoneNo = lv.SubItems(j).Text
+                            cellText = lv.SubItems(j).Text
                         End If
                     Next
-                    ExtractedPhoneNo = ""
+                    cellText = ""
                 Next
             End With
         Catch ex As Exception
@@ -335,32 +333,31 @@ booknone:
     End Sub
     Private Sub workCallCmd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles workCallCmd.Click
         If TextBox3.Text = "" Then Exit Sub
-        Dim number As String
-        Dim i, ib As Integer
-        Dim num As Integer
-        Dim bb, c, d As String
-        bb = TextBox3.Text
-        ib = Len(bb)
-        number = ""
-        c = ""
+        Dim character As String
+        Dim i, length As Integer
+        Dim charCode As Integer
+        Dim phone, digits As String
+        phone = TextBox3.Text
+        length = Len(phone)
+        character = ""
+        digits = ""
         ' Same digit filter as the transfer handler; the work, mobile and home handlers differ
         ' only in the source box.
-        For i = 1 To ib
-            number = Mid(bb, i, 1)
-            num = (Val(Asc(number)))
-            If num < 48 Or num > 57 Then
-                number = ""
+        For i = 1 To length
+            character = Mid(phone, i, 1)
+            charCode = Asc(character)
+            If charCode < 48 Or charCode > 57 Then
+                character = ""
             End If
-            c = c & number
+            digits = digits & character
         Next
-        d = c
         ' A leading 1 is dropped and at most 10 digits are kept. For example, "1-555-123-4567"
         ' becomes "15551234567", then "5551234567". A number without the leading 1 is not cut, so
         ' 11 or more digits stay too long.
-        If Mid(d, 1, 1) = "1" Then c = Mid(d, 2, 10)
-        EditPhoneNo.Text = c
+        If Mid(digits, 1, 1) = "1" Then digits = Mid(digits, 2, 10)
+        EditPhoneNo.Text = digits
         ' PhoneNumTxT keeps the stripped digits even when EditPhoneNo is cleared below.
-        PhoneNumTxT.Text = c
+        PhoneNumTxT.Text = digits
 
         ' Only an exact 10-digit result reaches the dial button. Anything shorter or longer
         ' empties the dial box and nothing is dialed.
@@ -372,26 +369,25 @@ booknone:
     End Sub
     Private Sub mobileCallCmd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mobileCallCmd.Click
         If TextBox4.Text = "" Then Exit Sub
-        Dim number As String
-        Dim i, ib As Integer
-        Dim num As Integer
-        Dim bb, c, d As String
-        bb = TextBox4.Text
-        ib = Len(bb)
-        number = ""
-        c = ""
-        For i = 1 To ib
-            number = Mid(bb, i, 1)
-            num = (Val(Asc(number)))
-            If num < 48 Or num > 57 Then
-                number = ""
+        Dim character As String
+        Dim i, length As Integer
+        Dim charCode As Integer
+        Dim phone, digits As String
+        phone = TextBox4.Text
+        length = Len(phone)
+        character = ""
+        digits = ""
+        For i = 1 To length
+            character = Mid(phone, i, 1)
+            charCode = Asc(character)
+            If charCode < 48 Or charCode > 57 Then
+                character = ""
             End If
-            c = c & number
+            digits = digits & character
         Next
-        d = c
-        If Mid(d, 1, 1) = "1" Then c = Mid(d, 2, 10)
-        EditPhoneNo.Text = c
-        PhoneNumTxT.Text = c
+        If Mid(digits, 1, 1) = "1" Then digits = Mid(digits, 2, 10)
+        EditPhoneNo.Text = digits
+        PhoneNumTxT.Text = digits
 
         If Len(EditPhoneNo.Text) < 10 Then EditPhoneNo.Text = ""
         If Len(EditPhoneNo.Text) > 10 Then EditPhoneNo.Text = ""
@@ -401,26 +397,25 @@ booknone:
     End Sub
     Private Sub homecallCmd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles homecallCmd.Click
         If TextBox5.Text = "" Then Exit Sub
-        Dim number As String
-        Dim i, ib As Integer
-        Dim num As Integer
-        Dim bb, c, d As String
-        bb = TextBox5.Text
-        ib = Len(bb)
-        number = ""
-        c = ""
-        For i = 1 To ib
-            number = Mid(bb, i, 1)
-            num = (Val(Asc(number)))
-            If num < 48 Or num > 57 Then
-                number = ""
+        Dim character As String
+        Dim i, length As Integer
+        Dim charCode As Integer
+        Dim phone, digits As String
+        phone = TextBox5.Text
+        length = Len(phone)
+        character = ""
+        digits = ""
+        For i = 1 To length
+            character = Mid(phone, i, 1)
+            charCode = Asc(character)
+            If charCode < 48 Or charCode > 57 Then
+                character = ""
             End If
-            c = c & number
+            digits = digits & character
         Next
-        d = c
-        If Mid(d, 1, 1) = "1" Then c = Mid(d, 2, 10)
-        EditPhoneNo.Text = c
-        PhoneNumTxT.Text = c
+        If Mid(digits, 1, 1) = "1" Then digits = Mid(digits, 2, 10)
+        EditPhoneNo.Text = digits
+        PhoneNumTxT.Text = digits
 
         If Len(EditPhoneNo.Text) < 10 Then EditPhoneNo.Text = ""
         If Len(EditPhoneNo.Text) > 10 Then EditPhoneNo.Text = ""
@@ -432,29 +427,28 @@ booknone:
 
         Dim i As Integer = 0
         Dim lv As ListViewItem
-        Dim ExtractedPhoneNo As String = ""
-        Dim ExtractedAgenda As String = ""
+        Dim cellText As String = ""
         Dim j As Integer = 0
-        ' With the 8 phonebook columns this gives 7. Subitems 1-6 go to mytext2(1)-mytext2(6), and
-        ' the last column is read but not shown. The value is clamped to 1 so an empty list still
-        ' runs the loop once.
+        ' With the 8 phonebook columns this gives 7. Subitems 1-6 go to bookTextBoxes(1) to
+        ' bookTextBoxes(6), and the last column is read but not shown. The value is clamped to 1 so
+        ' an empty list still runs the loop once.
         i = lsv.Columns.Count - 1
         If i < 1 Then i = 1
         ' A row with fewer fields than columns leaves the remaining boxes empty.
         Try
             With lsv
                 For Each lv In .SelectedItems
-                    ExtractedPhoneNo = lv.Text
-                    TextBox1.Text = ExtractedPhoneNo
+                    cellText = lv.Text
+                    TextBox1.Text = cellText
                     For j = 1 To i
                         If j < i Then
-                            ExtractedPhoneNo = If(j < lv.SubItems.Count, lv.SubItems(j).Text, "")
-                            mytext2(j).Text = ExtractedPhoneNo
+                            cellText = If(j < lv.SubItems.Count, lv.SubItems(j).Text, "")
+                            bookTextBoxes(j).Text = cellText
                         Else
-                            ExtractedPhoneNo = If(j < lv.SubItems.Count, lv.SubItems(j).Text, "")
+                            cellText = If(j < lv.SubItems.Count, lv.SubItems(j).Text, "")
                         End If
                     Next
-                    ExtractedPhoneNo = ""
+                    cellText = ""
                 Next
             End With
         Catch ex As Exception
@@ -477,10 +471,10 @@ booknone:
 
         ' Matches the first item whose text starts with TextBox1.Text, searching only the first
         ' column from row 0.
-        Dim flItem As ListViewItem = lsv.FindItemWithText(TextBox1.Text, False, 0)
+        Dim foundItem As ListViewItem = lsv.FindItemWithText(TextBox1.Text, False, 0)
 
-        If Not (flItem Is Nothing) Then
-            Dim item As ListViewItem = lsv.Items(flItem.Index)
+        If Not (foundItem Is Nothing) Then
+            Dim item As ListViewItem = lsv.Items(foundItem.Index)
             ' Ensure visible and selected
             item.EnsureVisible()
             item.Selected = True
@@ -560,7 +554,7 @@ booknone:
         loadLogsCmd.PerformClick()
 
 
-        On Error GoTo booknone
+        On Error GoTo noLog
 
         Dim ts As System.IO.StreamReader
         ' dateTxT is prefixed to the file name with no separator. For example, "X" reads
@@ -592,12 +586,12 @@ booknone:
         End With
         On Error Resume Next
 
-        Dim NibArray() As String = Split(block, vbCrLf)
+        Dim rows() As String = Split(block, vbCrLf)
         Dim intCounter As Integer
         ' Same split as the phonebook: the last, empty element is skipped, and even rows are
         ' lavender.
-        For intCounter = 0 To UBound(NibArray) - 1
-            Dim FieldArray() As String = Split(NibArray(intCounter), ",")
+        For intCounter = 0 To UBound(rows) - 1
+            Dim FieldArray() As String = Split(rows(intCounter), ",")
             Dim lvItem As New System.Windows.Forms.ListViewItem(FieldArray, 2)
             If intCounter / 2 = Int(intCounter / 2) Then lvItem.BackColor = Color.Lavender Else lvItem.BackColor = Color.White
             ListView1.Items.Add(lvItem)
@@ -607,7 +601,7 @@ booknone:
         ts.Close()
         Exit Sub
 
-booknone:
+noLog:
         With Me.ListView1
             .Clear()
             .View = View.Details

@@ -27,13 +27,10 @@ Partial Public Class MainForm
 
         Dim myDate As DateTime = DateTime.Now
 
-        Dim mm As String = "MM"
-        Dim dd As String = "dd"
-
         ' "MM" and "dd" give two-digit values, so March 7 becomes "03" and "07". Both boxes are
         ' set before the log load is triggered.
-        dateTxT.Text = myDate.ToString(mm)
-        dayTxT.Text = myDate.ToString(dd)
+        dateTxT.Text = myDate.ToString("MM")
+        dayTxT.Text = myDate.ToString("dd")
 
         loadLogsCmd.PerformClick()
 
@@ -244,7 +241,7 @@ Partial Public Class MainForm
     End Sub
 
     Private Sub VaxSIPUserAgentOCX_OnFailToTransfer(ByVal sender As Object, ByVal e As AxVAXSIPUSERAGENTOCXLib._DVaxSIPUserAgentOCXEvents_OnFailToTransferEvent) Handles VaxSIPUserAgentOCX.OnFailToTransfer
-        AddToStatusLog("Fail to Transfer: " + CStr(e.reasonPhrase))
+        AddToStatusLog("Fail to Transfer: " + e.reasonPhrase)
     End Sub
 
     Private Sub CheckAllowListenConf_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckAllowListenConf.CheckedChanged
@@ -457,10 +454,9 @@ Partial Public Class MainForm
     Public Sub LoadIniData()
         On Error Resume Next
 
-        Dim lMode As String
+        Dim adminAccess As String
         Dim filePath As String
         filePath = "c:\powerdialer\bin\zoomacc.ini"
-        Dim modeStart As String
 
         cusNumber.Text = ReadINI("Data", "customernumber", filePath)
         EditAccountDisplayName.Text = ReadINI("Data", "Displayname", filePath)
@@ -493,9 +489,9 @@ Partial Public Class MainForm
         Ring2CheckBox.Checked = ReadINI("Data", "Ring2", filePath)
 
         progCombo.Text = ReadINI("Data", "progdelay", filePath)
-        lMode = ReadINI("Data", "adminaccess", filePath)
+        adminAccess = ReadINI("Data", "adminaccess", filePath)
 
-        If lMode = "1" Then
+        If adminAccess = "1" Then
             cusNumber.Enabled = True
         End If
 
@@ -506,16 +502,14 @@ Partial Public Class MainForm
             portLabel.Text = "5560"
         End If
 
-        Dim MCHGDATE As Date = DateTime.Now
-        modeStart = "ss"
-        Dim time As String = MCHGDATE.ToString(modeStart)
+        Dim seconds As String = DateTime.Now.ToString("ss")
 
         If CheckBox1.CheckState = CheckState.Checked Then
 
             ' Random port mode builds the port from the current seconds, giving 5700 to 5759. At
             ' 42 seconds past the minute the port is 5742. Unchecked forces 5560. An indeterminate
             ' state keeps the value read from the file.
-            portLabel.Text = "57" & time
+            portLabel.Text = "57" & seconds
 
         End If
 
@@ -543,14 +537,14 @@ Partial Public Class MainForm
     Public Sub SaveIniData()
 
 
-        Dim filePaths As String
-        Dim chng As String
-        Dim sono As Integer
+        Dim filePath As String
+        Dim digits As String
+        Dim length As Integer
         Dim pos As Integer
-        Dim limitLen As String
+        Dim displayName As String
 
 
-        filePaths = "c:\powerdialer\bin\zoomacc.ini"
+        filePath = "c:\powerdialer\bin\zoomacc.ini"
 
         On Error Resume Next
 
@@ -558,47 +552,47 @@ Partial Public Class MainForm
         Dim recAll As String = "0"
 
         If RecordAllCalls.Checked = True Then
-            recAll = CStr(1)
+            recAll = "1"
         End If
 
         If RecordAllCalls.Checked = False Then
-            recAll = CStr(0)
+            recAll = "0"
         End If
 
-        WriteINI("Data", "Displayname", EditAccountDisplayName.Text, filePaths)
-        WriteINI("Data", "byteSize", Trim(byteTxT.Text), filePaths)
-        WriteINI("Data", "recordall", recAll, filePaths)
-        WriteINI("Data", "wavpath", filePathTxt.Text, filePaths)
-        WriteINI("Data", "LMUser", LMUser.Text, filePaths)
-        WriteINI("Data", "LMPass", LMPass.Text, filePaths)
-        WriteINI("Data", "LMWGroup", LMWGroup.Text, filePaths)
-        WriteINI("Data", "multiline", CStr(multiCallChk.Checked), filePaths)
-        WriteINI("Data", "InbandDTMF", CStr(CheckForceInbandDTMF.Checked), filePaths)
-        WriteINI("Data", "Ring2", CStr(Ring2CheckBox.Checked), filePaths)
-        WriteINI("Data", "progdelay", progCombo.Text, filePaths)
+        WriteINI("Data", "Displayname", EditAccountDisplayName.Text, filePath)
+        WriteINI("Data", "byteSize", Trim(byteTxT.Text), filePath)
+        WriteINI("Data", "recordall", recAll, filePath)
+        WriteINI("Data", "wavpath", filePathTxt.Text, filePath)
+        WriteINI("Data", "LMUser", LMUser.Text, filePath)
+        WriteINI("Data", "LMPass", LMPass.Text, filePath)
+        WriteINI("Data", "LMWGroup", LMWGroup.Text, filePath)
+        WriteINI("Data", "multiline", CStr(multiCallChk.Checked), filePath)
+        WriteINI("Data", "InbandDTMF", CStr(CheckForceInbandDTMF.Checked), filePath)
+        WriteINI("Data", "Ring2", CStr(Ring2CheckBox.Checked), filePath)
+        WriteINI("Data", "progdelay", progCombo.Text, filePath)
 
-        WriteINI("Data", "randomport", CStr(CInt(CheckBox1.CheckState)), filePaths)
-        WriteINI("Data", "portnumber", portLabel.Text, filePaths)
+        WriteINI("Data", "randomport", CheckBox1.CheckState, filePath)
+        WriteINI("Data", "portnumber", portLabel.Text, filePath)
 
-        Dim strTu As String
-        Dim count As Integer
+        Dim character As String
+        Dim charCode As Integer
 
 
-        limitLen = EditAccountDisplayName.Text
-        sono = Len(limitLen)
-        strTu = ""
-        chng = ""
+        displayName = EditAccountDisplayName.Text
+        length = Len(displayName)
+        character = ""
+        digits = ""
 
-        For pos = 1 To sono
-            strTu = Mid(limitLen, pos, 1)
-            count = Val(Asc(strTu))
-            If count < 48 Or count > 57 Then
-                strTu = ""
+        For pos = 1 To length
+            character = Mid(displayName, pos, 1)
+            charCode = Asc(character)
+            If charCode < 48 Or charCode > 57 Then
+                character = ""
             End If
-            chng = chng + strTu
+            digits = digits + character
         Next
-        EditAccountDisplayName.Text = chng
-        WriteINI("Data", "Displayname", EditAccountDisplayName.Text, filePaths)
+        EditAccountDisplayName.Text = digits
+        WriteINI("Data", "Displayname", EditAccountDisplayName.Text, filePath)
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -611,27 +605,27 @@ Partial Public Class MainForm
     Private Sub Button1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         cusNumber.Text = UCase(cusNumber.Text)
 
-        Dim strTue As String
-        Dim countin As Integer
-        Dim accsTxT As Integer
-        Dim limitLen As String
-        Dim sono As Integer
-        Dim chng As String
+        Dim character As String
+        Dim charCode As Integer
+        Dim pos As Integer
+        Dim displayName As String
+        Dim length As Integer
+        Dim digits As String
 
-        limitLen = EditAccountDisplayName.Text
-        sono = Len(limitLen)
-        strTue = ""
-        chng = ""
+        displayName = EditAccountDisplayName.Text
+        length = Len(displayName)
+        character = ""
+        digits = ""
 
-        For accsTxT = 1 To sono
-            strTue = Mid(limitLen, accsTxT, 1)
-            countin = Val(Asc(strTue))
-            If countin < 48 Or countin > 57 Then
-                strTue = ""
+        For pos = 1 To length
+            character = Mid(displayName, pos, 1)
+            charCode = Asc(character)
+            If charCode < 48 Or charCode > 57 Then
+                character = ""
             End If
-            chng = chng + strTue
+            digits = digits + character
         Next
-        EditAccountDisplayName.Text = chng
+        EditAccountDisplayName.Text = digits
         SaveIniData()
     End Sub
 
@@ -665,17 +659,16 @@ Partial Public Class MainForm
             Exit Sub
         End If
 
-        Dim Req_clipboard As String
-        Dim txtNotepad As Integer
+        Dim clipboardText As String
+        Dim charCode As Integer
 
-        Dim strT As String
-        Dim strTx As String
-        Dim count As Integer
-        Dim c As Integer
-        Dim chgr As String
+        Dim character As String
+        Dim pos As Integer
+        Dim length As Integer
+        Dim digits As String
 
 
-        Req_clipboard = My.Computer.Clipboard.GetText
+        clipboardText = My.Computer.Clipboard.GetText
 
 
 
@@ -686,40 +679,36 @@ Partial Public Class MainForm
         ' The size limit is checked against the raw clipboard text, before non-digits are
         ' stripped. A 60-character paste is ignored under the default limit of 50. If byteTxT
         ' holds no number, Val gives 0 and every non-empty clipboard is skipped.
-        If Len(Req_clipboard) > Val(byteTxT.Text) Then
+        If Len(clipboardText) > Val(byteTxT.Text) Then
             Exit Sub
         End If
 
-        strT = Req_clipboard
-        c = Len(strT)
+        length = Len(clipboardText)
 
-        strTx = ""
-        chgr = ""
+        character = ""
+        digits = ""
 
-        For count = 1 To c
+        For pos = 1 To length
 
-            strTx = Mid(strT, count, 1)
-            txtNotepad = Val(Asc(strTx))
+            character = Mid(clipboardText, pos, 1)
+            charCode = Asc(character)
             ' Only ASCII codes 48 to 57 (the characters 0 to 9) are kept, so spaces, dashes,
             ' brackets and plus signs disappear.
-            If txtNotepad < 48 Or txtNotepad > 57 Then
-                strTx = ""
+            If charCode < 48 Or charCode > 57 Then
+                character = ""
 
             End If
-            chgr = chgr & strTx
+            digits = digits & character
         Next
 
-        Dim newStr As String
-
-        newStr = chgr
         ' One leading 1 is dropped and at most the next 10 digits are kept. For example "+1 (555)
         ' 123-4567" gives digits 15551234567, which becomes 5551234567.
-        If Mid(newStr, 1, 1) = "1" Then
-            chgr = Mid(newStr, 2, 10)
+        If Mid(digits, 1, 1) = "1" Then
+            digits = Mid(digits, 2, 10)
         End If
 
-        EditPhoneNo.Text = chgr
-        PhoneNumTxT.Text = chgr
+        EditPhoneNo.Text = digits
+        PhoneNumTxT.Text = digits
 
         ' Any result that is not exactly 10 digits clears EditPhoneNo, so nothing is dialed.
         ' PhoneNumTxT still shows the stripped digits.

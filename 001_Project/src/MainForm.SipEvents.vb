@@ -26,11 +26,11 @@ Partial Public Class MainForm
         ' rest of the reset still runs.
         On Error Resume Next
         RedialClick.Enabled = True
-        Dim diallinet As String
-        diallinet = 0
+        Dim callLine As Integer
+        callLine = 0
         StopDialTone()
         AddToStatusLog("Line-" + Str(e.lineNo + 1) + ": Hung up.")
-        diallinet = e.lineNo
+        callLine = e.lineNo
         BtnHangUp.Visible = False
         AnswerTimer.Enabled = False
         Answer2.Visible = False
@@ -46,7 +46,7 @@ Partial Public Class MainForm
         Dim strTime As String
         Dim FILE_NAME As String
         Dim objWriter As StreamWriter
-        Dim times As String
+        Dim logRow As String
         Dim objWriter2 As StreamWriter
         Dim callduration As String
         dnow = DateTime.Now
@@ -56,14 +56,14 @@ Partial Public Class MainForm
         strDateFormat = "MM/dd/yy"
         strTime = dnow.ToString(strTimeFormat)
         strDate = dnow.ToString(strDateFormat)
-        Dim numbS As String
+        Dim callerNumber As String
 
-        numbS = "NO CID"
-        If diallinet = 0 Then
-            numbS = cidLogNum1.Text
+        callerNumber = "NO CID"
+        If callLine = 0 Then
+            callerNumber = cidLogNum1.Text
         End If
-        If diallinet = 1 Then
-            numbS = cidLogNum2.Text
+        If callLine = 1 Then
+            callerNumber = cidLogNum2.Text
         End If
         callduration = "0"
         If cidLine1.Text = "Line-1 : FREE" And cidLine2.Text = "Line-2 : FREE" Then
@@ -77,15 +77,15 @@ Partial Public Class MainForm
         ' file and to the file whose name also includes dayTxT. Columns are id, number, duration,
         ' date, 12-hour time and call type, which is callt for line 1 and callt1 for line 2.
         If cidLogNum1.Text <> "" Then
-            times = milTxT.Text + "," + numbS + "," + callduration + "," + strDate + "," + strTime + "," + IIf(diallinet = 0, callt.Text, callt1.Text)
+            logRow = milTxT.Text + "," + callerNumber + "," + callduration + "," + strDate + "," + strTime + "," + IIf(callLine = 0, callt.Text, callt1.Text)
             FILE_NAME = "C:\powerdialer\logs\" + dateTxT.Text + "calllog.csv"
             objWriter = New StreamWriter(FILE_NAME, True)
-            objWriter.WriteLine(times)
+            objWriter.WriteLine(logRow)
             objWriter.Close()
 
             FILE_NAME = "C:\powerdialer\logs\" + dateTxT.Text + dayTxT.Text + "calllog.csv"
             objWriter2 = New StreamWriter(FILE_NAME, True)
-            objWriter2.WriteLine(times)
+            objWriter2.WriteLine(logRow)
             objWriter2.Close()
         End If
         BtnSaveToWaveFile.PerformClick()
@@ -127,8 +127,8 @@ Partial Public Class MainForm
     Handles VaxSIPUserAgentOCX.OnIncomingCall
 
         On Error Resume Next
-        Dim msgno As String
-        msgno = ""
+        Dim callerNumber As String
+        callerNumber = ""
         If multiCallChk.Checked = True Then
             TransferPanel.Left = 10
         End If
@@ -136,8 +136,8 @@ Partial Public Class MainForm
         ' not added again.
         If ListIncomingCallIds.FindString(e.callId) = -1 Then
             ListIncomingCallIds.Items.Add(e.callId)
-            ' A nonzero Length counts as True. Only this branch fills msgno. Without a display
-            ' name msgno stays "", and the CID log fields below are set to empty.
+            ' A nonzero Length counts as True. Only this branch fills callerNumber. Without a
+            ' display name callerNumber stays "", and the CID log fields below are set to empty.
             If e.displayName.Length Then
                 ListIncomingCall.Items.Add("CLI: " & e.displayName)
                 CIDNameLab.Text = e.displayName
@@ -150,22 +150,22 @@ Partial Public Class MainForm
                     CIDNameLab.Text = (Mid(CIDNameLab.Text, 3, 50))
                 End If
 
-                msgno = e.userName
+                callerNumber = e.userName
                 ' Reduces the number to 10 digits. A leading "+" is removed, then a leading "1"
                 ' when 10 or more characters remain. For example, "+12223334444" gives
                 ' "12223334444" and then "2223334444".
-                If Mid(msgno, 1, 1) = "+" Then
-                    msgno = (Mid(msgno, 2, 11))
+                If Mid(callerNumber, 1, 1) = "+" Then
+                    callerNumber = (Mid(callerNumber, 2, 11))
                 End If
-                If Len(msgno) >= 10 Then
-                    If Mid(msgno, 1, 1) = "1" Then
-                        msgno = (Mid(msgno, 2, 11))
+                If Len(callerNumber) >= 10 Then
+                    If Mid(callerNumber, 1, 1) = "1" Then
+                        callerNumber = (Mid(callerNumber, 2, 11))
                     End If
                 End If
-                msgno = Trim(msgno)
-                CIDPhone.Text = msgno
-                EditPhoneNo.Text = msgno
-                PhoneNumTxT.Text = msgno
+                callerNumber = Trim(callerNumber)
+                CIDPhone.Text = callerNumber
+                EditPhoneNo.Text = callerNumber
+                PhoneNumTxT.Text = callerNumber
             Else
                 ListIncomingCall.Items.Add("CLI: " & e.userName)
                 CIDNameLab.Text = e.userName
@@ -184,7 +184,7 @@ Partial Public Class MainForm
         ' missed-call logging below is skipped.
         If multiCallChk.Checked = True Then
             If cidLine1.Text = "Line-1 : FREE" And cidLine2.Text = "Line-2 : FREE" Then
-                cidLogNum1.Text = msgno
+                cidLogNum1.Text = callerNumber
             End If
 
             If cidLine1.Text = "Line-1 : FREE" And cidLine2.Text = "Line-2 : FREE" Then
@@ -193,7 +193,7 @@ Partial Public Class MainForm
 
 
             If cidLine1.Text = "Line-1 : BUSY" And cidLine2.Text = "Line-2 : FREE" Then
-                cidLogNum2.Text = msgno
+                cidLogNum2.Text = callerNumber
             End If
             If cidLine1.Text = "Line-1 : BUSY" And cidLine2.Text = "Line-2 : FREE" Then
                 callt1.Text = "I"
@@ -204,7 +204,7 @@ Partial Public Class MainForm
 
 
             If cidLine2.Text = "Line-2 : BUSY" And cidLine1.Text = "Line-1 : FREE" Then
-                cidLogNum1.Text = msgno
+                cidLogNum1.Text = callerNumber
             End If
 
 
@@ -220,14 +220,14 @@ Partial Public Class MainForm
 
 
         If cidLine1.Text = "Line-1 : FREE" And cidLine2.Text = "Line-2 : FREE" Then
-            cidLogNum1.Text = msgno
+            cidLogNum1.Text = callerNumber
         End If
 
         If cidLine1.Text = "Line-1 : BUSY" And cidLine2.Text = "Line-2 : FREE" Then
-            cidLogNum2.Text = msgno
+            cidLogNum2.Text = callerNumber
         End If
         If cidLine1.Text = "Line-1 : BUSY" Then
-            cidLogNum2.Text = msgno
+            cidLogNum2.Text = callerNumber
             ' This text matches neither "FREE" nor "BUSY" until the next timer tick copies the
             ' list item back.
             cidLine2.Text = "Line-2 : "
@@ -236,7 +236,7 @@ Partial Public Class MainForm
             Dim strTimeFormat As String
             Dim strDate As String
             Dim strTime As String
-            Dim times As String
+            Dim logRow As String
             Dim FILE_NAME As String
             Dim objWriter As StreamWriter
             Dim objWriter1 As StreamWriter
@@ -247,15 +247,15 @@ Partial Public Class MainForm
             strDate = dnow.ToString(strDateFormat)
 
             callt1.Text = "M"
-            times = milTxT.Text + "," + cidLogNum2.Text + "," + "0" + "," + strDate + "," + strTime + "," + callt1.Text
+            logRow = milTxT.Text + "," + cidLogNum2.Text + "," + "0" + "," + strDate + "," + strTime + "," + callt1.Text
             FILE_NAME = "C:\powerdialer\logs\" + dateTxT.Text + "calllog.csv"
             objWriter = New StreamWriter(FILE_NAME, True)
-            objWriter.WriteLine(times)
+            objWriter.WriteLine(logRow)
             objWriter.Close()
 
             FILE_NAME = "C:\powerdialer\logs\" + dateTxT.Text + dayTxT.Text + "calllog.csv"
             objWriter1 = New StreamWriter(FILE_NAME, True)
-            objWriter1.WriteLine(times)
+            objWriter1.WriteLine(logRow)
             objWriter1.Close()
 
             missedCallLabel.Visible = True
@@ -679,8 +679,8 @@ Partial Public Class MainForm
     Private Sub CheckStartRecording_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckStartRecording.CheckedChanged
         Dim nLineNo As Integer
         Dim bRes As Boolean
-        Dim formatdate As String
-        Dim FileNa As String
+        Dim stampFormat As String
+        Dim stamp As String
         On Error Resume Next
         If CheckStartRecording.Checked = True Then
             CheckStartRecording.Text = "Stop Recording Call"
@@ -697,22 +697,22 @@ Partial Public Class MainForm
         ' Recording files are named from the phone part, "_", and then a stamp such as "0307 1405
         ' 09" for 14:05:09 on 7 March. They go in filePathTxt, or in c:\powerdialer\messages when
         ' that field is empty.
-        formatdate = "MMdd HHmm ss"
-        FileNa = dnow.ToString(formatdate)
+        stampFormat = "MMdd HHmm ss"
+        stamp = dnow.ToString(stampFormat)
         recordNameTxT.Text = ""
         If filePathTxt.Text = "" Then
             filePathTxt.Text = "c:\powerdialer\messages"
         End If
 
 
-        Dim Filename2 As String
+        Dim fullName As String
         Dim phonePart As String
         ' The name is rebuilt on both start and stop, so EditSaveFileName always holds the latest
         ' one.
         phonePart = RecordingNamePart(PhoneNumTxT.Text)
-        Filename2 = Trim(filePathTxt.Text) + "\" + phonePart + "_" + FileNa + ".wav"
-        recordNameTxT.Text = phonePart + "_" + FileNa + ".wav"
-        EditSaveFileName.Text = Filename2
+        fullName = Trim(filePathTxt.Text) + "\" + phonePart + "_" + stamp + ".wav"
+        recordNameTxT.Text = phonePart + "_" + stamp + ".wav"
+        EditSaveFileName.Text = fullName
         nLineNo = ListLines.SelectedIndex
         If (CheckStartRecording.Checked = True) Then
             bRes = VaxSIPUserAgentOCX.StartRecording(nLineNo, 2, True)
