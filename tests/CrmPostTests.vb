@@ -4,7 +4,7 @@ Imports System.Net.Sockets
 Imports Xunit
 
 ''' <summary>
-''' Jobs C2-C6 of the CRM parts 003 (Capsule), 005 (Zoho), 006 (Less) and 007 (Agile), through each
+''' The record, settings, Post Now, token and exit of the CRM parts 003 (Capsule), 005 (Zoho), 006 (Less) and 007 (Agile), through each
 ''' part's own Form1; Post Now goes to the stubs/crmapi stand-in, started for the test.
 ''' </summary>
 Public Class CrmPostTests
@@ -78,7 +78,7 @@ Public Class CrmPostTests
         Return String.Concat(Enumerable.Range(1, 10).Select(Function(i) String.Format(format, i)))
     End Function
 
-    ' C2: the record that Timer1 builds from the lead, one field empty.
+    ' The record that Timer1 builds from the lead, one field empty.
 
     <Fact>
     Public Sub Capsule_Record_EmptyFirstNameGetsPlaceholder()
@@ -132,7 +132,7 @@ Public Class CrmPostTests
         End Using
     End Sub
 
-    ' C3: Settings shows the settings area, Save writes the INI, Auto Close is saved on click; a new
+    ' Settings shows the settings area, Save writes the INI, Auto Close is saved on click; a new
     ' start reads them back.
 
     <Fact>
@@ -207,7 +207,7 @@ Public Class CrmPostTests
         End Using
     End Sub
 
-    ' C4: Post Now with Auto Close set. A good token lands the record, shows success and closes;
+    ' Post Now with Auto Close set. A good token lands the record, shows success and closes;
     ' a wrong one shows the part's failure, lands nothing and leaves the form open. 003, 006 and 007
     ' post the example lead, whose name is longer in UTF-8 bytes than in characters.
 
@@ -325,7 +325,7 @@ Public Class CrmPostTests
         End Using
     End Sub
 
-    ' C5: 007's token from the user email and REST key; 005's password shown and hidden again.
+    ' 007's token from the user email and REST key; 005's password shown and hidden again.
 
     <Fact>
     Public Sub Agile_MakeBase64Token_FromEmailAndKey()
@@ -363,7 +363,7 @@ Public Class CrmPostTests
         End Using
     End Sub
 
-    ' C6: Exit Program closes each form.
+    ' Exit Program closes each form.
 
     <Fact>
     Public Sub ExitProgram_ClosesEachForm()

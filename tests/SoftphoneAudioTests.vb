@@ -2,7 +2,7 @@ Imports System.IO
 Imports System.Reflection
 Imports Xunit
 
-''' <summary>001's recording, playback, audio options (S8, S9) and recording-name form (S12) through MainForm on the SIP stand-in.</summary>
+''' <summary>001's recording, playback, audio options and recording-name form through MainForm on the SIP stand-in.</summary>
 Public Class SoftphoneAudioTests
 
     Private Const Hidden = BindingFlags.Instance Or BindingFlags.NonPublic

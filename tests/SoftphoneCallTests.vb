@@ -4,7 +4,7 @@ Imports Xunit
 
 ''' <summary>
 ''' 001's calls through MainForm as its start class creates it, on the SIP stand-in; the far end
-''' is played by raising the stand-in's events (S3, S4, S5, S6, S7, S13, cidForm of S12).
+''' is played by raising the stand-in's events. The caller-ID form is here too.
 ''' </summary>
 Public Class SoftphoneCallTests
 

@@ -1,6 +1,6 @@
 Imports Xunit
 
-''' <summary>001's softphone through MainForm as its start class creates it, on the SIP stand-in (S1, S2, S3, S10, S11, help of S12).</summary>
+''' <summary>001's softphone through MainForm as its start class creates it, on the SIP stand-in: start, settings, online, call logs, phonebook and help.</summary>
 Public Class SoftphoneStartTests
 
     Private Const Ini = "c:\powerdialer\bin\zoomacc.ini"

@@ -1,6 +1,6 @@
 Imports Xunit
 
-''' <summary>Each part starts through its own start class and loads the files it reads (D1, P1, C1).</summary>
+''' <summary>Each part starts through its own start class and loads the files it reads.</summary>
 Public Class StartTests
 
     <Fact>
@@ -93,7 +93,7 @@ Public Class StartTests
         End Using
     End Sub
 
-    ' D2, P2: the page opened from the built address, then the form closes.
+    ' 002 and 004: the page opened from the built address, then the form closes.
     <Fact>
     Public Sub DalneNia_PopRecord_OpensTheRecordAddress()
         Using work As New WorkFolder()
